@@ -1,0 +1,22 @@
+Partial Class boutonDeplac
+    Inherits Control
+
+    Private components As System.ComponentModel.IContainer = Nothing
+
+    Protected Overloads Sub Dispose(ByVal disposing As Boolean)
+        If CBool(disposing And (Not (components) Is Nothing)) Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+#Region " Code généré par le Concepteur de composants "
+    Private Sub InitializeComponent()
+        Me.SuspendLayout()
+        Me.BackgroundImage = Drawing.Image.FromStream(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("Lumiere.move.bmp"))
+        Me.Cursor = Cursors.SizeAll
+        Me.ResumeLayout(False)
+    End Sub
+#End Region
+
+End Class
