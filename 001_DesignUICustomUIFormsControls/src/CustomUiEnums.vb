@@ -1,12 +1,15 @@
 Public Class CustomUiEnums
 
     ''' <summary>
-    ''' Text rendering modes: system default, antialiased, or ClearType.
+    ''' Text rendering modes: system default, antialiased, ClearType, WithoutBorder (one bit per
+    ''' pixel, no smoothed glyph edges) or GMP (antialiased and fitted to the pixel grid).
     ''' </summary>
     Enum TextRendering
         SystemDefault
         Antialias
         ClearType
+        WithoutBorder
+        GMP
     End Enum
 
 End Class

@@ -150,7 +150,7 @@ Public Class Fenetre_Ajout_Lampe
         ' Luminaire.
         If radioLampe.Checked = True Then
 
-            Dim ap As New Lumiere.LumiereControle.elementLampe(Lumiere.LumiereControle.optionsLampes.stylesLampes.LampeRonde, Lumiere.LumiereControle.optionsLampes.typeLampes.Ampoule)
+            Dim ap As New Lumiere.LumiereControle.elementLampe(Lumiere.LumiereControle.optionsLampes.stylesLampes.ampoule, Lumiere.LumiereControle.optionsLampes.typeLampes.suspendue)
 
             ' 5 px smaller than the preview box so the lamp fits inside it. With the designer size
             ' of 253×103, that gives 248×98.
@@ -180,7 +180,7 @@ Public Class Fenetre_Ajout_Lampe
 
         Else
 
-            Dim ap As New Lumiere.LumiereControle.elementLampe(Lumiere.LumiereControle.optionsLampes.stylesLampes.LampeRect, Lumiere.LumiereControle.optionsLampes.typeLampes.Luminaire)
+            Dim ap As New Lumiere.LumiereControle.elementLampe(Lumiere.LumiereControle.optionsLampes.stylesLampes.neon, Lumiere.LumiereControle.optionsLampes.typeLampes.encastree)
 
             ap.Height = pictureApercu.Height - 5
             ap.Width = pictureApercu.Width - 5

@@ -145,7 +145,7 @@ Public Class Fenetre_Ajout_Meuble
         If radioAng.Checked = True Then
             ' The angled shape uses the LampeConsole style and takes TrackBar1 as a rotation. The
             ' rectangular shape uses the Lampe style and takes it as corner rounding.
-            Dim s As New Lumiere.LumiereControle.elementMeuble(optionsMeuble.styleMeuble.LampeConsole, optionsMeuble.typeMeuble.Permanent)
+            Dim s As New Lumiere.LumiereControle.elementMeuble(optionsMeuble.styleMeuble.bureau, optionsMeuble.typeMeuble.droit)
             ' Stays 5 pixels smaller than the preview box in each direction.
             s.Height = pictureApercu.Height - 5
             s.Width = pictureApercu.Width - 5
@@ -165,7 +165,7 @@ Public Class Fenetre_Ajout_Meuble
             s.BringToFront()
             s.Refresh()
         Else
-            Dim m As New Lumiere.LumiereControle.elementMeuble(optionsMeuble.styleMeuble.Lampe, optionsMeuble.typeMeuble.Permanent)
+            Dim m As New Lumiere.LumiereControle.elementMeuble(optionsMeuble.styleMeuble.chaise, optionsMeuble.typeMeuble.droit)
             m.Height = pictureApercu.Height - 5
             m.Width = pictureApercu.Width - 5
             m.isVisible = True

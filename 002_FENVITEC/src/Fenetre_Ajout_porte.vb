@@ -72,7 +72,7 @@ Public Class Fenetre_Ajout_porte
         End If
 
         If radioporte.Checked Then
-            Dim porteApercu As New Lumiere.LumiereControle.elementPorte(stylesLampes.style1, typePorte.porte)
+            Dim porteApercu As New Lumiere.LumiereControle.elementPorte(stylesLampes.porte, typePorte.porte)
 
             ' The preview is 5 px smaller than the picture box so it fits inside it.
             porteApercu.Height = Me.pictureApercu.Height - 5
@@ -97,7 +97,7 @@ Public Class Fenetre_Ajout_porte
             porteApercu.BringToFront()
             porteApercu.Refresh()
         ElseIf radioFenetre.Checked Then
-            Dim fenetreApercu As New Lumiere.LumiereControle.elementPorte(stylesLampes.style1, typePorte.fenetre)
+            Dim fenetreApercu As New Lumiere.LumiereControle.elementPorte(stylesLampes.porte, typePorte.fenetre)
 
             fenetreApercu.Height = Me.pictureApercu.Height - 5
             fenetreApercu.Width = Me.pictureApercu.Width - 5
@@ -117,7 +117,7 @@ Public Class Fenetre_Ajout_porte
             fenetreApercu.Refresh()
 
         Else
-            Dim murApercu As New Lumiere.LumiereControle.elementPorte(stylesLampes.style1, typePorte.mur)
+            Dim murApercu As New Lumiere.LumiereControle.elementPorte(stylesLampes.porte, typePorte.mur)
 
             murApercu.Height = Me.pictureApercu.Height - 5
             murApercu.Width = Me.pictureApercu.Width - 5

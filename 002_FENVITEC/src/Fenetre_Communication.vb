@@ -48,8 +48,6 @@ Public Class Fenetre_Communication
     ''' </summary>
     Dim rep As Boolean
 
-    'Déclaration de la fonction "Sleep" comme l'exige Visual Basic 2005
-    Public Declare Function Sleep Lib "kernel32.dll" (ByVal TimeMs As Integer) As Long
 
     'Déclaration de la fonction de calcul du checksum :
     Private Function CalculCheckSum(ByVal trame() As Byte, ByVal longueur As Integer, ByVal start As Integer) As Integer

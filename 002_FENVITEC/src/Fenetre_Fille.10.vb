@@ -323,8 +323,8 @@ Partial Public Class Fenetre_Fille
                         ' and for tableauNonValeur.
                         If form.res.Length > 1 Then
                             For i = 0 To (form.res.Length / 2) - 1
-                                dataGridValeurs.Item(4, form.res(1, i)).Value() = form.res(0, i)
-                                DataGridView1.Item(4, form.res(1, i)).Value() = form.res(0, i)
+                                dataGridValeurs.Item(4, CInt(form.res(1, i))).Value() = form.res(0, i)
+                                DataGridView1.Item(4, CInt(form.res(1, i))).Value() = form.res(0, i)
                                 tableauNonValeur(form.res(1, i)) = form.res(0, i)
                             Next i
                         End If
@@ -501,8 +501,8 @@ Partial Public Class Fenetre_Fille
                         RemplirDatagrid(tableau, tableauCom, tableauNonValeur, dataGridValeurs, nbligne, nbcolonne, ordre, DataGridView1)
                         If form.res.Length > 1 Then
                             For i = 0 To (form.res.Length / 2) - 1
-                                dataGridValeurs.Item(4, form.res(1, i)).Value() = form.res(0, i)
-                                DataGridView1.Item(4, form.res(1, i)).Value() = form.res(0, i)
+                                dataGridValeurs.Item(4, CInt(form.res(1, i))).Value() = form.res(0, i)
+                                DataGridView1.Item(4, CInt(form.res(1, i))).Value() = form.res(0, i)
                                 tableauNonValeur(form.res(1, i)) = form.res(0, i)
                             Next i
                         End If

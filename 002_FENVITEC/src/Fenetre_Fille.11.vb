@@ -325,7 +325,7 @@ Partial Public Class Fenetre_Fille
                         ' listed row gets the value in column 4, a grey background and the same
                         ' value in tableauNonValeur.
                         For i = 0 To ff.res.Length / 2 - 1
-                            dataGridValeurs.Item(4, ff.res(1, i)).Value = ff.res(0, i)
+                            dataGridValeurs.Item(4, CInt(ff.res(1, i))).Value = ff.res(0, i)
                             dataGridValeurs.Rows(ff.res(1, i)).DefaultCellStyle.BackColor = Color.LightGray
                             tableauNonValeur(ff.res(1, i)) = ff.res(0, i)
                         Next
@@ -548,7 +548,7 @@ Partial Public Class Fenetre_Fille
                     RemplirDatagrid(tableau, tableauCom, tableauNonValeur, dataGridValeurs, nbligne, nbcolonne, ordre, Nothing)
                     If ff.res.Length > 1 Then
                         For i = 0 To ff.res.Length / 2 - 1
-                            dataGridValeurs.Item(4, ff.res(1, i)).Value = ff.res(0, i)
+                            dataGridValeurs.Item(4, CInt(ff.res(1, i))).Value = ff.res(0, i)
                             dataGridValeurs.Rows(ff.res(1, i)).DefaultCellStyle.BackColor = Color.LightGray
                             tableauNonValeur(ff.res(1, i)) = ff.res(0, i)
                         Next

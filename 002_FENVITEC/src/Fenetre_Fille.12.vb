@@ -11,7 +11,6 @@ Partial Public Class Fenetre_Fille
 Inherits System.Windows.Forms.Form
 
 
-    Public Property type As Integer
 
     Private Sub Chargement(ByVal fichier As String)
         Try
@@ -181,7 +180,7 @@ Inherits System.Windows.Forms.Form
 
             If Fenetre_Ajout_Lampe.radioLampe.Checked = True Then
 
-                Dim nouveauTest As New elementLampe(optionsLampes.stylesLampes.Classique, optionsLampes.typeLampes.Plafonnier)
+                Dim nouveauTest As New elementLampe(optionsLampes.stylesLampes.ampoule, optionsLampes.typeLampes.suspendue)
                 AddHandler nouveauTest.MouseClick, AddressOf menuContextuelLampe
                 AddHandler nouveauTest.MouseMove, AddressOf elementMouseMouve
                 nouveauTest.isVisible = True
@@ -247,7 +246,7 @@ Inherits System.Windows.Forms.Form
                 ' This uses the same setup as the branch above, differing only in the style and
                 ' type passed to the constructor. Any change made to one branch must also be made
                 ' to the other.
-                Dim nouveauTest As New elementLampe(optionsLampes.stylesLampes.Faux_plafond, optionsLampes.typeLampes.Lumiere)
+                Dim nouveauTest As New elementLampe(optionsLampes.stylesLampes.neon, optionsLampes.typeLampes.encastree)
                 AddHandler nouveauTest.MouseClick, AddressOf menuContextuelLampe
                 AddHandler nouveauTest.MouseMove, AddressOf elementMouseMouve
                 nouveauTest.isVisible = True
@@ -341,7 +340,7 @@ Inherits System.Windows.Forms.Form
             ' Type 0 creates a classic piece of furniture that uses angle. Any other type creates
             ' a rotating piece that uses rotate.
             If Fenetre_Ajout_Meuble.type = 0 Then
-                Dim nouveauMeuble As New elementMeuble(optionsMeuble.styleMeuble.Classique, optionsMeuble.typeMeuble.Meuble)
+                Dim nouveauMeuble As New elementMeuble(optionsMeuble.styleMeuble.chaise, optionsMeuble.typeMeuble.droit)
                 AddHandler nouveauMeuble.MouseClick, AddressOf menuContextuelMeuble
                 AddHandler nouveauMeuble.MouseMove, AddressOf elementMouseMouve
                 nouveauMeuble.angle = Fenetre_Ajout_Meuble.angle
@@ -386,7 +385,7 @@ Inherits System.Windows.Forms.Form
             Else
                 ' This uses the same setup as the classic branch apart from the style and rotate.
                 ' Changes must be applied to both branches.
-                Dim nouveauTest As New elementMeuble(optionsMeuble.styleMeuble.Rotation, optionsMeuble.typeMeuble.Meuble)
+                Dim nouveauTest As New elementMeuble(optionsMeuble.styleMeuble.bureau, optionsMeuble.typeMeuble.droit)
                 AddHandler nouveauTest.MouseClick, AddressOf menuContextuelMeuble
                 AddHandler nouveauTest.MouseMove, AddressOf elementMouseMouve
                 nouveauTest.rotate = Fenetre_Ajout_Meuble.rotate

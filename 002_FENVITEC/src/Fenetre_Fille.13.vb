@@ -66,7 +66,7 @@ Partial Public Class Fenetre_Fille
 
             If Fenetre_Ajout_porte.radioporte.Checked Then
 
-                porte = New elementPorte(optionsLampes.stylesLampes.elementPres, optionsLampes.typePorte.porte)
+                porte = New elementPorte(optionsLampes.stylesLampes.porte, optionsLampes.typePorte.porte)
 
                 AddHandler porte.MouseClick, AddressOf menuContextuelPorte
                 AddHandler porte.MouseMove, AddressOf elementMouseMouve
@@ -117,7 +117,7 @@ Partial Public Class Fenetre_Fille
 
             ElseIf Fenetre_Ajout_porte.radioFenetre.Checked Then
 
-                fenetre = New elementPorte(optionsLampes.stylesLampes.elementPres, optionsLampes.typePorte.fenetre)
+                fenetre = New elementPorte(optionsLampes.stylesLampes.porte, optionsLampes.typePorte.fenetre)
 
                 AddHandler fenetre.MouseClick, AddressOf menuContextuelPorte
                 AddHandler fenetre.MouseMove, AddressOf elementMouseMouve
@@ -158,7 +158,7 @@ Partial Public Class Fenetre_Fille
 
             Else
 
-                mur = New elementPorte(optionsLampes.stylesLampes.elementPres, optionsLampes.typePorte.mur)
+                mur = New elementPorte(optionsLampes.stylesLampes.porte, optionsLampes.typePorte.mur)
 
                 AddHandler mur.MouseClick, AddressOf menuContextuelPorte
                 AddHandler mur.MouseMove, AddressOf elementMouseMouve

@@ -27,22 +27,22 @@ Partial Public Class Fenetre_Fille
         ' When a zoom or pan tool is active, this block drops to AucuneAction. The next test then
         ' sees AucuneAction and switches the guide on, so a single click goes straight from zoom
         ' or pan to the crosshair. Reordering these blocks breaks that.
-        If typeAct = TypeAction.ZoomAvant Or typeAct = TypeAction.Deplace Or typeAct = TypeAction.ZoomArriere Then
-            typeAct = TypeAction.AucuneAction
+        If typeAct = TypeAction.ZoomAvant Or typeAct = typeAction.Deplacement Or typeAct = TypeAction.ZoomArriere Then
+            typeAct = typeAction.Neutre
             boutonDeplace.Selected = False
             boutonZoomAvant.Selected = False
             Me.Cursor = Cursors.Arrow
         End If
         ' Clicking again while the guide is active switches it off and restores the arrow.
-        If typeAct = TypeAction.AfficherGuideTemp Then
+        If typeAct = typeAction.Affichage Then
             boutonFleche.Selected = False
-            typeAct = TypeAction.AucuneAction
+            typeAct = typeAction.Neutre
             Me.Cursor = Cursors.Arrow
 
         Else
-            If typeAct = TypeAction.AucuneAction Then
+            If typeAct = typeAction.Neutre Then
                 boutonFleche.Selected = True
-                typeAct = TypeAction.AfficherGuideTemp
+                typeAct = typeAction.Affichage
                 ' The manifest resource name must match the embedded icon's name exactly,
                 ' including the FENVITEC prefix. Renaming or un-embedding the file breaks every
                 ' cursor load that uses it.
@@ -54,17 +54,17 @@ Partial Public Class Fenetre_Fille
 
     Private Sub boutonFleche2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles boutonFleche2.Click
         Try
-            If typeActTempo = TypeAction.ZoomAvant Or typeActTempo = TypeAction.Deplace Or typeActTempo = TypeAction.ZoomArriere Then
-                typeActTempo = TypeAction.AucuneAction
+            If typeActTempo = TypeAction.ZoomAvant Or typeActTempo = typeAction.Deplacement Or typeActTempo = TypeAction.ZoomArriere Then
+                typeActTempo = typeAction.Neutre
                 zoomArriereTempo.Selected = False
                 zoomAvantTempo.Selected = False
                 deplaceTempo.Selected = False
                 Me.Cursor = Cursors.Arrow
             Else
-                If typeActTempo = TypeAction.AfficherGuideTemp Then
+                If typeActTempo = typeAction.Affichage Then
                     boutonFleche2.Selected = False
                     Me.Cursor = Cursors.Arrow
-                    typeActTempo = TypeAction.AucuneAction
+                    typeActTempo = typeAction.Neutre
                     ' Exit Sub is what makes the button a toggle. Without it, execution falls
                     ' through to the lines below and the guide is switched back on at once.
                     Exit Sub
@@ -74,7 +74,7 @@ Partial Public Class Fenetre_Fille
             ' tools have just been cleared.
             boutonFleche2.Selected = True
             Me.Cursor = New System.Windows.Forms.Cursor(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("FENVITEC.cross.ico"))
-            typeActTempo = TypeAction.AfficherGuideTemp
+            typeActTempo = typeAction.Affichage
 
         Catch
         End Try

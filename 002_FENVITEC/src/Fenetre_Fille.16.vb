@@ -256,7 +256,7 @@ Partial Public Class Fenetre_Fille
                     Dim fenetre As New Fenetre_Ajout_Lampe
 
                     ' ImageLampe maps to radioRect, and any other skin maps to radioLampe.
-                    If Element.skin = optionsLampes.stylesLampes.ImageLampe Then
+                    If Element.skin = optionsLampes.stylesLampes.neon Then
                         fenetre.radioRect.Checked = True
                     Else
                         fenetre.radioLampe.Checked = True
@@ -286,11 +286,11 @@ Partial Public Class Fenetre_Fille
                         ' Skin and type are always set together: LampeLumineuse goes with
                         ' Ponctuel, and ImageLampe goes with ClassiqueRect.
                         If fenetre.radioLampe.Checked Then
-                            Element.skin = optionsLampes.stylesLampes.LampeLumineuse
-                            Element.type = optionsLampes.typeLampes.Ponctuel
+                            Element.skin = optionsLampes.stylesLampes.ampoule
+                            Element.type = optionsLampes.typeLampes.suspendue
                         Else
-                            Element.skin = optionsLampes.stylesLampes.ImageLampe
-                            Element.type = optionsLampes.typeLampes.ClassiqueRect
+                            Element.skin = optionsLampes.stylesLampes.neon
+                            Element.type = optionsLampes.typeLampes.encastree
                         End If
                         Element.puissance = fenetre.textPuissance.Text
                         Element.transparentBackGround = fenetre.transparence.Checked
@@ -322,7 +322,7 @@ Partial Public Class Fenetre_Fille
                 If Element.selection = True Then
                     Dim fenetre As New Fenetre_Ajout_Meuble
                     ' Dialog type 1 means Roulette and edits rotate; type 0 edits angle instead.
-                    If Element.skin = optionsMeuble.styleMeuble.Roulette Then
+                    If Element.skin = optionsMeuble.styleMeuble.bureau Then
                         fenetre.type = 1
                         fenetre.rotate = Element.rotate
 
@@ -341,11 +341,11 @@ Partial Public Class Fenetre_Fille
                         ' TrackBar1 writes back to rotate or angle, depending on the style chosen
                         ' in the dialog.
                         If fenetre.type = 1 Then
-                            Element.skin = optionsMeuble.styleMeuble.Roulette
+                            Element.skin = optionsMeuble.styleMeuble.bureau
                             Element.rotate = fenetre.TrackBar1.Value
 
                         Else
-                            Element.skin = optionsMeuble.styleMeuble.Classique
+                            Element.skin = optionsMeuble.styleMeuble.chaise
                             Element.angle = fenetre.TrackBar1.Value
                         End If
                         Element.description = fenetre.description.Text

@@ -268,7 +268,7 @@ Partial Public Class Fenetre_Fille
 
                         ' This slot holds angle for the unLampe skin and rotate otherwise, so a
                         ' reader has to check skin to know which one it is.
-                        If meuble.skin = Lumiere.LumiereControle.optionsMeuble.styleMeuble.unLampe Then
+                        If meuble.skin = Lumiere.LumiereControle.optionsMeuble.styleMeuble.chaise Then
                             ecrire2.Write(meuble.angle)
                         Else
                             ecrire2.Write(meuble.rotate)

@@ -113,7 +113,7 @@ Partial Public Class Fenetre_Fille
         ' The resource names must match the embedded manifest names, including the FENVITEC prefix.
         ' GetManifestResourceStream returns Nothing for an unknown name, and building the Icon
         ' then fails.
-        If Version = 0 Then
+        If Module_Variables_Globales.Version = 0 Then
 
             Me.Icon = New Icon(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("FENVITEC.ico.ico"))
         Else

@@ -20,12 +20,12 @@ Partial Public Class Fenetre_Fille
     Dim valeurTotaleTempo As Double = 0
     Dim historique(0, 1) As Object
     Dim nbrCamp As Integer = 1
-    Dim nbrValeur As Integer = 36
+    Public nbrValeur As Integer = 36
     Dim nbrElement As Integer = 0
-    Dim nbrElem As Integer = 0
+    Public nbrElem As Integer = 0
     Public nomFichier As String = ""
     Public FichierOrigine As String = ""
-    Dim listProv As New List(Of Single)
+    Public listProv As New List(Of Single)
     Public tailleEcranW As Integer = 0
     Public tailleEcranH As Integer = 0
     ''' <summary>
@@ -42,7 +42,7 @@ Partial Public Class Fenetre_Fille
     Public ordre As Integer = 1
     Public ordreOrigine As Integer = 1
     Public nouveau As Boolean = False
-    Dim DejaSave As Boolean = False
+    Public DejaSave As Boolean = False
     Dim tabPrec(0) As String
     Dim tabSuiv(0) As String
     ''' <summary>
@@ -369,21 +369,21 @@ Partial Public Class Fenetre_Fille
             If resultat = DialogResult.Yes Then
                 Dim fenSauve As New SaveFileDialog()
                 If typeFich = 2 Then
-                    If Version = 0 Then
+                    If Module_Variables_Globales.Version = 0 Then
                         fenSauve.Filter = GetIni("commun", "ldc", cheminlangue)
                     Else
                         fenSauve.Filter = GetIni("commun", "ldck", cheminlangue)
                     End If
 
                 ElseIf typeFich = 1 Then
-                    If Version = 0 Then
+                    If Module_Variables_Globales.Version = 0 Then
                         fenSauve.Filter = GetIni("commun", "ldt", cheminlangue)
                     Else
                         fenSauve.Filter = GetIni("commun", "ldtk", cheminlangue)
                     End If
 
                 ElseIf typeFich = 0 Then
-                    If Version = 0 Then
+                    If Module_Variables_Globales.Version = 0 Then
                         fenSauve.Filter = GetIni("commun", "ldu", cheminlangue)
                     Else
                         fenSauve.Filter = GetIni("commun", "lduk", cheminlangue)

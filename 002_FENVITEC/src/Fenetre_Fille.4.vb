@@ -38,11 +38,11 @@ Partial Public Class Fenetre_Fille
                         ' The copy's kind follows the skin, not the original's own lamp type. A
                         ' normal skin gives a ceiling lamp; any other skin gives a wall lamp with
                         ' the complement style.
-                        If (.skin = Lumiere.LumiereControle.optionsLampes.stylesLampes.normal) Then
+                        If (.skin = Lumiere.LumiereControle.optionsLampes.stylesLampes.ampoule) Then
                             'Plafonnier
                             tLampeP = New Lumiere.LumiereControle.elementLampe( _
-                            Lumiere.LumiereControle.optionsLampes.stylesLampes.normal, _
-                            Lumiere.LumiereControle.optionsLampes.typeLampes.plafonnier)
+                            Lumiere.LumiereControle.optionsLampes.stylesLampes.ampoule, _
+                            Lumiere.LumiereControle.optionsLampes.typeLampes.suspendue)
                             tLampeP.Height = .Height * rapportGloY
                             tLampeP.Width = .Width * rapportGloX
                             ' The products are Double and are converted implicitly to Integer,
@@ -65,8 +65,8 @@ Partial Public Class Fenetre_Fille
                         Else
                             'Applique
                             tLampeO = New Lumiere.LumiereControle.elementLampe( _
-                             Lumiere.LumiereControle.optionsLampes.stylesLampes.complement, _
-                             Lumiere.LumiereControle.optionsLampes.typeLampes.applique)
+                             Lumiere.LumiereControle.optionsLampes.stylesLampes.neon, _
+                             Lumiere.LumiereControle.optionsLampes.typeLampes.encastree)
                             tLampeO.Height = tLampe.Height * rapportGloY
                             tLampeO.Width = tLampe.Width * rapportGloX
                             tLampeO.Location = New Point(tLampe.Location.X * rapportGloX, tLampe.Location.Y * rapportGloY)
@@ -93,11 +93,11 @@ Partial Public Class Fenetre_Fille
                         ' Both branches build an H_haut piece and differ only in style. The normal
                         ' skin carries its orientation in angle and the other skins in rotate, so
                         ' each branch copies just the matching property.
-                        If .skin = Lumiere.LumiereControle.optionsMeuble.styleMeuble.normal Then
+                        If .skin = Lumiere.LumiereControle.optionsMeuble.styleMeuble.chaise Then
                             'Meuble haut
                             tMeubleO = New Lumiere.LumiereControle.elementMeuble( _
-                            Lumiere.LumiereControle.optionsMeuble.styleMeuble.normal, _
-                            Lumiere.LumiereControle.optionsMeuble.typeMeuble.H_haut)
+                            Lumiere.LumiereControle.optionsMeuble.styleMeuble.chaise, _
+                            Lumiere.LumiereControle.optionsMeuble.typeMeuble.droit)
                             tMeubleO.Height = tMeuble.Height * rapportGloY
                             tMeubleO.Width = tMeuble.Width * rapportGloX
                             tMeubleO.Location = New Point(tMeuble.Location.X * rapportGloX, tMeuble.Location.Y * rapportGloY)
@@ -115,8 +115,8 @@ Partial Public Class Fenetre_Fille
                             tMeubleO.InitInteractiveControl()
                         Else
                             tMeubleP = New Lumiere.LumiereControle.elementMeuble( _
-                            Lumiere.LumiereControle.optionsMeuble.styleMeuble.complement, _
-                            Lumiere.LumiereControle.optionsMeuble.typeMeuble.H_haut)
+                            Lumiere.LumiereControle.optionsMeuble.styleMeuble.bureau, _
+                            Lumiere.LumiereControle.optionsMeuble.typeMeuble.droit)
                             tMeubleP.Height = tMeuble.Height * rapportGloY
                             tMeubleP.Width = tMeuble.Width * rapportGloX
                             tMeubleP.Location = New Point(tMeuble.Location.X * rapportGloX, tMeuble.Location.Y * rapportGloY)
@@ -143,10 +143,10 @@ Partial Public Class Fenetre_Fille
                     If .Visible Then
                         ' Chosen by type, not by skin. Any type other than PorteOuverture is drawn
                         ' as a passage door.
-                        If .type = Lumiere.LumiereControle.optionsLampes.typePorte.PorteOuverture Then
+                        If .type = Lumiere.LumiereControle.optionsLampes.typePorte.fenetre Then
                             tPorteO = New Lumiere.LumiereControle.elementPorte( _
                          Lumiere.LumiereControle.optionsLampes.stylesLampes.porte, _
-                         Lumiere.LumiereControle.optionsLampes.typePorte.PorteOuverture)
+                         Lumiere.LumiereControle.optionsLampes.typePorte.fenetre)
                             tPorteO.Height = tPorte.Height * rapportGloY
                             tPorteO.Width = tPorte.Width * rapportGloX
                             tPorteO.Location = New Point(tPorte.Location.X * rapportGloX, tPorte.Location.Y * rapportGloY)
@@ -166,7 +166,7 @@ Partial Public Class Fenetre_Fille
                             'Porte Passage
                             tPorteP = New Lumiere.LumiereControle.elementPorte( _
                              Lumiere.LumiereControle.optionsLampes.stylesLampes.porte, _
-                             Lumiere.LumiereControle.optionsLampes.typePorte.PortePassage)
+                             Lumiere.LumiereControle.optionsLampes.typePorte.porte)
                             tPorteP.Height = tPorte.Height * rapportGloY
                             tPorteP.Width = tPorte.Width * rapportGloX
                             tPorteP.Location = New Point(tPorte.Location.X * rapportGloX, tPorte.Location.Y * rapportGloY)

@@ -10,7 +10,7 @@ Partial Public Class Fenetre_Fille
     Sub DessinerTemporelle(ByVal picture As PictureBox, ByVal gr As Graphics, ByVal courbe As Boolean, ByVal point As Boolean)
 
         Dim y As Integer
-        If typeFich = DePComm.typefichier.Donnees Then  ' Dessin d'une courbe pour un fichier donnee... principal
+        If typeFich = typeFichier.Temporel Then  ' Dessin d'une courbe pour un fichier donnee... principal
             Try                                                   'REALISATION DIVERS GOMMES
                 Dim TraitX As Integer
                 Dim TraitY As Integer
@@ -161,7 +161,7 @@ Partial Public Class Fenetre_Fille
                     gr.DrawPath(Pens.Blue, cheminNor)
                 End If
                 'Affichage des dates de sélection
-                If typeActTempo = typeActionTempo.SelecIndi Then
+                If typeActTempo = typeAction.Affichage Then
                     For y = decalageDebut To decalageDebut + nbrV 'boucle pour changer de point
                         'Trait vertical
                         If y = CInt(dateSelection + decalageDebut) Then
@@ -201,7 +201,7 @@ Partial Public Class Fenetre_Fille
                 gr.Clip = ClipRegionAxeY
                 Dim uni As String
                 'Affichage de l'unité de rayonnement
-                If uniteRel = typeUniteRay.lux Then
+                If uniteRel = unite.lux Then
                     gr.DrawString("lux", New Font(Font.FontFamily, 8, FontStyle.Regular), Brushes.Red, 0, CInt(pointX.Y + 10))
                     uni = "lux"
                 Else

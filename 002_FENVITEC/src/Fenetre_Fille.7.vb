@@ -5,7 +5,6 @@ Imports System.Math
 Partial Public Class Fenetre_Fille
     Inherits System.Windows.Forms.Form
 
-    Public Property typeFich As Integer
     Private Function DessinerTemporelleGlo() As Image
         Try
             Dim bmp As New Bitmap(picture_tempo_glo.Width - 2, picture_tempo_glo.Height - 2)  'on initialise une nouvelle image

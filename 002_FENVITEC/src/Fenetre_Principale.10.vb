@@ -133,7 +133,7 @@ Partial Public Class Fenetre_Principale
             ExportValeurMenu.Text = GetIni("commun", "valeurs", fichierINI)
             ' Version 0 uses the "lis30" key and every other version uses "lx200". Both IIf
             ' arguments are plain constants, so evaluating both has no side effect.
-            MenuAppareil.Text = GetIni("commun", IIf(Version = 0, "lis30", "lx200"), fichierINI)
+            MenuAppareil.Text = GetIni("commun", IIf(Module_Variables_Globales.Version = 0, "lis30", "lx200"), fichierINI)
             MenuDechargement.Text = GetIni("menu", "dechargement", fichierINI)
 
             OutilsMenu.Text = GetIni("menu", "outils", fichierINI)
@@ -151,7 +151,7 @@ Partial Public Class Fenetre_Principale
             boutonExport.Text = GetIni("commun", "exporter", fichierINI)
             exportValBouton.Text = GetIni("commun", "valeurs", fichierINI)
             exportPDFBouton.Text = GetIni("commun", "pdf", fichierINI)
-            boutonDecharge.Text = GetIni("commun", IIf(Version = 0, "lis30", "lx200"), fichierINI)
+            boutonDecharge.Text = GetIni("commun", IIf(Module_Variables_Globales.Version = 0, "lis30", "lx200"), fichierINI)
             boutonClient.Text = GetIni("outils", "societe", fichierINI)
             boutonReleve.Text = GetIni("note", "infosCampagne", fichierINI)
             modeVisualisation.Text = GetIni("outils", "visualisation", fichierINI)
@@ -160,14 +160,14 @@ Partial Public Class Fenetre_Principale
             ' Versions 0 and 1 choose the background from the language saved in data.ini. An empty
             ' saved value counts as French. Any other version gets the neutral background whatever
             ' the language.
-            If Version = 0 Then
+            If Module_Variables_Globales.Version = 0 Then
                 If GetIni("data", "langue", dir + "\data.ini") = "Français" Or GetIni("data", "langue", dir + "\data.ini") = "" Then
                     imgBg = Image.FromStream(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("FENVITEC.fond_fra.jpg"))
                 Else
                     imgBg = Image.FromStream(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("FENVITEC.fond_eng.jpg"))
                 End If
                 Me.Text = "lorvifen FENVITEC"
-            ElseIf Version = 1 Then
+            ElseIf Module_Variables_Globales.Version = 1 Then
                 Me.Text = "NORNEREN LLX200"
                 If GetIni("data", "langue", dir + "\data.ini") = "Français" Or GetIni("data", "langue", dir + "\data.ini") = "" Then
                     imgBg = Image.FromStream(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("FENVITEC.fondLLX.jpg"))
@@ -259,7 +259,7 @@ Partial Public Class Fenetre_Principale
 
     Dim numpage As Integer = 0
     Dim pageimpri As Integer = 0
-    Dim ajoutcom As Boolean = False
+    Public ajoutcom As Boolean = False
     ''' <summary>
     ''' The tree sits 25 px inside the panel and is 39 px narrower than it. Opening makes the panel
     ''' visible before Timer1 widens it. Closing leaves it visible until Timer1 has shrunk it. The

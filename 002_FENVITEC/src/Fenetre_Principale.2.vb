@@ -33,20 +33,20 @@ Partial Public Class Fenetre_Principale
                 Reponse = MessageBox.Show(INI.GetIni("commun", "confirmsauve", cheminlangue) & " ?" & vbCrLf & monEnfant.Text, INI.GetIni("commun", "enregistrement", cheminlangue) & " ?", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
                 If Reponse = Windows.Forms.DialogResult.Yes Then
                     boiteSauvegarder = New SaveFileDialog
-                    If monEnfant.TypeFich = Type_Fichier.eclair Then
-                        If Version = Type_Appareil.Pocket_FENVITEC Then
+                    If monEnfant.TypeFich = typeFichier.Cartographie Then
+                        If Module_Variables_Globales.Version = typeVersion.Lorvifen Then
                             boiteSauvegarder.Filter = INI.GetIni("commun", "ldc", cheminlangue)
                         Else
                             boiteSauvegarder.Filter = INI.GetIni("commun", "ldck", cheminlangue)
                         End If
-                    ElseIf monEnfant.TypeFich = Type_Fichier.tendance Then
-                        If Version = Type_Appareil.Pocket_FENVITEC Then
+                    ElseIf monEnfant.TypeFich = typeFichier.Temporel Then
+                        If Module_Variables_Globales.Version = typeVersion.Lorvifen Then
                             boiteSauvegarder.Filter = INI.GetIni("commun", "ldt", cheminlangue)
                         Else
                             boiteSauvegarder.Filter = INI.GetIni("commun", "ldtk", cheminlangue)
                         End If
-                    ElseIf monEnfant.TypeFich = Type_Fichier.unique Then
-                        If Version = Type_Appareil.Pocket_FENVITEC Then
+                    ElseIf monEnfant.TypeFich = typeFichier.Uniformite Then
+                        If Module_Variables_Globales.Version = typeVersion.Lorvifen Then
                             boiteSauvegarder.Filter = INI.GetIni("commun", "ldu", cheminlangue)
                         Else
                             boiteSauvegarder.Filter = INI.GetIni("commun", "lduk", cheminlangue)
@@ -88,7 +88,7 @@ Partial Public Class Fenetre_Principale
         Dim fenChangerNom As Fenetre_ChangerNom
         Dim nom As String
 
-        If Version = Type_Appareil.Pocket_FENVITEC Then
+        If Module_Variables_Globales.Version = typeVersion.Lorvifen Then
             boiteCharger.Filter = INI.GetIni("commun", "fichierLDL", cheminlangue)
         Else
             boiteCharger.Filter = INI.GetIni("commun", "fichierLLX", cheminlangue)
@@ -128,19 +128,19 @@ Partial Public Class Fenetre_Principale
                 ' other than "ldu" or "ldt" opens as eclair, including renamed backups. The
                 ' toolbar states follow the file opened last, not the active window.
                 If Strings.Right(boiteCharger.FileName, 3) = "ldu" Then
-                    nouvFen.typeFich = Type_Fichier.unique
+                    nouvFen.typeFich = typeFichier.Uniformite
                     GraphiqueTool.Enabled = False
                     boutonImprimGraph.Enabled = False
                     exportValBouton.Enabled = False
                     ExportValeurMenu.Enabled = False
                 ElseIf Strings.Right(boiteCharger.FileName, 3) = "ldt" Then
-                    nouvFen.typeFich = Type_Fichier.tendance
+                    nouvFen.typeFich = typeFichier.Temporel
                     GraphiqueTool.Enabled = True
                     boutonImprimGraph.Enabled = True
                     exportValBouton.Enabled = True
                     ExportValeurMenu.Enabled = True
                 Else
-                    nouvFen.typeFich = Type_Fichier.eclair
+                    nouvFen.typeFich = typeFichier.Cartographie
                     GraphiqueTool.Enabled = True
                     boutonImprimGraph.Enabled = True
                     exportValBouton.Enabled = True
@@ -183,20 +183,20 @@ Partial Public Class Fenetre_Principale
 
             fich = ActiveMdiChild
 
-            If fich.typeFich = Type_Fichier.unique Then
-                If Version = Type_Appareil.Pocket_FENVITEC Then
+            If fich.typeFich = typeFichier.Uniformite Then
+                If Module_Variables_Globales.Version = typeVersion.Lorvifen Then
                     boiteSauvegarder.Filter = INI.GetIni("commun", "ldu", cheminlangue)
                 Else
                     boiteSauvegarder.Filter = INI.GetIni("commun", "lduk", cheminlangue)
                 End If
-            ElseIf fich.typeFich = Type_Fichier.tendance Then
-                If Version = Type_Appareil.Pocket_FENVITEC Then
+            ElseIf fich.typeFich = typeFichier.Temporel Then
+                If Module_Variables_Globales.Version = typeVersion.Lorvifen Then
                     boiteSauvegarder.Filter = INI.GetIni("commun", "ldt", cheminlangue)
                 Else
                     boiteSauvegarder.Filter = INI.GetIni("commun", "ldtk", cheminlangue)
                 End If
-            ElseIf fich.typeFich = Type_Fichier.eclair Then
-                If Version = Type_Appareil.Pocket_FENVITEC Then
+            ElseIf fich.typeFich = typeFichier.Cartographie Then
+                If Module_Variables_Globales.Version = typeVersion.Lorvifen Then
                     boiteSauvegarder.Filter = INI.GetIni("commun", "ldc", cheminlangue)
                 Else
                     boiteSauvegarder.Filter = INI.GetIni("commun", "ldck", cheminlangue)
@@ -312,7 +312,7 @@ Partial Public Class Fenetre_Principale
         Dim nom As String
 
 
-        If Version = Type_Appareil.Pocket_FENVITEC Then
+        If Module_Variables_Globales.Version = typeVersion.Lorvifen Then
             boiteCharger.Filter = INI.GetIni("commun", "fichierLDL", cheminlangue)
         Else
             boiteCharger.Filter = INI.GetIni("commun", "fichierLLX", cheminlangue)
@@ -348,19 +348,19 @@ Partial Public Class Fenetre_Principale
                 nouvFen = New Fenetre_Fille
 
                 If Strings.Right(boiteCharger.FileName, 3) = "ldu" Then
-                    nouvFen.typeFich = Type_Fichier.unique
+                    nouvFen.typeFich = typeFichier.Uniformite
                     GraphiqueTool.Enabled = False
                     boutonImprimGraph.Enabled = False
                     exportValBouton.Enabled = False
                     ExportValeurMenu.Enabled = False
                 ElseIf Strings.Right(boiteCharger.FileName, 3) = "ldt" Then
-                    nouvFen.typeFich = Type_Fichier.tendance
+                    nouvFen.typeFich = typeFichier.Temporel
                     GraphiqueTool.Enabled = True
                     boutonImprimGraph.Enabled = True
                     exportValBouton.Enabled = True
                     ExportValeurMenu.Enabled = True
                 Else
-                    nouvFen.typeFich = Type_Fichier.eclair
+                    nouvFen.typeFich = typeFichier.Cartographie
                     GraphiqueTool.Enabled = True
                     boutonImprimGraph.Enabled = True
                     exportValBouton.Enabled = True

@@ -13,23 +13,23 @@ Partial Public Class Fenetre_Principale
 
             ' The filter depends on both the file type and Version. Version 0 reads the plain keys
             ' and any other value reads the "k" keys.
-            If f.typeFich = typeFichier.fichierGlobale Then
+            If f.typeFich = typeFichier.Uniformite Then
 
-                If Version = 0 Then
+                If Module_Variables_Globales.Version = 0 Then
                     boiteSauvegarder.Filter = INI.GetIni("commun", "ldu", cheminlangue)
                 Else
                     boiteSauvegarder.Filter = INI.GetIni("commun", "lduk", cheminlangue)
                 End If
 
-            ElseIf f.typeFich = typeFichier.fichierTimbre Then
-                If Version = 0 Then
+            ElseIf f.typeFich = typeFichier.Temporel Then
+                If Module_Variables_Globales.Version = 0 Then
                     boiteSauvegarder.Filter = INI.GetIni("commun", "ldt", cheminlangue)
                 Else
                     boiteSauvegarder.Filter = INI.GetIni("commun", "ldtk", cheminlangue)
                 End If
 
-            ElseIf f.typeFich = typeFichier.fichierCompteur Then
-                If Version = 0 Then
+            ElseIf f.typeFich = typeFichier.Cartographie Then
+                If Module_Variables_Globales.Version = 0 Then
                     boiteSauvegarder.Filter = INI.GetIni("commun", "ldc", cheminlangue)
                 Else
                     boiteSauvegarder.Filter = INI.GetIni("commun", "ldck", cheminlangue)
@@ -302,7 +302,7 @@ fin:
 
             ' French, or no stored language, selects the French background. Any Version other than
             ' 0 or 1 gets the neutral background and title.
-            If Version = 0 Then
+            If Module_Variables_Globales.Version = 0 Then
                 If INI.GetIni("data", "langue", dir & "\data.ini") = "Français" Or INI.GetIni("data", "langue", dir & "\data.ini") = "" Then
                     ' Resource names must match the embedded names exactly, including the "FENVITEC."
                     ' prefix.
@@ -311,7 +311,7 @@ fin:
                     imgBg = System.Drawing.Image.FromStream(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("FENVITEC.fond_eng.jpg"))
                 End If
                 Me.Text = "lorvifen FENVITEC"
-            ElseIf Version = 1 Then
+            ElseIf Module_Variables_Globales.Version = 1 Then
                 Me.Text = "NORNEREN LLX200"
                 If INI.GetIni("data", "langue", dir & "\data.ini") = "Français" Or INI.GetIni("data", "langue", dir & "\data.ini") = "" Then
                     imgBg = System.Drawing.Image.FromStream(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("FENVITEC.fondLLX.jpg"))
@@ -325,7 +325,7 @@ fin:
 
             Me.BackgroundImage = imgBg
 
-            If Version = 0 Then
+            If Module_Variables_Globales.Version = 0 Then
                 Me.Icon = New Icon(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("FENVITEC.ico.ico"))
             Else
                 Me.Icon = New Icon(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("FENVITEC.icoLLX.ico"))
@@ -408,7 +408,7 @@ fin:
 
     Private Sub Fenetre_Principale_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Try
-            If Version = 0 Then
+            If Module_Variables_Globales.Version = 0 Then
                 Exit Sub
             End If
 

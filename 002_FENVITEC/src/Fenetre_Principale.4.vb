@@ -32,9 +32,9 @@ Partial Public Class Fenetre_Principale
     cb.SetFontAndSize(bf, 13)
     cb.SetColorFill(iTextSharp.text.Color.BLACK)
     cb.SetTextMatrix(docpdf.LeftMargin + 5, docpdf.PageSize.Height - docpdf.TopMargin - 15)
-    If Version = 0 Then
+    If Module_Variables_Globales.Version = 0 Then
       cb.ShowText("lorvifen")
-    ElseIf Version = 1 Then
+    ElseIf Module_Variables_Globales.Version = 1 Then
       cb.ShowText("NORNEREN")
     End If
     cb.SetFontAndSize(bf, 6)
@@ -49,9 +49,9 @@ Partial Public Class Fenetre_Principale
     cb.SetTextMatrix(docpdf.LeftMargin + 5, docpdf.PageSize.Height - docpdf.TopMargin - 40)
     ' Any Version other than 0 prints LLX200 here, while the brand above is left blank for values
     ' other than 0 and 1.
-    If Version = 0 Then
+    If Module_Variables_Globales.Version = 0 Then
       cb.ShowText("FENVITEC")
-    ElseIf Version = 1 Then
+    ElseIf Module_Variables_Globales.Version = 1 Then
       cb.ShowText("LLX200")
     Else
       cb.ShowText("LLX200")

@@ -18,10 +18,10 @@ Partial Public Class Fenetre_Principale
             ' cut off before ".pdf" is added, so a dialog name "rapport.xyz" gives "rapport.pdf".
             ' FileMode.Create replaces any file already at that path. The stream belongs to the
             ' writer, and doc.Close at the end of the method closes it.
-            Dim writer As iTextSharp.text.pdf.PdfWriter = iTextSharp.text.pdf.PdfWriter.GetInstance(doc, New IO.FileStream(Left(sauvegarderDialog.FileName, sauvegarderDialog.FileName.Length - 4) & ".pdf", IO.FileMode.Create))
+            Dim writer As iTextSharp.text.pdf.PdfWriter = iTextSharp.text.pdf.PdfWriter.GetInstance(doc, New IO.FileStream(Strings.Left(sauvegarderDialog.FileName, sauvegarderDialog.FileName.Length - 4) & ".pdf", IO.FileMode.Create))
             ' Version selects the PDF author and subject metadata here, and the instrument type
             ' label printed further down.
-            If (Version = 0) Then
+            If (Module_Variables_Globales.Version = 0) Then
                 doc.AddAuthor("lorvifen")
                 doc.AddSubject("FENVITEC")
             Else
@@ -99,7 +99,7 @@ Partial Public Class Fenetre_Principale
             'en colonne G-D
             cb.SetFontAndSize(bf, 8)
             cb.SetTextMatrix(doc.LeftMargin + 5, doc.Top - 225)
-            If (Version = 0) Then
+            If (Module_Variables_Globales.Version = 0) Then
                 cb.ShowText(INI.GetIni("impression", "type", cheminlangue) & " : LIS30")
             Else
                 cb.ShowText(INI.GetIni("impression", "type", cheminlangue) & " : LX200")
@@ -469,7 +469,7 @@ Partial Public Class Fenetre_Principale
                 Dim myImage As iTextSharp.text.Image
                 ' The bitmap is encoded as PNG, so the plan goes into the PDF without lossy
                 ' compression.
-                myImage = iTextSharp.text.Image.GetInstance(Image1, Imaging.ImageFormat.Png)
+                myImage = iTextSharp.text.ImageDessin.GetInstance(Image1, Imaging.ImageFormat.Png)
                 myImage.ScaleAbsolute(500 * ratioX, 460 * ratioY)
                 myImage.BackgroundColor = iTextSharp.text.Color.BLACK
                 ' The image is placed by its lower-left corner. Subtracting the scaled height from
@@ -510,7 +510,7 @@ Partial Public Class Fenetre_Principale
                 For Each c In f.PictureBox_Graphique.Controls
                     If TypeOf c Is elementPorte Then
                         With CType(c, elementPorte)
-                            If (.type = optionsLampes.typePorte.fermeture) Then
+                            If (.type = optionsLampes.typePorte.mur) Then
                                 ' PDF fill colours carry no alpha, so the fourth component has no
                                 ' effect. Only a PdfGState FillOpacity makes a fill translucent,
                                 ' which means openings of type fermeture are filled fully opaque.
@@ -525,7 +525,7 @@ Partial Public Class Fenetre_Principale
                 For Each c In f.PictureBox_Graphique.Controls
                     If TypeOf c Is elementPorte Then
                         With CType(c, elementPorte)
-                            If (.type = optionsLampes.typePorte.ouverte) Then
+                            If (.type = optionsLampes.typePorte.porte) Then
                                 cb.SetColorFill(New iTextSharp.text.Color(.couleurFond.R, .couleurFond.G, .couleurFond.B, .alpha))
                                 ' SaveState and RestoreState limit the reduced opacity to the
                                 ' fill. The outline and the label after RestoreState are drawn at
@@ -556,7 +556,7 @@ Partial Public Class Fenetre_Principale
                 For Each c In f.PictureBox_Graphique.Controls
                     If TypeOf c Is elementPorte Then
                         With CType(c, elementPorte)
-                            If (.type = optionsLampes.typePorte.reduite) Then
+                            If (.type = optionsLampes.typePorte.fenetre) Then
                                 cb.SetColorFill(New iTextSharp.text.Color(.couleurFond.R, .couleurFond.G, .couleurFond.B, .alpha))
                                 cb.SaveState()
                                 Dim gState As New iTextSharp.text.pdf.PdfGState()
@@ -586,7 +586,7 @@ Partial Public Class Fenetre_Principale
                 For Each c In f.PictureBox_Graphique.Controls
                     If TypeOf c Is elementMeuble Then
                         With CType(c, elementMeuble)
-                            If (.skin = optionsMeuble.styleMeuble.Type_continu) Then
+                            If (.skin = optionsMeuble.styleMeuble.chaise) Then
                                 cb.SetColorFill(New iTextSharp.text.Color(.couleurFond.R, .couleurFond.G, .couleurFond.B, .alpha))
                                 cb.SaveState()
                                 Dim gState As New iTextSharp.text.pdf.PdfGState()
@@ -610,7 +610,7 @@ Partial Public Class Fenetre_Principale
                 For Each c In f.PictureBox_Graphique.Controls
                     If TypeOf c Is elementMeuble Then
                         With CType(c, elementMeuble)
-                            If (.skin = optionsMeuble.styleMeuble.Type_interrompu) Then
+                            If (.skin = optionsMeuble.styleMeuble.bureau) Then
                                 ' Only rotations 0/360, 90, 180 and 270 draw an interrupted
                                 ' furniture item. Any other value draws neither the shape nor its
                                 ' label.
@@ -790,7 +790,7 @@ Partial Public Class Fenetre_Principale
                 For Each c In f.PictureBox_Graphique.Controls
                     If TypeOf c Is elementLampe Then
                         With CType(c, elementLampe)
-                            If (.skin = optionsLampes.stylesLampes.Type_Ronde) Then
+                            If (.skin = optionsLampes.stylesLampes.ampoule) Then
                                 ' The CSng casts select the floating-point Color overload, whose
                                 ' components run from 0 to 1. The other branches pass 0–255
                                 ' integers to the integer overload. The two must not be mixed.
@@ -1119,7 +1119,7 @@ Partial Public Class Fenetre_Principale
                                         ' Openings of type fermeture still take up a number but
                                         ' are never listed and never add to nbrElemFait. The While
                                         ' ends only once enough other openings have been listed.
-                                        If (.type <> optionsLampes.typePorte.fermeture) Then
+                                        If (.type <> optionsLampes.typePorte.mur) Then
                                             cb.BeginText()
                                             cb.SetFontAndSize(bf, 8)
                                             cb.SetTextMatrix(doc.LeftMargin + 20, doc.PageSize.Height - doc.TopMargin - 115 - (nbrelemline * 15))
@@ -1189,7 +1189,7 @@ Partial Public Class Fenetre_Principale
                 pdfGraphics.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
                 fen.DessinerTemporelle(Image1, pdfGraphics, f.boutonCourbe.Selected, f.boutonPoints.Selected)
                 Dim myImage As iTextSharp.text.Image
-                myImage = iTextSharp.text.Image.GetInstance(Image1, Imaging.ImageFormat.Png)
+                myImage = iTextSharp.text.ImageDessin.GetInstance(Image1, Imaging.ImageFormat.Png)
                 myImage.ScaleAbsolute(520, 400)
                 ' The curve's lower-left corner is at Top − 560, so it spans up to Top − 160,
                 ' below the title bar.

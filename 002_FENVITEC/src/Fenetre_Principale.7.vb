@@ -61,7 +61,7 @@ Partial Public Class Fenetre_Principale
                 Gr.DrawRectangle(penNoir, xLeft, yTop + 238, e.MarginBounds.Width, 20)
                 Gr.DrawString(INI.GetIni("impression", "appareil", cheminlangue) & " :", fontPetitGras, Brushes.Black, xLeft + 5, yTop + 242)
                 ' Version 0 prints the LIS30 type; any other value prints LX200.
-                If Version = 0 Then
+                If Module_Variables_Globales.Version = 0 Then
                     Gr.DrawString(INI.GetIni("impression", "type", cheminlangue) & " : LIS30", fontPetitGras, Brushes.Black, xLeft + 10, yTop + 272)
                 Else
                     Gr.DrawString(INI.GetIni("impression", "type", cheminlangue) & " : LX200", fontPetitGras, Brushes.Black, xLeft + 10, yTop + 272)
@@ -346,7 +346,7 @@ Partial Public Class Fenetre_Principale
 
                             Dim maCouleurDeFond As Color = Color.FromArgb(controlPorte.alpha, controlPorte.couleurFond)
                             maBrosse = New SolidBrush(maCouleurDeFond)
-                            If controlPorte.type = Lumiere.LumiereControle.optionsLampes.typePorte.Identifier Then
+                            If controlPorte.type = Lumiere.LumiereControle.optionsLampes.typePorte.mur Then
                                 Gr.DrawRectangle(Pens.Black, New Rectangle(ecran_X + controlPorte.Location.X * LargeurRect, ecran_Y + controlPorte.Location.Y * hauteurRect, controlPorte.Width * LargeurRect, controlPorte.Height * hauteurRect))
                                 Gr.FillRectangle(maBrosse, New Rectangle(ecran_X + controlPorte.Location.X * LargeurRect, ecran_Y + controlPorte.Location.Y * hauteurRect, controlPorte.Width * LargeurRect, controlPorte.Height * hauteurRect))
                             End If
@@ -358,7 +358,7 @@ Partial Public Class Fenetre_Principale
                             controlPorte = DirectCast(MyElement, Lumiere.LumiereControle.elementPorte)
                             Dim maCouleurDeFond As Color = Color.FromArgb(controlPorte.alpha, controlPorte.couleurFond)
                             maBrosse = New SolidBrush(maCouleurDeFond)
-                            If controlPorte.type = Lumiere.LumiereControle.optionsLampes.typePorte.Portefenetre Then
+                            If controlPorte.type = Lumiere.LumiereControle.optionsLampes.typePorte.porte Then
                                 Gr.DrawRectangle(Pens.Black, New Rectangle(ecran_X + controlPorte.Location.X * LargeurRect, ecran_Y + controlPorte.Location.Y * hauteurRect, controlPorte.Width * LargeurRect, controlPorte.Height * hauteurRect))
                                 Gr.FillRectangle(maBrosse, New Rectangle(ecran_X + controlPorte.Location.X * LargeurRect, ecran_Y + controlPorte.Location.Y * hauteurRect, controlPorte.Width * LargeurRect, controlPorte.Height * hauteurRect))
                                 ' The label starts 7 left of the element's horizontal centre.
@@ -371,7 +371,7 @@ Partial Public Class Fenetre_Principale
                             controlPorte = DirectCast(MyElement, Lumiere.LumiereControle.elementPorte)
                             Dim maCouleurDeFond As Color = Color.FromArgb(controlPorte.alpha, controlPorte.couleurFond)
                             maBrosse = New SolidBrush(maCouleurDeFond)
-                            If controlPorte.type = Lumiere.LumiereControle.optionsLampes.typePorte.Porteouverte Then
+                            If controlPorte.type = Lumiere.LumiereControle.optionsLampes.typePorte.fenetre Then
                                 Gr.DrawRectangle(Pens.Black, New Rectangle(ecran_X + controlPorte.Location.X * LargeurRect, ecran_Y + controlPorte.Location.Y * hauteurRect, controlPorte.Width * LargeurRect, controlPorte.Height * hauteurRect))
                                 Gr.FillRectangle(maBrosse, New Rectangle(ecran_X + controlPorte.Location.X * LargeurRect, ecran_Y + controlPorte.Location.Y * hauteurRect, controlPorte.Width * LargeurRect, controlPorte.Height * hauteurRect))
                                 ' Open doors get an inner frame inset by 20% on each side with the
@@ -390,7 +390,7 @@ Partial Public Class Fenetre_Principale
                             controlMeuble = DirectCast(MyElement, Lumiere.LumiereControle.elementMeuble)
                             Dim maCouleurDeFond As Color = Color.FromArgb(controlMeuble.alpha, controlMeuble.couleurFond)
                             maBrosse = New SolidBrush(maCouleurDeFond)
-                            If controlMeuble.skin = Lumiere.LumiereControle.optionsMeuble.styleMeuble.canape Then
+                            If controlMeuble.skin = Lumiere.LumiereControle.optionsMeuble.styleMeuble.bureau Then
                                 myArray = New Drawing2D.GraphicsPath
                                 ' The canape outline is an L made of two bars 20% thick, and
                                 ' rotate picks the sides they sit on: left and bottom for 0 or
@@ -462,7 +462,7 @@ Partial Public Class Fenetre_Principale
                             controlLampe = DirectCast(MyElement, Lumiere.LumiereControle.elementLampe)
                             Dim maCouleurDeFond As Color = Color.FromArgb(controlLampe.alpha, controlLampe.couleurFond)
                             maBrosse = New SolidBrush(maCouleurDeFond)
-                            If controlLampe.skin = Lumiere.LumiereControle.optionsLampes.stylesLampes.cercle Then
+                            If controlLampe.skin = Lumiere.LumiereControle.optionsLampes.stylesLampes.ampoule Then
                                 Gr.DrawEllipse(Pens.Black, New Rectangle(ecran_X + controlLampe.Location.X * LargeurRect, ecran_Y + controlLampe.Location.Y * hauteurRect, controlLampe.Width * LargeurRect, controlLampe.Height * hauteurRect))
                                 Gr.FillEllipse(maBrosse, New Rectangle(ecran_X + controlLampe.Location.X * LargeurRect, ecran_Y + controlLampe.Location.Y * hauteurRect, controlLampe.Width * LargeurRect, controlLampe.Height * hauteurRect))
                                 Gr.DrawString(controlLampe.valeur, fontPetit, Brushes.Black, ecran_X - 2 + controlLampe.Width / 2 * LargeurRect + controlLampe.Location.X * LargeurRect - 5, ecran_Y + controlLampe.Location.Y * hauteurRect + 5)
@@ -670,7 +670,7 @@ Partial Public Class Fenetre_Principale
                                     element = controle
                                     ' Identifier openings are drawn on the plan but are never
                                     ' listed here.
-                                    If element.type <> Lumiere.LumiereControle.optionsLampes.typePorte.Identifier Then
+                                    If element.type <> Lumiere.LumiereControle.optionsLampes.typePorte.mur Then
                                         If Mid(element.valeur, 2) = numelem Then
                                             Gr.DrawString(element.valeur & " : " & element.description, fontPetit, Brushes.Black, e.MarginBounds.Left + 15, e.MarginBounds.Top + 175 + num * 15)
                                             num += 1

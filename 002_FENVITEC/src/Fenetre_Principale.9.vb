@@ -66,7 +66,7 @@ Partial Public Class Fenetre_Principale
             g.DrawString(INI.GetIni("impression", "appareil", cheminlangue) + " :", fontData, Brushes.Black, x + 5, y + 242)
 
             ' A version of 0 prints LIS30, and any other value prints LX200.
-            If version = 0 Then
+            If Module_Variables_Globales.Version = 0 Then
                 g.DrawString(INI.GetIni("impression", "type", cheminlangue) + " : LIS30", fontData, Brushes.Black, x + 10, y + 272)
             Else
                 g.DrawString(INI.GetIni("impression", "type", cheminlangue) + " : LX200", fontData, Brushes.Black, x + 10, y + 272)

@@ -67,7 +67,7 @@ Public Class Fenetre_Splash
             ' This must be set before data.ini is read, because the INI path below is built from
             ' this global.
             Module_Variables_Globales.dir = dir
-            If Version = 0 Then
+            If Module_Variables_Globales.Version = 0 Then
                 ' Version 0 shows the French image when the language entry is "Français" or
                 ' absent. Any other value gets the English one.
                 If (INI.GetIni("data", "langue", Module_Variables_Globales.dir + "\data.ini") = "Français") Or (INI.GetIni("data", "langue", Module_Variables_Globales.dir + "\data.ini") = "") Then
@@ -79,7 +79,7 @@ Public Class Fenetre_Splash
                 End If
 
             Else
-                If Version = 1 Then
+                If Module_Variables_Globales.Version = 1 Then
                     PictureBox1.Image = New Bitmap(Assembly.GetExecutingAssembly.GetManifestResourceStream("FENVITEC.chargementLLX.gif"))
                 Else
                     PictureBox1.Image = New Bitmap(Assembly.GetExecutingAssembly.GetManifestResourceStream("FENVITEC.chargementLLX_neutre.gif"))

@@ -1,11 +1,4 @@
 Module INI
-    'Déclaration des DLL internes pour accéder aux fichiers de langue
-    Declare Function _
-    GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" _
-    (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
-    Declare Function _
-    WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" _
-    (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Boolean
 
     ''' <summary>
     ''' Appli1 names the INI section and Section1 the key. A missing key, an empty value or a value

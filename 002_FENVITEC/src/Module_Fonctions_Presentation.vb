@@ -18,7 +18,7 @@ Public Class Module_Fonctions_Presentation
     Public Shared Sub ChangerCouleurPanel(ByRef panel As GraphicPanel)
 
         ' Any nonzero Version falls through to the glossy colours below.
-        If Version = 0 Then
+        If Module_Variables_Globales.Version = 0 Then
             ' Type classique
             panel.BackColor = Color.Transparent
             panel.BackGradientColor1 = Color.Silver
@@ -56,7 +56,7 @@ Public Class Module_Fonctions_Presentation
 
         ' The classic branch never sets ForeColor, so a button keeps the text colour it already
         ' had. The glossy branch forces it to black.
-        If Version = 0 Then
+        If Module_Variables_Globales.Version = 0 Then
             ' Type classique
             bouton.BackColor = Color.Transparent
             bouton.BackColorBottom1 = Color.FromArgb(255, 128, 0)
@@ -138,7 +138,7 @@ Public Class Module_Fonctions_Presentation
 
         ' Version 0 gives the classic theme and any other value gives the glossy one, as for
         ' panels.
-        If Version = 0 Then
+        If Module_Variables_Globales.Version = 0 Then
 
             ' Type classique
             bouton.BackColor = Color.Chocolate
@@ -168,7 +168,7 @@ Public Class Module_Fonctions_Presentation
 
         ' In the classic theme the text is always red. The glossy theme uses the same colours as
         ' the single-argument overload.
-        If Version = 0 Then
+        If Module_Variables_Globales.Version = 0 Then
             ' Type classique
             bouton.BackColor = Color.Chocolate
             bouton.GlowColor = Color.OrangeRed
@@ -194,7 +194,7 @@ Public Class Module_Fonctions_Presentation
 
         ' Both themes use the same colours, so changing Version has no visible effect on the tree
         ' list.
-        If Version = 0 Then
+        If Module_Variables_Globales.Version = 0 Then
             'Type classique
 
             treeList.BackColor = Color.Silver

@@ -185,7 +185,7 @@ Module Module_Fonctions_TreeView
                         ' dropped.
                         If Mid(l.valeur, 2) = numelem Then
                             Dim meuble As New HybridTools.Forms.TreeListNode
-                            If l.type <> LumiereControle.optionsLampes.typePorte.Table_recepteur Then
+                            If l.type <> LumiereControle.optionsLampes.typePorte.mur Then
                                 meuble.ForeColor = Color.Green
                                 meuble.BackColor = Color.Transparent
                                 meuble.Tag = l.valeur

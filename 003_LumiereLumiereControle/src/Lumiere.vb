@@ -12,8 +12,6 @@ Imports System.Windows.Forms
 Public Class Lumiere
 
 
-    Private Declare Function GetAsyncKeyState Lib "user32" (ByVal vKey As Integer) As Short
-
     Protected bougeable As Boolean
     Protected redimensionnableLargeur As Boolean
     Protected redimensionnableHauteur As Boolean
@@ -33,7 +31,22 @@ Public Class Lumiere
     Public frameRedimension As Rectangle
 
 #Region " : Constructeur "
-
+    ''' <summary>
+    ''' The handles are built here, hidden; InitInteractiveControl puts them in the parent.
+    ''' </summary>
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+        boutonMouvement = New boutonDeplac(Me)
+        ReDim boutonRedimension(7)
+        For Each position As boutonRedimPosition In [Enum].GetValues(GetType(boutonRedimPosition))
+            boutonRedimension(position) = New boutonRedim(position, Me)
+        Next
+        bougeable = True
+        tailleMini = New Size(10, 10)
+        tailleMaxi = SystemInformation.VirtualScreen.Size
+        AddHandler Me.Disposed, AddressOf InteractiveControl_Disposed
+    End Sub
 #End Region
 
 
@@ -545,14 +558,11 @@ Public Class Lumiere
 
     ''' <summary>
     ''' This reads the keyboard state at the time of the call rather than from event arguments.
-    ''' 17 is the Win32 virtual-key code for Ctrl.
     ''' </summary>
     Public Function CheckCTRLKeyPressed() As Boolean
 
-        Const VK_CONTROL As Integer = 17 ' CTRL key
-
         'Is Control pressed
-        If GetAsyncKeyState(VK_CONTROL) Then
+        If (ModifierKeys And Keys.Control) = Keys.Control Then
             Return True
         Else
             Return False

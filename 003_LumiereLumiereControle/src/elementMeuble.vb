@@ -387,7 +387,7 @@ Public Class elementMeuble
             ' This +0.5 and the -0.5 on the next line cancel out. The font drawn is the last size
             ' the loop measured, which is the size that ended the loop.
             taille += 0.5
-            fonte = New Font(Me.Font.FontFamily, taille - 0.5, FontStyle.Regular)
+            fonte = New Font(Me.Font.FontFamily, taille - 0.5F, FontStyle.Regular)
 
             If p_rotate = 0 Or p_rotate = 360 Then
                 ' The label is centred across the full width. Vertically, it ends near
@@ -472,7 +472,7 @@ Public Class elementMeuble
             Loop While bMaxAtteint And cadreTextMax.Height < largeurBordure
 
             taille += 0.5
-            fonte = New Font(Me.Font.FontFamily, taille - 0.5, FontStyle.Regular)
+            fonte = New Font(Me.Font.FontFamily, taille - 0.5F, FontStyle.Regular)
             ' For the chair, the text bottom sits near largeurBordure + 40% of Height, which is
             ' about the middle of the seat.
             jGr.DrawString(p_Valeur, fonte, brushText, CSng((Me.Width / 2) - (jGr.MeasureString(p_Valeur, fonte).Width / 2)), _

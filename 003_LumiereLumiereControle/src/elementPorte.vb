@@ -254,7 +254,7 @@ Public Class elementPorte
                 jfont = New Font(Font.FontFamily, Taille, FontStyle.Regular)
             Loop While jGr.MeasureString(p_Valeur, jfont).Width < Width And jGr.MeasureString(p_Valeur, jfont).Height < nivoInf
             Taille = Taille + 0.5
-            jfont = New Font(Font.FontFamily, Taille - 0.5, FontStyle.Regular)
+            jfont = New Font(Font.FontFamily, Taille - 0.5F, FontStyle.Regular)
             If p_Affvaleur Then
                 If transparentBackGround Then
                     ' The text is centred horizontally. Its bottom sits at nivoInf + 40% of
@@ -304,7 +304,7 @@ Public Class elementPorte
                 jfont = New Font(Font.FontFamily, Taille, FontStyle.Regular)
             Loop While jGr.MeasureString(p_Valeur, jfont).Width < Width And jGr.MeasureString(p_Valeur, jfont).Height < nivoInf
             Taille = Taille + 0.5
-            jfont = New Font(Font.FontFamily, Taille - 0.5, FontStyle.Regular)
+            jfont = New Font(Font.FontFamily, Taille - 0.5F, FontStyle.Regular)
             If p_Affvaleur Then
                 If transparentBackGround Then
                     jGr.DrawString(p_Valeur, jfont, brushText, CSng(Width / 2 - jGr.MeasureString(p_Valeur, jfont).Width / 2), CSng(nivoInf - jGr.MeasureString(p_Valeur, jfont).Height + Height * 0.4))
