@@ -358,6 +358,9 @@ Public Class CustomMenuItem
 
             Dim gCheck As Graphics = Graphics.FromImage(bCheck)
 
+            ' The glyph goes on white, as on Windows; under Mono its ground stays transparent
+            ' black, and the removal below would take the black mark with it.
+            gCheck.Clear(Color.White)
             ControlPaint.DrawMenuGlyph(gCheck, New Rectangle((Me.Marge - sMenu.Width) / 2, (Me.Marge - sMenu.Height) / 2, sMenu.Width, sMenu.Height), System.Windows.Forms.MenuGlyph.Checkmark)
             ' The colour at the glyph rectangle's top-left corner is treated as the glyph
             ' background and made transparent, so only the mark covers the box.
@@ -374,6 +377,7 @@ Public Class CustomMenuItem
 
             Dim gCheck As Graphics = Graphics.FromImage(bCheck)
 
+            gCheck.Clear(Color.White)
             ControlPaint.DrawMenuGlyph(gCheck, New Rectangle((Me.Marge - sMenu.Width) / 2, (Me.Marge - sMenu.Height) / 2, sMenu.Width, sMenu.Height), System.Windows.Forms.MenuGlyph.Bullet)
 
             ' Same background removal as for the check glyph.

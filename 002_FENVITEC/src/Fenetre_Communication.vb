@@ -520,8 +520,8 @@ Public Class Fenetre_Communication
 
                 End If
 
-                If entiertps > 0 Then
-                    If entierdistance > 0 Then
+                If jour * 1000000 + mois * 10000 + annee > 0 Then
+                    If heure * 10000 + minute * 100 + seconde > 0 Then
                         datefichier = New Date(annee, mois, jour, heure, minute, seconde)
                         bin.Write(datefichier.Ticks)
                     Else

@@ -127,7 +127,8 @@ Partial Public Class Fenetre_Fille
                 ' The Short counter makes nbrValeur − 1 overflow past 32767. tableau, tableauCom
                 ' and the grid rows must each hold at least nbrValeur entries.
                 For i16161 As Short = 0 To nbrValeur - 1
-                    If ligneLigne > nbligne Then
+                    ' nbligne is the last row index here, so each column holds nbligne + 1 rows.
+                    If ligneLigne > nbligne + 1 Then
                         ligneLigne = 1
                         colLigne += 1
                     End If
@@ -143,7 +144,7 @@ Partial Public Class Fenetre_Fille
                     Else
                         ecrire2.Write(0)
                     End If
-                    colLigne += 1
+                    ligneLigne += 1
 
                     ecrire2.Write(CSng(tableau(i16161)))
                     ecrire2.Write(tableauCom(i16161).Length)

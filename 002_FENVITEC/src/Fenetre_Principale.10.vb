@@ -386,7 +386,7 @@ Partial Public Class Fenetre_Principale
                 ' file replaces the view.
                 If ajoutcom Then
                     If MessageBox.Show(GetIni("commun", "nouveaucom", cheminlangue) & " ?", GetIni("commun", "enregistrement", cheminlangue), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-                        fenetre2.SauvegardeVersFichier(fenetre2.Name)
+                        fenetre2.SauvegardeVersFichier(fenetre2.cheminFichier)
                     End If
                 End If
                 Dim nomchang As String

@@ -160,7 +160,7 @@ Partial Public Class Fenetre_Principale
                         ' 6, "a.ldu", and a backup named back_a.ldu. A path with no backslash
                         ' gives -1 + 2 = 1, which keeps the whole string. Overwrite is True, so an
                         ' older backup with the same name is replaced.
-                        File.Copy(fenFille.cheminFichier, Module_Variables_Globales.dirReleve & "\backup\back_" & Mid(fenFille.cheminFichier, CInt(fenFille.cheminFichier.LastIndexOf("\")) + 2), True)
+                        File.Copy(fenFille.cheminFichier, Module_Variables_Globales.dirReleve & "\backup\back_" & Mid(fenFille.cheminFichier, CInt(fenFille.cheminFichier.LastIndexOfAny("\/".ToCharArray)) + 2), True)
                     End If
                 End If
                 listeRep2 = New ListerRepertoire(treeFichiers)
@@ -184,7 +184,7 @@ B2:             If boiteSauvegarder.ShowDialog() = Windows.Forms.DialogResult.OK
                             Directory.CreateDirectory(Module_Variables_Globales.dirReleve & "\backup")
                         End If
                         If Module_Fonction_Calcul.CompareDansDossier(fenFille.cheminFichier, Module_Variables_Globales.dirReleve & "\backup") = False Then
-                            File.Copy(fenFille.cheminFichier, Module_Variables_Globales.dirReleve & "\backup\back_" & Mid(boiteSauvegarder.FileName, CInt(fenFille.cheminFichier.LastIndexOf("\")) + 2), True)
+                            File.Copy(fenFille.cheminFichier, Module_Variables_Globales.dirReleve & "\backup\back_" & Mid(boiteSauvegarder.FileName, CInt(fenFille.cheminFichier.LastIndexOfAny("\/".ToCharArray)) + 2), True)
                         End If
                     End If
                     listeRep2 = New ListerRepertoire(treeFichiers)

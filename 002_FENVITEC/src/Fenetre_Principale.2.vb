@@ -101,7 +101,7 @@ Partial Public Class Fenetre_Principale
         'Ouverture du fichier.
         If boiteCharger.ShowDialog() = DialogResult.OK Then
             ' Si le fichier commence par "back", il faut le renommer
-            If (Mid(boiteCharger.FileName, boiteCharger.FileName.LastIndexOf("\") + 2, 4) = "back") Then
+            If (Mid(boiteCharger.FileName, boiteCharger.FileName.LastIndexOfAny("\/".ToCharArray) + 2, 4) = "back") Then
                 MessageBox.Show(INI.GetIni("commun", "confirback", cheminlangue))
                 fenChangerNom = New Fenetre_ChangerNom
                 If fenChangerNom.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -157,7 +157,7 @@ Partial Public Class Fenetre_Principale
                 ' Keeps only the text after the last backslash. For example, "C:\r\a.ldt" has
                 ' length 10 and its last backslash at 4, so Right takes 10 - 4 - 1 = 5 characters:
                 ' "a.ldt".
-                nouvFen.Text = Strings.Right(boiteCharger.FileName, boiteCharger.FileName.Length - boiteCharger.FileName.LastIndexOf("\") - 1)
+                nouvFen.Text = Strings.Right(boiteCharger.FileName, boiteCharger.FileName.Length - boiteCharger.FileName.LastIndexOfAny("\/".ToCharArray) - 1)
                 MdiTabStrip1.ShowTabToolTip = False
 
                 ' 1 is the value modeVisualisation_Click uses. A newly opened window starts with
@@ -229,7 +229,7 @@ Partial Public Class Fenetre_Principale
 
                 ' Verifie qu'une sauvegarde de ce fichier n'ait pas déjà été effectuée.
                 If Not CompareDansDossier(fich.cheminFichier, dirReleve & "\backup") Then
-                    File.Copy(fich.cheminFichier, dirReleve & "\backup\" & "back_" & Mid(fich.cheminFichier, fich.cheminFichier.LastIndexOf("\") + 2), True)
+                    File.Copy(fich.cheminFichier, dirReleve & "\backup\" & "back_" & Mid(fich.cheminFichier, fich.cheminFichier.LastIndexOfAny("\/".ToCharArray) + 2), True)
                 End If
 
             End If
@@ -237,7 +237,7 @@ Partial Public Class Fenetre_Principale
             ' listing is taken once the backup exists.
             elements = New ListerRepertoire(treeFichiers)
             elements.ListerMesRepertoire(dirReleve, Nothing)
-            fich.Text = Strings.Right(boiteSauvegarder.FileName, boiteSauvegarder.FileName.Length - boiteSauvegarder.FileName.LastIndexOf("\") - 1)
+            fich.Text = Strings.Right(boiteSauvegarder.FileName, boiteSauvegarder.FileName.Length - boiteSauvegarder.FileName.LastIndexOfAny("\/".ToCharArray) - 1)
             ' Clearing nouveau stops MenuFermer_Click from asking to save this window again.
             fich.nouveau = False
 
@@ -325,7 +325,7 @@ Partial Public Class Fenetre_Principale
         'Ouverture du fichier.
         If boiteCharger.ShowDialog() = DialogResult.OK Then
             ' Si le fichier commence par "back", il faut le renommer
-            If (Mid(boiteCharger.FileName, boiteCharger.FileName.LastIndexOf("\") + 2, 4) = "back") Then
+            If (Mid(boiteCharger.FileName, boiteCharger.FileName.LastIndexOfAny("\/".ToCharArray) + 2, 4) = "back") Then
                 ' Same "back" check as in OuvrirToolStripMenuItem_Click. The two open handlers are
                 ' copies of each other, so any change must be made in both.
                 MessageBox.Show(INI.GetIni("commun", "confirback", cheminlangue))
@@ -372,7 +372,7 @@ Partial Public Class Fenetre_Principale
 
                 nouvFen.cheminFichier = boiteCharger.FileName
                 nouvFen.MdiParent = Me
-                nouvFen.Text = Strings.Right(boiteCharger.FileName, boiteCharger.FileName.Length - boiteCharger.FileName.LastIndexOf("\") - 1)
+                nouvFen.Text = Strings.Right(boiteCharger.FileName, boiteCharger.FileName.Length - boiteCharger.FileName.LastIndexOfAny("\/".ToCharArray) - 1)
                 MdiTabStrip1.ShowTabToolTip = False
 
                 nouvFen.type = 1

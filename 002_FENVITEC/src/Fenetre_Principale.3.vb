@@ -72,7 +72,7 @@ respsauvegarder:
                         ' and LastIndexOf is 0-based, hence the +2. For "C:\r\a.ldc", LastIndexOf
                         ' gives 4, Mid starts at 6 and gives "a.ldc", so the copy is
                         ' "backup\back_a.ldc". An existing backup with that name is overwritten.
-                        File.Copy(f.cheminFichier, dirReleve & "\backup\back_" & Mid(f.cheminFichier, f.cheminFichier.LastIndexOf("\") + 2), True)
+                        File.Copy(f.cheminFichier, dirReleve & "\backup\back_" & Mid(f.cheminFichier, f.cheminFichier.LastIndexOfAny("\/".ToCharArray) + 2), True)
                     End If
                 End If
 
@@ -100,7 +100,7 @@ actions:
                 End If
 
                 If Not CompareDansDossier(f.cheminFichier, dirReleve & "\backup") Then
-                    File.Copy(f.cheminFichier, dirReleve & "\backup\back_" & Mid(f.cheminFichier, f.cheminFichier.LastIndexOf("\") + 2), True)
+                    File.Copy(f.cheminFichier, dirReleve & "\backup\back_" & Mid(f.cheminFichier, f.cheminFichier.LastIndexOfAny("\/".ToCharArray) + 2), True)
                 End If
             End If
 
@@ -347,7 +347,7 @@ fin:
                 Dim fille As New Fenetre_Fille
                 ' A file whose name after the last backslash starts with "back" is treated as a
                 ' backup. For "C:\r\back_a.ldc", Mid returns "back".
-                If Mid(Environment.GetCommandLineArgs(1), Environment.GetCommandLineArgs(1).LastIndexOf("\") + 2, 4) = "back" Then
+                If Mid(Environment.GetCommandLineArgs(1), Environment.GetCommandLineArgs(1).LastIndexOfAny("\/".ToCharArray) + 2, 4) = "back" Then
                     MessageBox.Show(INI.GetIni("commun", "confirback", cheminlangue))
                     Dim formChangerNom As New Fenetre_ChangerNom
                     Dim nom As String = Nothing
@@ -375,7 +375,7 @@ fin:
                         fille.MdiParent = Me
                         ' The title is the text after the last backslash. For "C:\r\a.ldc" (length
                         ' 10, last backslash at 4), Right takes 5 characters and gives "a.ldc".
-                        fille.Text = Strings.Right(boiteCharger.FileName, boiteCharger.FileName.Length - boiteCharger.FileName.LastIndexOf("\") - 1)
+                        fille.Text = Strings.Right(boiteCharger.FileName, boiteCharger.FileName.Length - boiteCharger.FileName.LastIndexOfAny("\/".ToCharArray) - 1)
                         MdiTabStrip1.ShowTabToolTip = False
                         ' Type 1 makes MdiChildActivate enable creation mode and disable
                         ' visualisation mode.

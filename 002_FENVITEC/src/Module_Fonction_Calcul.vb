@@ -17,9 +17,9 @@ Public Class Module_Fonction_Calcul
     Public Shared Function RecupereRepertoire(ByVal dossier As String) As String
         Dim nomrepertoire As String = ""
         ' Mid is 1-based and LastIndexOf is 0-based, so this takes the five characters just before
-        ' the last backslash: "C:\Data\12345\f.ldu" gives "12345". With fewer than five characters
-        ' before it, or no backslash at all, the start falls below 1 and Mid throws.
-        nomrepertoire = Mid(dossier, dossier.LastIndexOf("\") - 4, 4 + 1)
+        ' the last backslash or slash: "C:\Data\12345\f.ldu" gives "12345". With fewer than five characters
+        ' before it, or no separator at all, the start falls below 1 and Mid throws.
+        nomrepertoire = Mid(dossier, dossier.LastIndexOfAny("\/".ToCharArray) - 4, 4 + 1)
         Return nomrepertoire
 
     End Function

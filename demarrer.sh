@@ -1,0 +1,18 @@
+#!/bin/bash
+# Starts FENVITEC under Mono, after `dotnet build FENVITEC.slnx`. Puts the default data.ini in the
+# shared data folder when there is none there yet (the program never creates it), builds the
+# stand-in modem-line shim for the serial port, and uses the display in DISPLAY, or an Xvfb one.
+cd "$(dirname "$0")"
+donnees="/usr/share/NORNEREN Instruments/LLX200"
+if [ ! -f "$donnees/data.ini" ]; then
+  mkdir -p "$donnees/releves"
+  cp 002_FENVITEC/src/data.ini "$donnees/data.ini"
+fi
+[ -f stubs/Instrument/modemlines.so ] || gcc -shared -fPIC -o stubs/Instrument/modemlines.so stubs/Instrument/modemlines.c -ldl
+if [ -z "${DISPLAY:-}" ]; then
+  Xvfb :98 -screen 0 1280x1024x24 >/dev/null 2>&1 &
+  export DISPLAY=:98
+  sleep 1
+fi
+export MONO_IOMAP=all LANG=fr_FR.UTF-8 LD_PRELOAD="$PWD/stubs/Instrument/modemlines.so"
+exec mono 002_FENVITEC/src/bin/Debug/net48/FENVITEC.exe "$@"

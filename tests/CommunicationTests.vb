@@ -1,0 +1,161 @@
+' The 'Déchargement' window (Fenetre_Communication) against the stand-in light meter of
+' stubs/Instrument, which each test starts on its own port /dev/ttyUSB90 with its own campaigns.
+' The test host needs stubs/Instrument/modemlines.so preloaded (LD_PRELOAD, as .ci/run sets it).
+' The window is shown and its buttons clicked; a timer answers its dialogs and message boxes.
+' The tests set the program's shared folders and language, so they run apart from the others.
+<CollectionDefinition("Instrument", DisableParallelization:=True)>
+Public Class CollectionInstrument
+End Class
+
+<Collection("Instrument")>
+Public Class CommunicationTests
+    Implements IDisposable
+
+    Private Const Port As String = "/dev/ttyUSB90"
+    Private ReadOnly dossier As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+    Private ReadOnly instrument As Process
+    Private ReadOnly fenetre As New Fenetre_Communication
+    Private ReadOnly boites As New List(Of String)
+    Private WithEvents repondeur As New Timer With {.Interval = 100}
+
+    Public Sub New()
+        Dim racine = AppDomain.CurrentDomain.BaseDirectory
+        Do Until IO.File.Exists(IO.Path.Combine(racine, "FENVITEC.slnx"))
+            racine = IO.Path.GetDirectoryName(racine.TrimEnd("/"c))
+        Loop
+        IO.Directory.CreateDirectory(dossier)
+        IO.File.WriteAllLines(IO.Path.Combine(dossier, "campagnes.txt"), {
+            "decalage -3600",
+            "uniformite 1 14/03/2024 09:12:30 95", "412 398 405",
+            "temporelle 1 15/03/2024 08:00:00 10", "320 -1 325",
+            "cartographie 1 2.5 1.5", "300 310", "305 318"})
+        IO.File.WriteAllLines(IO.Path.Combine(dossier, "data.ini"), {"[data]", "COM=" & Port})
+        Module_Variables_Globales.dir = dossier
+        Module_Variables_Globales.dirReleve = dossier
+        Module_Variables_Globales.cheminlangue = IO.Path.Combine(racine, "002_FENVITEC/src/langues/Français.ini")
+
+        Dim exe = IO.Path.Combine(racine, "stubs/Instrument/bin/Debug/net48/Instrument.exe")
+        instrument = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" 90 ""{1}""", exe, IO.Path.Combine(dossier, "campagnes.txt"))) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        For i = 1 To 100
+            If IO.File.Exists(Port) Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        fenetre.Show()
+        repondeur.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        repondeur.Stop()
+        fenetre.Close()
+        If Not instrument.HasExited Then
+            Process.Start("kill", CStr(instrument.Id)).WaitForExit()
+            instrument.WaitForExit(5000)
+        End If
+        IO.Directory.Delete(dossier, True)
+    End Sub
+
+    ' Answers the name dialog with "essai" and every message box with Yes (or its only button).
+    Private Sub repondeur_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles repondeur.Tick
+        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+            If TypeOf f Is Fenetre_Nom_Dechargement Then
+                f.Controls.Find("textBoxNom", True)(0).Text = "essai"
+                CType(f.Controls.Find("boutonValid", True)(0), Button).PerformClick()
+            ElseIf f.GetType().Name = "MessageBoxForm" Then
+                boites.Add(f.Text)
+                f.DialogResult = DialogResult.Yes
+            End If
+        Next
+    End Sub
+
+    Private Sub Cliquer(ByVal bouton As String)
+        CType(fenetre.Controls.Find(bouton, True)(0), Button).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    Private Function Texte(ByVal membre As String) As String
+        Return GetType(Fenetre_Communication).GetProperty(membre, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(fenetre).Text
+    End Function
+
+    ' A file of the records folder, read from past its header: MD5, version, name, six zeros,
+    ' two ones and the name again, the name as a length and one Int32 per character.
+    Private Function Fichier(ByVal nom As String) As IO.BinaryReader
+        Dim lecteur As New IO.BinaryReader(IO.File.OpenRead(IO.Path.Combine(dossier, nom)))
+        lecteur.ReadBytes(16 + 4 + 4 + 4 * nom.Length + 6 * 4 + 2 * 4 + 4 + 4 * nom.Length)
+        Return lecteur
+    End Function
+
+    Private Function HeureLIS() As Date
+        Return Date.ParseExact(Texte("label_heure_LIS_res"), "dd/MM/yyyy HH:mm:ss", Nothing)
+    End Function
+
+    <Fact>
+    Public Sub Connexion_Lit_Puis_Regle_L_Horloge()
+        Assert.Equal(Port, fenetre.Controls.Find("combo_port", True)(0).Text)
+        Cliquer("boutonConnexPort")
+        Assert.Equal("3", Texte("label_nb_camp_res"))
+        Assert.InRange(HeureLIS(), Now.AddHours(-1).AddSeconds(-5), Now.AddHours(-1).AddSeconds(5))
+
+        Cliquer("boutonReglageHorloge")
+        Assert.InRange(HeureLIS(), Now.AddSeconds(-5), Now.AddSeconds(5))
+    End Sub
+
+    <Fact>
+    Public Sub Dechargement_Ecrit_Un_Fichier_Par_Campagne()
+        Cliquer("boutonConnexPort")
+        Cliquer("GlassButton1")
+        For i = 1 To 100
+            If boites.Count > 0 Then Exit For
+            Threading.Thread.Sleep(100)
+            Application.DoEvents()
+        Next
+        Assert.Equal({"u_1_essai.ldu", "t_1_essai.ldt", "c_1_essai.ldc"}, fenetre.tab_fichier_ouvert)
+        Assert.Equal(DialogResult.OK, fenetre.DialogResult)
+
+        ' After each file's header: type, 0, unit, date in ticks, then the type's own fields.
+        Using u = Fichier("u_1_essai.ldu"), t = Fichier("t_1_essai.ldt"), c = Fichier("c_1_essai.ldc")
+            Assert.Equal({0, 0, 1}, {u.ReadInt32(), u.ReadInt32(), u.ReadInt32()})
+            Assert.Equal(New Date(2024, 3, 14, 9, 12, 30).Ticks, u.ReadInt64())
+            Assert.Equal(95, u.ReadInt32())
+            u.ReadBytes(4 * 7)
+            Assert.Equal({398.0F, 412.0F, 405.0F}, {u.ReadSingle(), u.ReadSingle(), u.ReadSingle()})
+
+            Assert.Equal({1, 0, 1}, {t.ReadInt32(), t.ReadInt32(), t.ReadInt32()})
+            Assert.Equal(New Date(2024, 3, 15, 8, 0, 0).Ticks, t.ReadInt64())
+            Assert.Equal(10, t.ReadInt32())
+            t.ReadBytes(4 * 4)
+            Assert.Equal(3, t.ReadInt32())
+            ' Each reading: two zeros, the reading, a zero, the reading again; -1 becomes 0.
+            For Each lux In {320.0F, 0.0F, 325.0F}
+                Assert.Equal({0, 0}, {t.ReadInt32(), t.ReadInt32()})
+                Assert.Equal({lux, 0.0F, lux}, {t.ReadSingle(), t.ReadSingle(), t.ReadSingle()})
+            Next
+
+            Assert.Equal({2, 0, 1}, {c.ReadInt32(), c.ReadInt32(), c.ReadInt32()})
+            c.ReadBytes(8 + 4)
+            Assert.Equal({1.5F, 2.5F}, {c.ReadSingle(), c.ReadSingle()})
+            c.ReadBytes(4 * 2)
+            Assert.Equal(4, c.ReadInt32())
+            ' Each point: row, column, the reading, a zero, the reading again.
+            For Each point In {({0, 0, 300.0F}), ({0, 1, 310.0F}), ({1, 0, 305.0F}), ({1, 1, 318.0F})}
+                Assert.Equal({CInt(point(0)), CInt(point(1))}, {c.ReadInt32(), c.ReadInt32()})
+                Assert.Equal({point(2), 0.0F, point(2)}, {c.ReadSingle(), c.ReadSingle(), c.ReadSingle()})
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Vider_La_Memoire_Remet_Le_Compte_A_Zero()
+        Cliquer("boutonConnexPort")
+        Cliquer("boutonViderMemoire")
+        Assert.Equal("0", Texte("label_nb_camp_res"))
+    End Sub
+
+    <Fact>
+    Public Sub Sans_Appareil_Sur_Le_Port_La_Connexion_Echoue()
+        Process.Start("kill", CStr(instrument.Id)).WaitForExit()
+        instrument.WaitForExit(5000)
+        Cliquer("boutonConnexPort")
+        Assert.Equal("Échec de la connexion.", Texte("label_statut"))
+        Assert.Equal({"Attention."}, boites)
+    End Sub
+End Class
