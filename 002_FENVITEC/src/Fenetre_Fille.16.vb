@@ -430,7 +430,7 @@ Partial Public Class Fenetre_Fille
                 elem.Dispose()
             End If
 
-' Disposing a control also removes it from PictureBox_Graphique.Controls, which shifts the
+' Taking a control off PictureBox_Graphique.Controls shifts the
 ' indexes. So after each removal the scan restarts from index 0 instead of going on. It ends only
 ' when a full pass finds no selected element.
 [isNot]:
@@ -440,14 +440,14 @@ Partial Public Class Fenetre_Fille
 
                     Dim Element As elementLampe = Me.PictureBox_Graphique.Controls.Item(i)
                     If Element.selection = True Then
-                        ' Each deletion overwrites the same slot with the matching elementCopie
-                        ' field, not with the deleted element. After deleting several items, only
-                        ' the last one's entry is left. historique must already hold at least one
-                        ' row and two columns.
-                        historique(0, 0) = elementCopieLampe
+                        ' Each deletion keeps the deleted element, off the plan and with its
+                        ' handles hidden, in the same slot, for undo to put it back. After deleting
+                        ' several items, only the last one's entry is left. historique must already
+                        ' hold at least one row and two columns.
+                        historique(0, 0) = Element
                         historique(0, 1) = "cop"
                         Me.contextAnnuler.Enabled = True
-                        Element.Dispose()
+                        Element.UnSelectControl() : Me.PictureBox_Graphique.Controls.Remove(Element)
 
                         GoTo [isNot]
                     End If
@@ -457,10 +457,10 @@ Partial Public Class Fenetre_Fille
 
                     Dim Element As elementMeuble = Me.PictureBox_Graphique.Controls.Item(i)
                     If Element.selection = True Then
-                        historique(0, 0) = elementCopieMeuble
+                        historique(0, 0) = Element
                         historique(0, 1) = "cop"
                         Me.contextAnnuler.Enabled = True
-                        Element.Dispose()
+                        Element.UnSelectControl() : Me.PictureBox_Graphique.Controls.Remove(Element)
 
                         GoTo [isNot]
 
@@ -471,10 +471,10 @@ Partial Public Class Fenetre_Fille
 
                     Dim Element As elementPorte = Me.PictureBox_Graphique.Controls.Item(i)
                     If Element.selection = True Then
-                        historique(0, 0) = elementCopieporte
+                        historique(0, 0) = Element
                         historique(0, 1) = "cop"
                         Me.contextAnnuler.Enabled = True
-                        Element.Dispose()
+                        Element.UnSelectControl() : Me.PictureBox_Graphique.Controls.Remove(Element)
                         GoTo [isNot]
                     End If
 

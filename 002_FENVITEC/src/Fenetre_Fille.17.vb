@@ -321,7 +321,7 @@ Partial Public Class Fenetre_Fille
     ' contexte element annuler 
     Private Sub contextAnnuler_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles contextAnnuler.Click
 
-        ' Only row 0 is checked, so undo reaches just the last paste.
+        ' Only row 0 is checked, so undo reaches just the last paste or deletion.
         If historique(0, 0) IsNot Nothing Then
 
             If historique(0, 1) = "sup" Then
@@ -330,8 +330,9 @@ Partial Public Class Fenetre_Fille
 
             Else
 
-                ' The paste handler does not read its sender. It pastes from the copy slots.
-                CollerLelementTool_Click(historique(0, 0), e)
+                ' The element taken off the plan by the last deletion goes back on it.
+                Me.PictureBox_Graphique.Controls.Add(historique(0, 0))
+                RemplirTreeView(PictureBox_Graphique, treeeListLampe)
             End If
 
         End If

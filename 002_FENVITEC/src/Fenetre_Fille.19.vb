@@ -240,11 +240,11 @@ Partial Public Class Fenetre_Fille
 
             ElseIf typeFich = 1 Then
 
-                Module_Fonctions_TreeView.RemplirStats(treeListStats, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, 36, True, True, Me.Text, False, minapp, maxapp, moyapp, uniapp, typeFich)
-                Module_Fonctions_TreeView.RemplirStats(treeListStats_un, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, 36, False, True, Me.Text, False, minapp, maxapp, moyapp, uniapp, typeFich)
+                Module_Fonctions_TreeView.RemplirStats(treeListStats, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, nbrValeur, True, True, Me.Text, False, minapp, maxapp, moyapp, uniapp, typeFich)
+                Module_Fonctions_TreeView.RemplirStats(treeListStats_un, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, nbrValeur, False, True, Me.Text, False, minapp, maxapp, moyapp, uniapp, typeFich)
 
 
-                Module_Fonctions_TreeView.RemplirStats(TreeListStatTempo, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, 36, False, True, Me.Text, False, minapp, maxapp, moyapp, uniapp, typeFich)
+                Module_Fonctions_TreeView.RemplirStats(TreeListStatTempo, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, nbrValeur, False, True, Me.Text, False, minapp, maxapp, moyapp, uniapp, typeFich)
 
             Else
 

@@ -321,9 +321,9 @@ Partial Public Class Fenetre_Fille
 
             ElseIf typeFich = 1 Then
 
-                RemplirStats(treeListStats, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, 36, True, True, Me.Text, False, minapp, maxapp, moyapp, uniapp, typeFich)
-                RemplirStats(treeListStats_un, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, 36, False, True, Me.Text, False, minapp, maxapp, moyapp, uniapp, typeFich)
-                RemplirStats(TreeListStatTempo, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, 36, False, True, Me.Text, False, minapp, maxapp, moyapp, uniapp, typeFich)
+                RemplirStats(treeListStats, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, nbrValeur, True, True, Me.Text, False, minapp, maxapp, moyapp, uniapp, typeFich)
+                RemplirStats(treeListStats_un, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, nbrValeur, False, True, Me.Text, False, minapp, maxapp, moyapp, uniapp, typeFich)
+                RemplirStats(TreeListStatTempo, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, nbrValeur, False, True, Me.Text, False, minapp, maxapp, moyapp, uniapp, typeFich)
 
 
             Else
@@ -341,9 +341,8 @@ Partial Public Class Fenetre_Fille
             image = Nothing
             imageTempo = Nothing
             nouveau = True
-            ' EndEdit commits only after the statistics are updated. On any exception, CancelEdit
-            ' reverts the cell to its value before editing.
-            dataGridValeurs.EndEdit()
+            ' The grid commits the edit itself once this handler returns. On any exception,
+            ' CancelEdit reverts the cell to its value before editing.
             Me.Refresh()
         Catch ex As Exception
             dataGridValeurs.CancelEdit()

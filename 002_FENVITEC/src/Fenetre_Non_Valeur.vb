@@ -46,7 +46,7 @@ Public Class Fenetre_Non_Valeur
             Else
                 ' A non-numeric entry is replaced by a fresh computation from tab rather than
                 ' being rejected.
-                tab(datagridvaleurs.Item(3, i).Value) = CalculNonValeur(tab, CInt(datagridvaleurs.Item(3, i).Value), 5, 5)
+                tab(datagridvaleurs.Item(3, i).Value) = CalculNonValeur(tab, CInt(datagridvaleurs.Item(3, i).Value), nbL, nbC)
             End If
         Next
     End Sub
@@ -172,7 +172,7 @@ Public Class Fenetre_Non_Valeur
             If IsNumeric(datagridvaleurs.Item(2, i).Value()) Then
                 tab(CInt(datagridvaleurs.Item(3, i).Value)) = datagridvaleurs.Item(2, i).Value
             Else
-                tab(datagridvaleurs.Item(3, i).Value) = CalculNonValeur(tab, CInt(datagridvaleurs.Item(3, i).Value), 5, 5)
+                tab(datagridvaleurs.Item(3, i).Value) = CalculNonValeur(tab, CInt(datagridvaleurs.Item(3, i).Value), nbL, nbC)
             End If
         Next
     End Sub

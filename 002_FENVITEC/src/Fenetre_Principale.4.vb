@@ -111,7 +111,11 @@ Partial Public Class Fenetre_Principale
     ' Text lines are 8 points apart.
     col1.SetSimpleColumn(posx, posy, largeur, hauteur, 8, Element.ALIGN_LEFT)
     col1.AddText(New Phrase(texte, font))
+    ' Called inside the caller's text block: the column is written between the block's end and a
+    ' new block, so text blocks do not nest.
+    cb.EndText()
     col1.Go()
+    cb.BeginText()
   End Sub
 
 End Class

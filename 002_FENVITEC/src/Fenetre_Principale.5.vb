@@ -77,7 +77,6 @@ Partial Public Class Fenetre_Principale
             cb.SetTextMatrix(doc.LeftMargin + 5, doc.Top - 155)
             CreerColonnePDF(doc, cb, fen.adresse2Cli, doc.LeftMargin + 5, doc.Top - 140, doc.PageSize.Width - doc.LeftMargin - doc.RightMargin, 15, colFooter2)
 
-            cb.BeginText()
             cb.SetFontAndSize(bf, 8)
             cb.SetTextMatrix(doc.LeftMargin + 5, doc.Top - 175)
             cb.ShowText(fen.cpCli)
@@ -86,7 +85,6 @@ Partial Public Class Fenetre_Principale
             cb.SetTextMatrix(doc.LeftMargin + 85, doc.Top - 175)
             CreerColonnePDF(doc, cb, fen.adresse3Cli, doc.LeftMargin + 85, doc.Top - 160, doc.PageSize.Width - doc.LeftMargin - doc.RightMargin - 80, 15, colFooter2)
 
-            cb.BeginText()
             '-------------------------------------------------------------------------------------------
             '---------------APAREIL-----------------------------------------------------------------------
             cb.Rectangle(doc.LeftMargin, doc.Top - 210, doc.PageSize.Width - doc.LeftMargin - doc.RightMargin, 20)
@@ -119,7 +117,6 @@ Partial Public Class Fenetre_Principale
             cb.SetFontAndSize(bf, 8)
             cb.SetTextMatrix(doc.LeftMargin + 285, doc.Top - 265)
             CreerColonnePDF(doc, cb, INI.GetIni("impression", "numcertif", cheminlangue) & " : " & f.numeroCertificat, doc.LeftMargin + 285, doc.Top - 250, doc.PageSize.Width - doc.LeftMargin, doc.Top - 265, colFooter2)
-            cb.BeginText()
             '-------------------------------------------------------------------------------------------
             '---------------PARAMETRES-----------------------------------------------------------------------
             cb.Rectangle(doc.LeftMargin, doc.Top - 300, doc.PageSize.Width - doc.LeftMargin - doc.RightMargin, 20)
@@ -134,7 +131,6 @@ Partial Public Class Fenetre_Principale
             CreerColonnePDF(doc, cb, INI.GetIni("impression", "ref", cheminlangue) & " : " & f.referenceFichier, doc.LeftMargin + 5, doc.Top - 300, doc.PageSize.Width - doc.LeftMargin, doc.Top - 315, colFooter2)
 
             Dim typeMesure As String
-            cb.BeginText()
             ' typeFich 2 prints the "carto" label, 1 the "temp" label, and any other value the
             ' "uni" label.
             If (f.typeFich = 2) Then
@@ -276,7 +272,6 @@ Partial Public Class Fenetre_Principale
             cb.SetTextMatrix(doc.LeftMargin + 5, doc.Top - 535)
             CreerColonnePDF(doc, cb, fen.commentaireGlobale, doc.LeftMargin + 5, doc.Top - 600, doc.PageSize.Width - doc.LeftMargin, doc.Top - 525, colFooter2)
             '---------------societe------------------------------------------------------------------------------
-            cb.BeginText()
             cb.SetFontAndSize(bf, 9)
             cb.SetTextMatrix(doc.LeftMargin + 5, doc.Top - 630)
             cb.ShowText(INI.GetIni("societe", "observation", cheminlangue) & " : ")
@@ -284,7 +279,6 @@ Partial Public Class Fenetre_Principale
             cb.SetTextMatrix(doc.LeftMargin + 5, doc.Top - 640)
             CreerColonnePDF(doc, cb, fen.observaCli, doc.LeftMargin + 5, doc.Top - 700, doc.PageSize.Width - doc.LeftMargin, doc.Top - 630, colFooter2)
             '---------------Document------------------------------------------------------------------------------
-            cb.BeginText()
             cb.SetFontAndSize(bf, 9)
             cb.SetTextMatrix(doc.LeftMargin + 5, doc.Top - 735)
             cb.ShowText(INI.GetIni("configdocu", "mentions", cheminlangue) & " : ")
@@ -402,7 +396,6 @@ Partial Public Class Fenetre_Principale
                 cb.SetTextMatrix(doc.LeftMargin + 5, doc.Top - 700)
                 CreerColonnePDF(doc, cb, fen.commentaireGlobale, doc.LeftMargin + 5, doc.Top - 710, doc.PageSize.Width - doc.LeftMargin, doc.Top - 690, colFooter2)
                 '---------------Schéma------------------------------------------------------------------------------
-                cb.BeginText()
                 cb.SetFontAndSize(bf, 10)
                 cb.SetTextMatrix(doc.LeftMargin + 5, doc.PageSize.Height - doc.TopMargin - 170)
                 cb.ShowText(INI.GetIni("commun", "schema", cheminlangue) & " : ")
@@ -933,12 +926,10 @@ Partial Public Class Fenetre_Principale
                                         If (.typeLumi <> "") Then
                                             cb.SetTextMatrix(doc.LeftMargin + 25, doc.PageSize.Height - doc.TopMargin - 115 - (nbrelemline * 15))
                                             CreerColonnePDF(doc, cb, .typeLumi, doc.LeftMargin + 25, doc.PageSize.Height - doc.TopMargin - 115 - (nbrelemline * 15), doc.LeftMargin + 85, doc.PageSize.Height - doc.TopMargin - 105 - (nbrelemline * 15), colFooter2)
-                                            cb.BeginText()
                                         End If
                                         If (.fabricLumi <> "") Then
                                             cb.SetTextMatrix(doc.LeftMargin + 95, doc.PageSize.Height - doc.TopMargin - 115 - (nbrelemline * 15))
                                             CreerColonnePDF(doc, cb, .fabricLumi, doc.LeftMargin + 95, doc.PageSize.Height - doc.TopMargin - 115 - (nbrelemline * 15), doc.LeftMargin + 150, doc.PageSize.Height - doc.TopMargin - 105 - (nbrelemline * 15), colFooter2)
-                                            cb.BeginText()
                                         End If
 
                                         If (.rendeLumi <> 0) Then
@@ -979,7 +970,6 @@ Partial Public Class Fenetre_Principale
                                         If (.typeAmpou <> "") Then
                                             cb.SetTextMatrix(doc.LeftMargin + 25, doc.PageSize.Height - doc.TopMargin - 115 - (nbrelemline * 15)) 'Type Ampoule
                                             CreerColonnePDF(doc, cb, .typeAmpou, doc.LeftMargin + 25, doc.PageSize.Height - doc.TopMargin - 115 - (nbrelemline * 15), doc.LeftMargin + 85, doc.PageSize.Height - doc.TopMargin - 105 - (nbrelemline * 15), colFooter2)
-                                            cb.BeginText()
                                         End If
                                         If (.fluxLumiTube <> 0) Then
                                             cb.SetTextMatrix(doc.LeftMargin + 95, doc.PageSize.Height - doc.TopMargin - 115 - (nbrelemline * 15)) 'Flux Lumi
@@ -1155,7 +1145,6 @@ Partial Public Class Fenetre_Principale
                     End While
                 End If
                 'Fin des elements
-                cb.EndText()
             End If
             '###########################################################################################################################################
             '                                           page pour temporelle
@@ -1175,7 +1164,6 @@ Partial Public Class Fenetre_Principale
                 cb.SetTextMatrix(doc.LeftMargin + 5, doc.Top - 700)
                 CreerColonnePDF(doc, cb, fen.commentaireGlobale, doc.LeftMargin + 5, doc.Top - 710, doc.PageSize.Width - doc.LeftMargin, doc.Top - 690, colFooter2)
 
-                cb.BeginText()
                 cb.SetFontAndSize(bf, 10)
                 cb.SetTextMatrix(doc.LeftMargin + 10, doc.PageSize.Height - doc.TopMargin - 95)
                 cb.ShowText(INI.GetIni("commun", "temporel", cheminlangue) & " : ")
@@ -1321,13 +1309,11 @@ Partial Public Class Fenetre_Principale
                             cb.Rectangle(doc.LeftMargin + 110, doc.PageSize.Height - doc.TopMargin - 115 - (idligne * 12) - 2, 50, 10)
                             cb.Stroke()
                             ' Each row's comment is laid out in a column 300 points wide and 10
-                            ' points tall. A text block is reopened afterwards for the cells that
-                            ' follow.
+                            ' points tall.
                             If (comm = True) Then
                                 cb.SetFontAndSize(bf, 8)
                                 cb.SetTextMatrix(doc.LeftMargin + 165, doc.PageSize.Height - doc.TopMargin - 115 - (idligne * 12))
                                 CreerColonnePDF(doc, cb, CStr(f.dataGridValeurs.Item(3, j).Value), doc.LeftMargin + 165, doc.PageSize.Height - doc.TopMargin - 115 - (idligne * 12), doc.LeftMargin + 465, doc.PageSize.Height - doc.TopMargin - 105 - (idligne * 12), colFooter2)
-                                cb.BeginText()
                                 cb.SetLineWidth(0.5)
                                 cb.Rectangle(doc.LeftMargin + 160, doc.PageSize.Height - doc.TopMargin - 115 - (idligne * 12) - 2, 300, 10)
                                 cb.Stroke()
@@ -1456,7 +1442,6 @@ Partial Public Class Fenetre_Principale
                                 cb.SetFontAndSize(bf, 8)
                                 cb.SetTextMatrix(doc.LeftMargin + 165, doc.PageSize.Height - doc.TopMargin - 115 - (idligne * 12))
                                 CreerColonnePDF(doc, cb, CStr(f.dataGridValeurs.Item(3, j).Value), doc.LeftMargin + 165, doc.PageSize.Height - doc.TopMargin - 115 - (idligne * 12), doc.LeftMargin + 465, doc.PageSize.Height - doc.TopMargin - 105 - (idligne * 12), colFooter2)
-                                cb.BeginText()
                                 cb.SetLineWidth(0.5)
                                 cb.Rectangle(doc.LeftMargin + 160, doc.PageSize.Height - doc.TopMargin - 115 - (idligne * 12) - 2, 300, 10)
                                 cb.Stroke()

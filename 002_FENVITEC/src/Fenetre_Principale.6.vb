@@ -149,7 +149,10 @@ Partial Public Class Fenetre_Principale
 
                     objPrintPrev.Document = Me.documentImpression
                     ' Printing happens from the preview window. Nothing is sent to the printer
-                    ' here.
+                    ' here. Mono's preview leaves its print button (tag 0) unwired: it prints here.
+                    For Each barre As ToolBar In objPrintPrev.Controls.OfType(Of ToolBar)()
+                        AddHandler barre.ButtonClick, Sub(s, a) If Equals(a.Button.Tag, 0) Then objPrintPrev.Document.Print()
+                    Next
                     objPrintPrev.ShowDialog()
 
                 End If

@@ -55,7 +55,10 @@ Partial Public Class Fenetre_Principale
                 documentGraphique.PrinterSettings = DialogueImpression.PrinterSettings
                 PrevisionImpression.Document = documentGraphique
                 ' The preview raises documentGraphique_PrintPage once for each page it
-                ' renders.
+                ' renders. Mono's preview leaves its print button (tag 0) unwired: it prints here.
+                For Each barre As ToolBar In PrevisionImpression.Controls.OfType(Of ToolBar)()
+                    AddHandler barre.ButtonClick, Sub(s, a) If Equals(a.Button.Tag, 0) Then PrevisionImpression.Document.Print()
+                Next
                 PrevisionImpression.ShowDialog()
             End If
 

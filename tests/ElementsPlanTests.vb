@@ -1,0 +1,200 @@
+Imports System.IO
+Imports Lumiere.LumiereControle
+
+' The plan elements of a document window: lamps, furniture and openings added through their
+' dialogs, the element menu (copy, paste, delete, undo), the background gradient and Traduction.
+Public Class ElementsPlanTests
+    Private Shared ReadOnly dossier As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "fenvitec_elements")).FullName
+
+    ' A temporal record saved and opened as Fenetre_Principale opens one, shown in creation mode.
+    Private Function Document() As Fenetre_Fille
+        File.WriteAllText(Path.Combine(dossier, "data.ini"), "[data]" & vbCrLf & "langue=Français" & vbCrLf & "dossierreleve=" & dossier & vbCrLf, Text.Encoding.GetEncoding(1252))
+        Module_Variables_Globales.dir = dossier
+        InstallerLangues()
+        FermerLesMessages()
+        Dim p As New Fenetre_Principale()
+        p.Show()
+        Application.DoEvents()
+        Dim valeurs = {320.0, 340, 360}
+        Dim f As New Fenetre_Fille With {.typeFich = 1, .nbrValeur = 3, .tableau = valeurs, .tableauCom = {"", "", ""}, .Text = "Bureau",
+            .commentaireGlobale = "", .nomCli = "", .adresse1Cli = "", .adresse2Cli = "", .cpCli = "", .adresse3Cli = "", .observaCli = "",
+            .numSerieAppareil = "", .numSerieCellule = "", .dateEtalonnage = "", .numeroCertificat = "", .referenceFichier = "",
+            .heureDepart = New DateTime(2020, 3, 4, 8, 30, 0), .pasTempo = 10, .hauteur = 0.75, .surface = 12, .min = 320, .max = 360, .moy = 340}
+        f.dataGridValeurs.Rows.Add(3)
+        Dim chemin = Path.Combine(dossier, "releve.ldt")
+        f.SauvegardeVersFichier(chemin)
+        Dim g As New Fenetre_Fille With {.typeFich = 1}
+        Assert.True(g.LectureDepuisFichier(chemin))
+        g.MdiParent = p
+        g.type = 0
+        g.Show()
+        g.TabControlFichier.SelectedIndex = 1
+        Application.DoEvents()
+        Return g
+    End Function
+
+    ' Runs action while a timer confirms the first dialog of type T it opens, after regler.
+    Private Sub Valider(Of T As Form)(ByVal action As Action, Optional ByVal regler As Action(Of T) = Nothing)
+        Dim fait As Boolean
+        Using minuteur As New Timer With {.Interval = 100}
+            AddHandler minuteur.Tick, Sub()
+                                          Dim d = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                          If d Is Nothing OrElse fait OrElse Not d.Visible Then Return
+                                          fait = True
+                                          If regler IsNot Nothing Then regler(d)
+                                          CType(d.Controls("boutonValid"), Button).PerformClick()
+                                      End Sub
+            minuteur.Start()
+            action()
+        End Using
+        Assert.True(fait)
+    End Sub
+
+    Private Function Noms(ByVal f As Fenetre_Fille) As List(Of String)
+        Dim l As New List(Of String)
+        For Each groupe As HybridTools.Forms.TreeListNode In f.treeeListLampe.Nodes
+            For Each n As HybridTools.Forms.TreeListNode In groupe.Nodes
+                l.Add(n.Text)
+            Next
+        Next
+        Return l
+    End Function
+
+    ' Raises a protected On<Event> of a control, as the window system does for a user action.
+    Private Sub Lever(ByVal c As Control, ByVal evenement As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod("On" & evenement, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
+    End Sub
+
+    <Fact>
+    Public Sub Ajout_Lampe_Par_Le_Dialogue_Va_Sur_Le_Plan_Et_Dans_L_Arbre()
+        Dim f = Document()
+        Valider(Of Fenetre_Ajout_Lampe)(Sub() f.boutonAjoutlampe.PerformClick(), Sub(d) d.textDescription.Text = "Plafonnier")
+
+        Dim lampe = f.PictureBox_Graphique.Controls.OfType(Of elementLampe)().Single()
+        Assert.Equal({"E1", "Plafonnier"}, {lampe.valeur, lampe.description})
+        Assert.Equal({"E1"}, Noms(f))
+    End Sub
+
+    <Fact>
+    Public Sub Ajout_Meuble_Angulaire_Garde_Sa_Rotation()
+        Dim f = Document()
+        Valider(Of Fenetre_Ajout_Meuble)(Sub() f.boutonAjoutMeuble.PerformClick(),
+                                         Sub(d)
+                                             d.radioAng.Checked = True
+                                             d.TrackBar1.Value = 90
+                                             GetType(TrackBar).GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d.TrackBar1, {EventArgs.Empty})
+                                         End Sub)
+
+        Dim meuble = f.PictureBox_Graphique.Controls.OfType(Of elementMeuble)().Single()
+        Assert.Equal({CInt(styleMeuble.bureau), 90}, {CInt(meuble.skin), meuble.rotate})
+        Assert.Equal({"P1"}, Noms(f))
+    End Sub
+
+    <Fact>
+    Public Sub Ajout_Fenetre_Et_Mur_Seule_La_Fenetre_Est_Listee()
+        Dim f = Document()
+        Valider(Of Fenetre_Ajout_porte)(Sub() f.boutonPorte.PerformClick(), Sub(d) d.radioFenetre.Checked = True)
+        Valider(Of Fenetre_Ajout_porte)(Sub() f.boutonPorte.PerformClick(), Sub(d) d.radioMur.Checked = True)
+
+        Dim portes = f.PictureBox_Graphique.Controls.OfType(Of elementPorte)().OrderBy(Function(p) p.valeur).ToList()
+        Assert.Equal({"M1 mur", "O1 fenetre"}, portes.Select(Function(p) p.valeur & " " & p.type.ToString()))
+        Assert.Equal({"O1"}, Noms(f))
+    End Sub
+
+    <Fact>
+    Public Sub Copier_Coller_Donne_Une_Seconde_Lampe()
+        Dim f = Document()
+        Valider(Of Fenetre_Ajout_Lampe)(Sub() f.boutonAjoutlampe.PerformClick())
+        f.CopierLelementTool.PerformClick()
+        f.CollerLelementTool.PerformClick()
+
+        Assert.Equal({"E1", "E2"}, f.PictureBox_Graphique.Controls.OfType(Of elementLampe)().Select(Function(l) l.valeur).OrderBy(Function(v) v))
+        Assert.Equal({"E1", "E2"}, Noms(f))
+    End Sub
+
+    <Fact>
+    Public Sub Supprimer_Puis_Annuler_Rend_La_Lampe()
+        Dim f = Document()
+        Valider(Of Fenetre_Ajout_Lampe)(Sub() f.boutonAjoutlampe.PerformClick(), Sub(d) d.textDescription.Text = "Applique")
+        f.SupprimerLelementTool.PerformClick()
+        Assert.Empty(f.PictureBox_Graphique.Controls.OfType(Of elementLampe)())
+
+        f.contextAnnuler.PerformClick()
+        Dim lampe = f.PictureBox_Graphique.Controls.OfType(Of elementLampe)().Single()
+        Assert.Equal({"E1", "Applique"}, {lampe.valeur, lampe.description})
+    End Sub
+
+    <Fact>
+    Public Sub Modifier_Change_La_Lampe_Selectionnee()
+        Dim f = Document()
+        Valider(Of Fenetre_Ajout_Lampe)(Sub() f.boutonAjoutlampe.PerformClick(), Sub(d) d.textDescription.Text = "Applique")
+        Valider(Of Fenetre_Ajout_Lampe)(Sub() f.ModifierLelementTool.PerformClick(),
+                                        Sub(d)
+                                            Assert.Equal("Applique", d.textDescription.Text)
+                                            d.textDescription.Text = "Plafonnier"
+                                            d.radioRect.Checked = True
+                                        End Sub)
+
+        Dim lampe = f.PictureBox_Graphique.Controls.OfType(Of elementLampe)().Single()
+        Assert.Equal({"Plafonnier", CStr(stylesLampes.neon)}, {lampe.description, CStr(lampe.skin)})
+    End Sub
+
+    <Fact>
+    Public Sub Informations_Montrent_La_Lampe_Selectionnee()
+        Dim f = Document()
+        Valider(Of Fenetre_Ajout_Lampe)(Sub() f.boutonAjoutlampe.PerformClick(), Sub(d) d.textTypeLumi.Text = "T5")
+        Dim lu As String = Nothing
+        Using minuteur As New Timer With {.Interval = 100}
+            AddHandler minuteur.Tick, Sub()
+                                          Dim d = Application.OpenForms.OfType(Of Fenetre_Infos_Lampe)().FirstOrDefault()
+                                          If d Is Nothing OrElse lu IsNot Nothing Then Return
+                                          lu = d.labelTypeResult.Text
+                                          d.Close()
+                                      End Sub
+            minuteur.Start()
+            f.InformationsComplètesTool.PerformClick()
+        End Using
+        Assert.Equal("T5", lu)
+    End Sub
+
+    <Fact>
+    Public Sub Double_Clic_Sur_Le_Plan_Ecrit_Le_Degrade_Dans_Data_Ini()
+        Dim f = Document()
+        Valider(Of Fenetre_Fond_Picture)(Sub() Lever(f.PictureBox_Graphique, "MouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 10, 10, 0)),
+                                         Sub(d)
+                                             d.comboStyle.SelectedIndex = 1
+                                             d.pict1.BackColor = Color.Red : d.pict2.BackColor = Color.Green
+                                             d.pict3.BackColor = Color.Blue : d.pict4.BackColor = Color.Yellow
+                                         End Sub)
+
+        Dim donnees = Path.Combine(dossier, "data.ini")
+        Assert.Equal({"1", CStr(Color.Red.ToArgb()), CStr(Color.Green.ToArgb()), CStr(Color.Blue.ToArgb()), CStr(Color.Yellow.ToArgb())},
+                     {"typedegrade", "couleur1", "couleur2", "couleur3", "couleur4"}.Select(Function(k) INI.GetIni("data", k, donnees)))
+    End Sub
+
+    <Fact>
+    Public Sub Langues_Retraduit_La_Fenetre()
+        Dim f = Document()
+        Dim p As Fenetre_Principale = f.MdiParent
+        For Each item As ToolStripMenuItem In p.Languesmenu.DropDownItems
+            If item.Text = "English" Then item.PerformClick()
+        Next
+        Dim anglais = Path.Combine(Application.StartupPath, "langues", "English.ini")
+        Assert.Equal(INI.GetIni("fenetre", "copier", anglais), f.CopierLelementTool.Text)
+        Assert.Equal(INI.GetIni("fenetre", "lampes", anglais), f.checkLampe.Text)
+        Assert.NotEqual(INI.GetIni("fenetre", "lampes", Path.Combine(Application.StartupPath, "langues", "Français.ini")), f.checkLampe.Text)
+    End Sub
+    <Fact>
+    Public Sub ZZEssaiPeinture()
+        Dim f = Document()
+        f.WindowState = FormWindowState.Maximized
+        Dim n = 0
+        AddHandler f.PictureBox_Graphique.Paint, Sub() n += 1
+        Dim t = DateTime.Now
+        While (DateTime.Now - t).TotalSeconds < 3
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+        Console.WriteLine("peintures " & n & " taille " & f.PictureBox_Graphique.Size.ToString())
+    End Sub
+End Class
