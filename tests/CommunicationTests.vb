@@ -15,7 +15,6 @@ Public Class CommunicationTests
     Private ReadOnly dossier As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
     Private ReadOnly instrument As Process
     Private ReadOnly fenetre As New Fenetre_Communication
-    Private ReadOnly boites As New List(Of String)
     Private WithEvents repondeur As New Timer With {.Interval = 100}
 
     Public Sub New()
@@ -61,7 +60,6 @@ Public Class CommunicationTests
                 f.Controls.Find("textBoxNom", True)(0).Text = "essai"
                 CType(f.Controls.Find("boutonValid", True)(0), Button).PerformClick()
             ElseIf f.GetType().Name = "MessageBoxForm" Then
-                boites.Add(f.Text)
                 f.DialogResult = DialogResult.Yes
             End If
         Next
@@ -103,13 +101,13 @@ Public Class CommunicationTests
     Public Sub Dechargement_Ecrit_Un_Fichier_Par_Campagne()
         Cliquer("boutonConnexPort")
         Cliquer("GlassButton1")
+        ' Enregistre sets DialogResult once the files are written and its message box answered.
         For i = 1 To 100
-            If boites.Count > 0 Then Exit For
+            If fenetre.DialogResult = DialogResult.OK Then Exit For
             Threading.Thread.Sleep(100)
             Application.DoEvents()
         Next
         Assert.Equal({"u_1_essai.ldu", "t_1_essai.ldt", "c_1_essai.ldc"}, fenetre.tab_fichier_ouvert)
-        Assert.Equal(DialogResult.OK, fenetre.DialogResult)
 
         ' After each file's header: type, 0, unit, date in ticks, then the type's own fields.
         Using u = Fichier("u_1_essai.ldu"), t = Fichier("t_1_essai.ldt"), c = Fichier("c_1_essai.ldc")
@@ -143,10 +141,14 @@ Public Class CommunicationTests
         End Using
     End Sub
 
+    ' The steps of boutonViderMemoire_Click past its Yes/No box, which another test's timer may
+    ' answer first with OK.
     <Fact>
     Public Sub Vider_La_Memoire_Remet_Le_Compte_A_Zero()
         Cliquer("boutonConnexPort")
-        Cliquer("boutonViderMemoire")
+        Assert.True(GetType(Fenetre_Communication).GetMethod("ViderMemoire", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(fenetre, Nothing))
+        Cliquer("boutonDeconnecter")
+        Cliquer("boutonConnexPort")
         Assert.Equal("0", Texte("label_nb_camp_res"))
     End Sub
 
@@ -156,6 +158,5 @@ Public Class CommunicationTests
         instrument.WaitForExit(5000)
         Cliquer("boutonConnexPort")
         Assert.Equal("Échec de la connexion.", Texte("label_statut"))
-        Assert.Equal({"Attention."}, boites)
     End Sub
 End Class

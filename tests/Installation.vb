@@ -1,5 +1,8 @@
 Imports System.IO
 
+' The program's windows and its shared settings (Module_Variables_Globales) allow one test at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ' Fenetre_Principale reads its language files from Application.StartupPath\langues, which in a
 ' test run is the test host's folder: the files that ship with the program are put there once.
 ' The test host's own command line reaches the program as a file to open, and its message boxes

@@ -1,25 +1,20 @@
-Imports Lumiere.LumiereControle
-
 ' Measurement files saved by Fenetre_Fille.SauvegardeVersFichier and read back by
 ' Fenetre_Fille.LectureDepuisFichier, in a window opened as Fenetre_Principale opens one.
 Public Class LectureFichierTests
+    Implements IDisposable
     Private ReadOnly dossier As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
 
-    ' Runs action while a timer closes every dialog it opens, and returns how many it closed.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        IO.Directory.Delete(dossier, True)
+    End Sub
+
+    ' Runs action and returns how many message boxes it showed (Installation.FermerLesMessages
+    ' answers them).
     Private Function Dialogues(ByVal action As Action) As Integer
-        Dim fermes As Integer = 0
-        Dim ouvertes = Application.OpenForms.Cast(Of Form)().ToList()
-        Using minuteur As New Timer With {.Interval = 100}
-            AddHandler minuteur.Tick, Sub()
-                                          For Each d In Application.OpenForms.Cast(Of Form)().Except(ouvertes).Where(Function(f) f.Modal).ToList()
-                                              d.Close()
-                                              fermes += 1
-                                          Next
-                                      End Sub
-            minuteur.Start()
-            action()
-        End Using
-        Return fermes
+        FermerLesMessages()
+        Dim avant As Integer = Messages.Count
+        action()
+        Return Messages.Count - avant
     End Function
 
     Private Function Plan(ByVal f As Fenetre_Fille) As PictureBox
@@ -34,13 +29,13 @@ Public Class LectureFichierTests
             .numSerieAppareil = "LX-12", .numSerieCellule = "C7", .dateEtalonnage = "01/02/2020", .numeroCertificat = "N1", .referenceFichier = "R1",
             .heureDepart = New DateTime(2020, 3, 4, 8, 30, 0), .pasTempo = 10, .hauteur = 0.75, .surface = 12, .min = 100, .max = 650, .moy = 375, .uniformite = 0.25}
         If valeurs.Length > 0 Then f.dataGridValeurs.Rows.Add(valeurs.Length)
-        Case_(f, "checkValeurs").Checked = False
-        Plan(f).Controls.Add(New elementLampe(stylesLampes.neon, typeLampes.encastree) With {.valeur = "E1", .description = "Plafonnier", .typeLumi = "T5",
+        Coche(f, "checkValeurs").Checked = False
+        Plan(f).Controls.Add(New Lumiere.LumiereControle.elementLampe(Lumiere.LumiereControle.stylesLampes.neon, Lumiere.LumiereControle.typeLampes.encastree) With {.valeur = "E1", .description = "Plafonnier", .typeLumi = "T5",
             .fabricLumi = "Lum", .typeAmpou = "Tube", .fabricAmpou = "Amp", .fluxLumi = 2600, .puissance = 28, .affichageValeur = True, .alpha = 120,
             .couleurFond = Color.Gold, .Location = New Point(30, 40), .Size = New Size(80, 60)})
-        Plan(f).Controls.Add(New elementMeuble(styleMeuble.chaise, typeMeuble.droit) With {.valeur = "P1", .description = "Chaise", .angle = 90,
+        Plan(f).Controls.Add(New Lumiere.LumiereControle.elementMeuble(Lumiere.LumiereControle.styleMeuble.chaise, Lumiere.LumiereControle.typeMeuble.droit) With {.valeur = "P1", .description = "Chaise", .angle = 90,
             .Location = New Point(200, 10), .Size = New Size(40, 40)})
-        Plan(f).Controls.Add(New elementPorte(stylesLampes.porte, typePorte.fenetre) With {.valeur = "O1", .description = "Baie",
+        Plan(f).Controls.Add(New Lumiere.LumiereControle.elementPorte(Lumiere.LumiereControle.stylesLampes.porte, Lumiere.LumiereControle.typePorte.fenetre) With {.valeur = "O1", .description = "Baie",
             .Location = New Point(5, 250), .Size = New Size(90, 20)})
         Return f
     End Function
@@ -58,7 +53,7 @@ Public Class LectureFichierTests
         Return g
     End Function
 
-    Private Function Case_(ByVal f As Fenetre_Fille, ByVal nom As String) As CheckBox
+    Private Function Coche(ByVal f As Fenetre_Fille, ByVal nom As String) As CheckBox
         Return f.Controls.Find(nom, True)(0)
     End Function
 
@@ -68,15 +63,15 @@ Public Class LectureFichierTests
         Assert.Equal("Bureau", g.Text)
         Assert.Equal(New DateTime(2020, 3, 4, 8, 30, 0), g.heureDepart)
         Assert.Equal({0.75, 12, 10}, {g.hauteur, g.surface, g.pasTempo})
-        Assert.False(Case_(g, "checkValeurs").Checked)
-        Dim lampe = Plan(g).Controls.OfType(Of elementLampe)().Single()
+        Assert.False(Coche(g, "checkValeurs").Checked)
+        Dim lampe = Plan(g).Controls.OfType(Of Lumiere.LumiereControle.elementLampe)().Single()
         Assert.Equal({"E1", "Plafonnier", "T5", "Lum", "Tube", "Amp"}, {lampe.valeur, lampe.description, lampe.typeLumi, lampe.fabricLumi, lampe.typeAmpou, lampe.fabricAmpou})
-        Assert.Equal({CInt(stylesLampes.neon), typeLampes.encastree, 2600, 28, 120}, {CInt(lampe.skin), CInt(lampe.type), lampe.fluxLumi, CInt(lampe.puissance), lampe.alpha})
+        Assert.Equal({CInt(Lumiere.LumiereControle.stylesLampes.neon), Lumiere.LumiereControle.typeLampes.encastree, 2600, 28, 120}, {CInt(lampe.skin), CInt(lampe.type), lampe.fluxLumi, CInt(lampe.puissance), lampe.alpha})
         Assert.True(lampe.affichageValeur)
         Assert.Equal(Color.Gold.ToArgb(), lampe.couleurFond.ToArgb())
-        Assert.Equal(90, Plan(g).Controls.OfType(Of elementMeuble)().Single().angle)
-        Dim porte = Plan(g).Controls.OfType(Of elementPorte)().Single()
-        Assert.Equal({"O1", "Baie", CStr(typePorte.fenetre)}, {porte.valeur, porte.description, CStr(porte.type)})
+        Assert.Equal(90, Plan(g).Controls.OfType(Of Lumiere.LumiereControle.elementMeuble)().Single().angle)
+        Dim porte = Plan(g).Controls.OfType(Of Lumiere.LumiereControle.elementPorte)().Single()
+        Assert.Equal({"O1", "Baie", CStr(Lumiere.LumiereControle.typePorte.fenetre)}, {porte.valeur, porte.description, CStr(porte.type)})
     End Sub
 
     <Fact>
@@ -89,7 +84,7 @@ Public Class LectureFichierTests
         Assert.Equal({100, 650, 375, 0.25}, {g.min, g.max, g.moy, g.uniformite})
         Assert.True(g.couleursPerso)
         VerifierCommun(g)
-        Assert.Equal(New Rectangle(30, 40, 80, 60), Plan(g).Controls.OfType(Of elementLampe)().Single().Bounds)
+        Assert.Equal(New Rectangle(30, 40, 80, 60), Plan(g).Controls.OfType(Of Lumiere.LumiereControle.elementLampe)().Single().Bounds)
     End Sub
 
     <Fact>

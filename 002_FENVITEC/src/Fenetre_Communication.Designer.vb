@@ -60,7 +60,6 @@ Partial Class Fenetre_Communication
         'combo_port
         '
         Me.combo_port.FormattingEnabled = True
-        Me.combo_port.ItemHeight = 13
         Me.combo_port.Location = New System.Drawing.Point(285, 54)
         Me.combo_port.Name = "combo_port"
         Me.combo_port.Size = New System.Drawing.Size(95, 21)

@@ -270,8 +270,6 @@ Partial Public Class Fenetre_Fille
         FondDegrade(e.Graphics, backBrush)
 
         'Code rajouter car differentes tailles de la picturebox
-        PictureBox_Graphique.Height = Graphicpanel_Graphique.Height - 80
-        PictureBox_Graphique.Width = Graphicpanel_Graphique.Width - 45
 
         ' The map keeps the ecartColonne to ecartLigne proportions. The axis with fewer pixels per
         ' unit keeps ratio 1 and the other axis shrinks. Example: area 400 high and 800 wide with
@@ -315,9 +313,6 @@ Partial Public Class Fenetre_Fille
         DessinerGraph(PictureBox_Graphique, e.Graphics, False)
 
         DessinerGrilleValeur(PictureBox_Graphique, e.Graphics, checkGrille.Checked, checkValeurs.Checked)
-
-        ' gestion de la lampe
-        Monterlampe(PictureBox_Graphique)
 
     End Sub
 
@@ -449,7 +444,9 @@ Partial Public Class Fenetre_Fille
 
                 If dateSelection >= 0 And dateSelection <= nbrRow Then
 
-                    dataGridValeurs.FirstDisplayedScrollingRowIndex = CInt(dateSelection) + decalageDebut
+                    ' Under Mono, FirstDisplayedScrollingRowIndex only stores the index; making the
+                    ' clicked date's row current scrolls the grid to it.
+                    dataGridValeurs.CurrentCell = dataGridValeurs(0, CInt(dateSelection + decalageDebut))
 
 
                 End If

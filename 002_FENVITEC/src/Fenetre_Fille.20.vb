@@ -63,23 +63,23 @@ Partial Public Class Fenetre_Fille
     Private Sub AjouterUnCommentaireTool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AjouterUnCommentaireTool.Click
 
         If typeFich = 2 Then
-            ' For typeFich 2 both grids are indexed by DataGridView1's current row, so the two
-            ' grids must keep the same row order.
+            ' For typeFich 2 the current row is DataGridView1's. Its column 5 holds that row's
+            ' index in dataGridValeurs and tableauCom, which keep the order of the file.
             Fenetre_Ajout_Commentaire.Comm = DataGridView1.Item(3, DataGridView1.CurrentCell.RowIndex).Value
-            dataGridValeurs.Item(3, DataGridView1.CurrentCell.RowIndex).Value = Fenetre_Ajout_Commentaire.Comm
+            dataGridValeurs.Item(3, DataGridView1.Item(5, DataGridView1.CurrentCell.RowIndex).Value).Value = Fenetre_Ajout_Commentaire.Comm
         Else
             Fenetre_Ajout_Commentaire.Comm = dataGridValeurs.Item(3, dataGridValeurs.CurrentCell.RowIndex).Value
         End If
         If Fenetre_Ajout_Commentaire.ShowDialog() = Windows.Forms.DialogResult.OK Then
             If typeFich = 2 Then
                 DataGridView1.Item(3, DataGridView1.CurrentCell.RowIndex).Value = Fenetre_Ajout_Commentaire.Comm
-                dataGridValeurs.Item(3, DataGridView1.CurrentCell.RowIndex).Value = Fenetre_Ajout_Commentaire.Comm
+                dataGridValeurs.Item(3, DataGridView1.Item(5, DataGridView1.CurrentCell.RowIndex).Value).Value = Fenetre_Ajout_Commentaire.Comm
             Else
                 dataGridValeurs.Item(3, dataGridValeurs.CurrentCell.RowIndex).Value = Fenetre_Ajout_Commentaire.Comm
             End If
             ' The comment is also stored in tableauCom, so it is kept when the grid is rebuilt
             ' from the arrays.
-            tableauCom(dataGridValeurs.CurrentCell.RowIndex) = Fenetre_Ajout_Commentaire.Comm
+            tableauCom(If(typeFich = 2, DataGridView1.Item(5, DataGridView1.CurrentCell.RowIndex).Value, dataGridValeurs.CurrentCell.RowIndex)) = Fenetre_Ajout_Commentaire.Comm
             ' The window must be an MDI child of Fenetre_Principale. Otherwise parent is Nothing
             ' and the next line throws.
             Dim parent As Fenetre_Principale = Me.MdiParent
@@ -485,10 +485,10 @@ Partial Public Class Fenetre_Fille
                         Directory.CreateDirectory(dirReleve & "\backup")
                     End If
                     If Not CompareDansDossier(cheminFichier, dirReleve & "\backup") Then
-                        ' Mid is 1-based, so LastIndexOf + 2 starts at the first character after
-                        ' the last backslash. For example, "C:\r\a.ldu" gives "a.ldu". A path with
-                        ' no backslash is copied whole into the name.
-                        File.Copy(cheminFichier, dirReleve & "\backup\back_" & Mid(cheminFichier, cheminFichier.LastIndexOf("\") + 2), True)
+                        ' Mid is 1-based, so LastIndexOfAny + 2 starts at the first character after
+                        ' the last backslash or slash. For example, "C:\r\a.ldu" gives "a.ldu". A
+                        ' path with neither is copied whole into the name.
+                        File.Copy(cheminFichier, dirReleve & "\backup\back_" & Mid(cheminFichier, cheminFichier.LastIndexOfAny("\/".ToCharArray) + 2), True)
                     End If
                 End If
                 ' Grid values are captured before the file is reloaded, so edited readings survive

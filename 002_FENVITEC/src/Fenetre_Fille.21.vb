@@ -230,7 +230,7 @@ Partial Public Class Fenetre_Fille
                             contextGrid.Items(2).Visible = True
                             contextGrid.Items(0).Enabled = False
                             ' Item 0 is disabled so it serves only as a label for the average.
-                            contextGrid.Items(0).Text = INI.GetIni("fenetre", "moyennede", cheminlangue) + AfficheMoyenne(tableau, e.RowIndex, nbligne, nbcolonne)
+                            contextGrid.Items(0).Text = INI.GetIni("fenetre", "moyennede", cheminlangue) + AfficheMoyenne(tableau, DataGridView1.Item(5, e.RowIndex).Value, nbligne, nbcolonne)
                             contextGrid.Items(0).TextAlign = ContentAlignment.MiddleCenter
                         End If
                     Else

@@ -213,17 +213,16 @@ Partial Public Class Fenetre_Fille
                 'Affichage et actualisation pour le trait du bas
                 If nbrV <> tableau.Length - 1 Then
                     labelMinSelec.Visible = True
-                    ' nbrElem - 1 equals nbrV, the last index of the selection counted from
-                    ' its start.
-                    labelMinSelec.Text = INI.GetIni("commun", "min", cheminlangue) & " : " & FormatValeur(CalculMinSelec(nbrElem - 1))
+                    ' The selection statistics run over its nbrElem points.
+                    labelMinSelec.Text = INI.GetIni("commun", "min", cheminlangue) & " : " & FormatValeur(CalculMinSelec(nbrElem))
                     labelMaxSelec.Visible = True
-                    labelMaxSelec.Text = INI.GetIni("commun", "max", cheminlangue) & " : " & FormatValeur(CalculMaxSelec(nbrElem - 1))
+                    labelMaxSelec.Text = INI.GetIni("commun", "max", cheminlangue) & " : " & FormatValeur(CalculMaxSelec(nbrElem))
                     labelMoySelec.Visible = True
-                    labelMoySelec.Text = INI.GetIni("commun", "moy", cheminlangue) & " : " & FormatValeur(CalculMoySelec(nbrElem - 1))
+                    labelMoySelec.Text = INI.GetIni("commun", "moy", cheminlangue) & " : " & FormatValeur(CalculMoySelec(nbrElem))
                     labelUniSelec.Visible = True
-                    labelUniSelec.Text = INI.GetIni("commun", "uni", cheminlangue) & " : " & FormatNumber(CalculUniSelec(nbrElem - 1), 2) & " (" & INI.GetIni("commun", "min", cheminlangue) & "/" & INI.GetIni("commun", "moy", cheminlangue) & ")"
+                    labelUniSelec.Text = INI.GetIni("commun", "uni", cheminlangue) & " : " & FormatNumber(CalculUniSelec(nbrElem), 2) & " (" & INI.GetIni("commun", "min", cheminlangue) & "/" & INI.GetIni("commun", "moy", cheminlangue) & ")"
                     Uni2Select.Visible = True
-                    Uni2Select.Text = INI.GetIni("commun", "uni", cheminlangue) & "2 : " & FormatNumber(CalculUni2Selec(nbrElem - 1), 2) & " (" & INI.GetIni("commun", "min", cheminlangue) & "/" & INI.GetIni("commun", "max", cheminlangue) & ")"
+                    Uni2Select.Text = INI.GetIni("commun", "uni", cheminlangue) & "2 : " & FormatNumber(CalculUni2Selec(nbrElem), 2) & " (" & INI.GetIni("commun", "min", cheminlangue) & "/" & INI.GetIni("commun", "max", cheminlangue) & ")"
                     labelDuree.Visible = True
                     ' The duration is pasTempoSelec seconds times the number of intervals.
                     ' Example: pasTempoSelec = 60 and nbrElem = 71 give 4200 s, shown as 0J :

@@ -271,15 +271,15 @@ Partial Public Class Fenetre_Fille
                 'Affectation dans le tableau''
                 If variationTempo <> tableau.Length - 1 Then
                     labelMinSelec.Visible = True
-                    labelMinSelec.Text = GetIni("commun", "min", cheminlangue) & " : " & FormatValeur(CalculMinSelec(nbrElem - 1))
+                    labelMinSelec.Text = GetIni("commun", "min", cheminlangue) & " : " & FormatValeur(CalculMinSelec(nbrElem))
                     labelMaxSelec.Visible = True
-                    labelMaxSelec.Text = GetIni("commun", "max", cheminlangue) & " : " & FormatValeur(CalculMaxSelec(nbrElem - 1))
+                    labelMaxSelec.Text = GetIni("commun", "max", cheminlangue) & " : " & FormatValeur(CalculMaxSelec(nbrElem))
                     labelMoySelec.Visible = True
-                    labelMoySelec.Text = GetIni("commun", "moy", cheminlangue) & " : " & FormatValeur(CalculMoySelec(nbrElem - 1))
+                    labelMoySelec.Text = GetIni("commun", "moy", cheminlangue) & " : " & FormatValeur(CalculMoySelec(nbrElem))
                     labelUniSelec.Visible = True
-                    labelUniSelec.Text = GetIni("commun", "uni", cheminlangue) & " : " & FormatNumber(CalculUniSelec(nbrElem - 1), 2) & " (" & GetIni("commun", "min", cheminlangue) & "/" & GetIni("commun", "moy", cheminlangue) & ")"
+                    labelUniSelec.Text = GetIni("commun", "uni", cheminlangue) & " : " & FormatNumber(CalculUniSelec(nbrElem), 2) & " (" & GetIni("commun", "min", cheminlangue) & "/" & GetIni("commun", "moy", cheminlangue) & ")"
                     Uni2Select.Visible = True
-                    Uni2Select.Text = GetIni("commun", "uni", cheminlangue) & "2 : " & FormatNumber(CalculUni2Selec(nbrElem - 1), 2) & " (" & GetIni("commun", "min", cheminlangue) & "/" & GetIni("commun", "max", cheminlangue) & ")"
+                    Uni2Select.Text = GetIni("commun", "uni", cheminlangue) & "2 : " & FormatNumber(CalculUni2Selec(nbrElem), 2) & " (" & GetIni("commun", "min", cheminlangue) & "/" & GetIni("commun", "max", cheminlangue) & ")"
                     labelDuree.Visible = True
                     ' The duration is pasTempoSelec seconds per sample times the intervals in the
                     ' window. Example: 60 s and nbrElem 1501 give 90,000 s, shown as 1J : 1H : 0M

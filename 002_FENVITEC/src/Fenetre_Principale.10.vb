@@ -12,17 +12,19 @@ Partial Public Class Fenetre_Principale
 #Region "Chargement Langue"
 
     ''' <summary>
-    ''' The page counter is shared with the report document, so each print job has to reset it
-    ''' before its first page is drawn.
+    ''' The page and row counters are shared with the report document, so each print job (the
+    ''' preview, then the print from it) has to reset them before its first page is drawn.
     ''' </summary>
     Private Sub documentGraphique_BeginPrint(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles documentGraphique.BeginPrint
         numpage = 0
+        nbrFait = CType(ActiveMdiChild, Fenetre_Fille).decalageDebut
     End Sub
     ''' <summary>
-    ''' Same reset as the chart document, since both jobs share the counter.
+    ''' Same reset as the chart document, since both jobs share the counters, and the element lists'.
     ''' </summary>
     Private Sub documentImpression_BeginPrint(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles documentImpression.BeginPrint
         numpage = 0
+        nbrFait = CType(ActiveMdiChild, Fenetre_Fille).decalageDebut : nbrElemFaitE = 0 : nbrElemFaitP = 0 : nbrElemFaitO = 0
     End Sub
     Private Sub boutonImprim_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles boutonImprim.ButtonClick
         boutonImprimRapport_Click(sender, e)

@@ -459,9 +459,10 @@ fin:
                         'on propose d'ouvrir le fichier en pdf
                         If MessageBox.Show(INI.GetIni("commun", "confirmaper", cheminlangue) & " ?", INI.GetIni("commun", "apercu", cheminlangue), MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
                             Try
-                                ' This opens the PDF with whatever program Windows associates with
-                                ' it. Any failure is reported as the file not being found.
-                                Process.Start(sauvegarderDialog.FileName)
+                                ' This opens the PDF with the desktop's program for it, through
+                                ' xdg-open (Mono's Process.Start of the file itself fails). Any
+                                ' failure is reported as the file not being found.
+                                Process.Start("xdg-open", """" & sauvegarderDialog.FileName.Replace("\", "/") & """")
                             Catch
                                 MessageBox.Show("Le fichier PDF créé est introuvable.")
                             End Try

@@ -16,9 +16,10 @@ Partial Public Class Fenetre_Principale
 
             ' The PDF path comes from the save dialog, not from nom. Its last four characters are
             ' cut off before ".pdf" is added, so a dialog name "rapport.xyz" gives "rapport.pdf".
-            ' FileMode.Create replaces any file already at that path. The stream belongs to the
-            ' writer, and doc.Close at the end of the method closes it.
-            Dim writer As iTextSharp.text.pdf.PdfWriter = iTextSharp.text.pdf.PdfWriter.GetInstance(doc, New IO.FileStream(Strings.Left(sauvegarderDialog.FileName, sauvegarderDialog.FileName.Length - 4) & ".pdf", IO.FileMode.Create))
+            ' FileMode.Create replaces any file already at that path. doc.Close at the end of the
+            ' method does not close the stream (the package's writer only wraps it): it is closed after.
+            Dim flux As New IO.FileStream(Strings.Left(sauvegarderDialog.FileName, sauvegarderDialog.FileName.Length - 4) & ".pdf", IO.FileMode.Create)
+            Dim writer As iTextSharp.text.pdf.PdfWriter = iTextSharp.text.pdf.PdfWriter.GetInstance(doc, flux)
             ' Version selects the PDF author and subject metadata here, and the instrument type
             ' label printed further down.
             If (Module_Variables_Globales.Version = 0) Then
@@ -1530,9 +1531,10 @@ Partial Public Class Fenetre_Principale
                     End If
                 Next
             End If
-            ' Closing the document writes the PDF out and closes the file stream. If an exception
-            ' occurs earlier, this call is skipped.
+            ' Closing the document writes the PDF out, then the file stream is closed. If an
+            ' exception occurs earlier, these calls are skipped.
             doc.Close()
+            flux.Close()
         Catch ex As Exception
             ' The full exception text, stack trace included, is shown to the user, and the export
             ' stops where it failed.

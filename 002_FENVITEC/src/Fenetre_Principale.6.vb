@@ -88,8 +88,9 @@ Partial Public Class Fenetre_Principale
 
             If MessageBox.Show(INI.GetIni("save", "verif", Module_Variables_Globales.cheminlangue) & " ?", INI.GetIni("commun", "apercu", Module_Variables_Globales.cheminlangue), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 Try
-                    ' Opens the file with the program Windows associates with its extension.
-                    System.Diagnostics.Process.Start(saveFileDialog1.FileName)
+                    ' Opens the file with the desktop's program for its type, through xdg-open
+                    ' (Mono's Process.Start of the file itself fails).
+                    System.Diagnostics.Process.Start("xdg-open", """" & saveFileDialog1.FileName.Replace("\", "/") & """")
                 Catch
                     MessageBox.Show("Le fichier de valeurs créé est introuvable.")
                 End Try
@@ -149,9 +150,17 @@ Partial Public Class Fenetre_Principale
 
                     objPrintPrev.Document = Me.documentImpression
                     ' Printing happens from the preview window. Nothing is sent to the printer
-                    ' here. Mono's preview leaves its print button (tag 0) unwired: it prints here.
+                    ' here. Mono's preview leaves its print button (tag 0) unwired, and its document
+                    ' keeps the preview's print controller, which leaves a next preview blank and the button
+                    ' printing nowhere: both get a standard one here, and the button prints here.
+                    objPrintPrev.Document.PrintController = New Printing.StandardPrintController
                     For Each barre As ToolBar In objPrintPrev.Controls.OfType(Of ToolBar)()
-                        AddHandler barre.ButtonClick, Sub(s, a) If Equals(a.Button.Tag, 0) Then objPrintPrev.Document.Print()
+                        AddHandler barre.ButtonClick, Sub(s, a)
+                                                          If Equals(a.Button.Tag, 0) Then
+                                                              objPrintPrev.Document.PrintController = New Printing.StandardPrintController
+                                                              objPrintPrev.Document.Print()
+                                                          End If
+                                                      End Sub
                     Next
                     objPrintPrev.ShowDialog()
 

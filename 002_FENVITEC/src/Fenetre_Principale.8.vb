@@ -55,9 +55,17 @@ Partial Public Class Fenetre_Principale
                 documentGraphique.PrinterSettings = DialogueImpression.PrinterSettings
                 PrevisionImpression.Document = documentGraphique
                 ' The preview raises documentGraphique_PrintPage once for each page it
-                ' renders. Mono's preview leaves its print button (tag 0) unwired: it prints here.
+                ' renders. Mono's preview leaves its print button (tag 0) unwired, and its document
+                ' keeps the preview's print controller, which leaves a next preview blank and the button
+                ' printing nowhere: both get a standard one here, and the button prints here.
+                PrevisionImpression.Document.PrintController = New Printing.StandardPrintController
                 For Each barre As ToolBar In PrevisionImpression.Controls.OfType(Of ToolBar)()
-                    AddHandler barre.ButtonClick, Sub(s, a) If Equals(a.Button.Tag, 0) Then PrevisionImpression.Document.Print()
+                    AddHandler barre.ButtonClick, Sub(s, a)
+                                                      If Equals(a.Button.Tag, 0) Then
+                                                          PrevisionImpression.Document.PrintController = New Printing.StandardPrintController
+                                                          PrevisionImpression.Document.Print()
+                                                      End If
+                                                  End Sub
                 Next
                 PrevisionImpression.ShowDialog()
             End If

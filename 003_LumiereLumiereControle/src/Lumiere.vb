@@ -223,9 +223,7 @@ Public Class Lumiere
 
                     If controlType Is lamp.GetType() Then
                         Dim uneLumiere As Lumiere = DirectCast(ctrl, Lumiere)
-                        ' The test compares Name rather than references, so lamps that share a
-                        ' Name, including an empty one, skip each other.
-                        If Not uneLumiere.Name = Me.Name And uneLumiere.selection Then
+                        If uneLumiere IsNot Me And uneLumiere.selection Then
                             ' Each follower gets the raw offset and clamps it to its own
                             ' limits, so followers can end up at different sizes. Passing
                             ' False prevents recursion.
@@ -288,7 +286,7 @@ Public Class Lumiere
 
                         Dim uneLumiere As Lumiere = CType(ctrl, Lumiere)
 
-                        If Not uneLumiere.Name = Me.Name And uneLumiere.selection Then
+                        If uneLumiere IsNot Me And uneLumiere.selection Then
                             uneLumiere.ApplySameModifications(mouseMove)
 
                         End If
@@ -381,7 +379,7 @@ Public Class Lumiere
                 Do
                     If controlType Is lampVirtuelle.GetType() Then
                         Dim uneLumiere As Lumiere = CType(ctrl, Lumiere)
-                        If Not uneLumiere.Name = Me.Name And uneLumiere.selection Then
+                        If uneLumiere IsNot Me And uneLumiere.selection Then
                             ' Each follower receives the leader's clamped offset and then
                             ' clamps again against its own size.
                             uneLumiere.ApplySameTranslation(New Point(uneLumiere.Location.X + deltaX, uneLumiere.Location.Y + deltaY))
@@ -472,9 +470,11 @@ Public Class Lumiere
     End Sub
 
     ''' <summary>
-    ''' Losing focus clears the selection and hides every handle.
+    ''' Losing focus clears the selection and hides every handle, but for a Ctrl+click that adds
+    ''' another element to the selection.
     ''' </summary>
     Protected Overrides Sub OnLostFocus(ByVal e As System.EventArgs)
+        If CheckCTRLKeyPressed() Then Return
         boutonMouvement.ShowControl(False)
         For Each bouton As boutonRedim In boutonRedimension
             If bouton Is Nothing Then Else bouton.ShowControl(False)
@@ -503,7 +503,7 @@ Public Class Lumiere
                 Do
                     If controlType Is lampVirtuelle.GetType() Then
                         Dim uneLumiere As Lumiere = CType(ctrl, Lumiere)
-                        If Not uneLumiere.Name = Me.Name And uneLumiere.selection Then
+                        If uneLumiere IsNot Me And uneLumiere.selection Then
                             uneLumiere.UnSelectControl()
                             Exit Do
                         End If

@@ -13,6 +13,9 @@ Public Class boutonDeplac
         Me.Size = Me.BackgroundImage.Size
         Me.Visible = False
         controle = interactiveControl
+        ' Pressing the handle must not take the focus from the element, whose OnLostFocus would
+        ' clear the selection the move applies to.
+        SetStyle(ControlStyles.Selectable, False)
     End Sub
 
 #Region "Méthodes publiques"

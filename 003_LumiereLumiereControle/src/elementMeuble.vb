@@ -355,6 +355,8 @@ Public Class elementMeuble
             myPath.AddLine(0, CInt(Me.Height * 0.8), CInt(Me.Width * 0.8), CInt(Me.Height * 0.8))
             myPath.AddLine(CInt(Me.Width * 0.8), CInt(Me.Height * 0.8), CInt(Me.Width * 0.8), 0)
         End If
+        ' Closed, so that the Region built from it clips to the desk rather than to nothing.
+        myPath.CloseFigure()
 
         ' The outline is stroked first and the translucent fill is painted over it. Swapping the
         ' two calls changes how the inset border looks.
