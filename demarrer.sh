@@ -14,5 +14,15 @@ if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:98
   sleep 1
 fi
+# Printing goes through CUPS: its PDF back end (output in ~/PDF) stands in for a printer.
+if ! command -v cupsd >/dev/null || [ ! -f /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd ]; then
+  apt-get update -qq
+  DEBIAN_FRONTEND=noninteractive apt-get install -y -qq cups printer-driver-cups-pdf >/dev/null
+fi
+lpstat -r | grep -q "scheduler is running" || cupsd
+for i in $(seq 20); do lpstat -r | grep -q "scheduler is running" && break; sleep 0.5; done
+lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -v cups-pdf:/ -E -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd 2>/dev/null
+lpadmin -d PDF
+
 export MONO_IOMAP=all LANG=fr_FR.UTF-8 LD_PRELOAD="$PWD/stubs/Instrument/modemlines.so"
 exec mono 002_FENVITEC/src/bin/Debug/net48/FENVITEC.exe "$@"

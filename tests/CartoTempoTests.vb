@@ -5,12 +5,13 @@ Imports Lumiere.LumiereControle
 ' temporal chart and its tools, the guides and the display options. These tests pump messages a
 ' lot and answer the start message box themselves, so they run apart from the other classes,
 ' whose message boxes they would otherwise answer.
-<CollectionDefinition("CartoTempo", DisableParallelization:=False)>
+<CollectionDefinition("CartoTempo", DisableParallelization:=True)>
 Public Class CartoTempoCollection
 End Class
 
 <Collection("CartoTempo")>
 Public Class CartoTempoTests
+    Implements IDisposable
     Private Shared ReadOnly dossier As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "fenvitec_cartotempo")).FullName
 
     ' A mapping of 5 rows by 4 columns, 1 m apart, as tableau holds it column by column.
@@ -24,6 +25,7 @@ Public Class CartoTempoTests
         Module_Variables_Globales.typeActTempo = 0
         InstallerLangues()
         Dim p As New Fenetre_Principale()
+        principale = p
         ' The test host's command line reaches Fenetre_Principale_Load as a file to open: its
         ' message box is answered.
         Using minuteur As New Timer With {.Interval = 50}
@@ -57,6 +59,13 @@ Public Class CartoTempoTests
         Application.DoEvents()
         Return g
     End Function
+
+    Private principale As Fenetre_Principale
+
+    ' The main window goes with its document, without the closing questions.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If principale IsNot Nothing Then principale.Dispose()
+    End Sub
 
     Private Sub Attendre(ByVal condition As Func(Of Boolean))
         Dim fin = DateTime.Now.AddSeconds(30)

@@ -68,26 +68,49 @@ Public Class ElementsPlanTests
     <Fact>
     Public Sub Ajout_Lampe_Par_Le_Dialogue_Va_Sur_Le_Plan_Et_Dans_L_Arbre()
         Dim f = Document()
-        Valider(Of Fenetre_Ajout_Lampe)(Sub() f.boutonAjoutlampe.PerformClick(), Sub(d) d.textDescription.Text = "Plafonnier")
+        Valider(Of Fenetre_Ajout_Lampe)(Sub() f.boutonAjoutlampe.PerformClick(),
+                                        Sub(d)
+                                            d.textDescription.Text = "Plafonnier"
+                                            d.textTemp.Text = "abc"
+                                        End Sub)
 
         Dim lampe = f.PictureBox_Graphique.Controls.OfType(Of elementLampe)().Single()
-        Assert.Equal({"E1", "Plafonnier"}, {lampe.valeur, lampe.description})
+        Assert.Equal({"E1", "Plafonnier", "0"}, {lampe.valeur, lampe.description, CStr(lampe.tempCouleur)})
         Assert.Equal({"E1"}, Noms(f))
     End Sub
 
+    ' The rotation of an angular piece snaps down to a quarter turn: 135 is kept as 90.
     <Fact>
     Public Sub Ajout_Meuble_Angulaire_Garde_Sa_Rotation()
         Dim f = Document()
         Valider(Of Fenetre_Ajout_Meuble)(Sub() f.boutonAjoutMeuble.PerformClick(),
                                          Sub(d)
                                              d.radioAng.Checked = True
-                                             d.TrackBar1.Value = 90
+                                             d.TrackBar1.Value = 135
                                              GetType(TrackBar).GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d.TrackBar1, {EventArgs.Empty})
                                          End Sub)
 
         Dim meuble = f.PictureBox_Graphique.Controls.OfType(Of elementMeuble)().Single()
         Assert.Equal({CInt(styleMeuble.bureau), 90}, {CInt(meuble.skin), meuble.rotate})
         Assert.Equal({"P1"}, Noms(f))
+    End Sub
+
+    ' The preview of an angular piece draws its outline once its Region is set by a first paint.
+    <Fact>
+    Public Sub Apercu_Du_Meuble_Angulaire_Montre_Le_Bureau()
+        Dim f = Document()
+        Dim image As Bitmap = Nothing
+        Valider(Of Fenetre_Ajout_Meuble)(Sub() f.boutonAjoutMeuble.PerformClick(),
+                                         Sub(d)
+                                             d.radioAng.Checked = True
+                                             Dim apercu = d.pictureApercu.Controls.OfType(Of elementMeuble)().Single()
+                                             image = New Bitmap(apercu.Width, apercu.Height)
+                                             apercu.DrawToBitmap(image, New Rectangle(Point.Empty, image.Size))
+                                             apercu.DrawToBitmap(image, New Rectangle(Point.Empty, image.Size))
+                                         End Sub)
+
+        ' The outline of the left leg stands out from the plain area beside the desk.
+        Assert.NotEqual(image.GetPixel(image.Width * 3 \ 4, image.Height \ 4), image.GetPixel(1, image.Height \ 2))
     End Sub
 
     <Fact>
@@ -172,6 +195,44 @@ Public Class ElementsPlanTests
                      {"typedegrade", "couleur1", "couleur2", "couleur3", "couleur4"}.Select(Function(k) INI.GetIni("data", k, donnees)))
     End Sub
 
+    ' Two lamps selected together follow the move handle of one of them.
+    <Fact>
+    Public Sub La_Poignee_Deplace_Toute_La_Selection()
+        Dim f = Document()
+        Valider(Of Fenetre_Ajout_Lampe)(Sub() f.boutonAjoutlampe.PerformClick())
+        Valider(Of Fenetre_Ajout_Lampe)(Sub() f.boutonAjoutlampe.PerformClick())
+        Dim lampes = f.PictureBox_Graphique.Controls.OfType(Of elementLampe)().ToList()
+        lampes(1).Location = New Point(100, 0)
+        lampes(1).SelectControl()
+        ' As a Ctrl+click on the first one leaves it.
+        lampes(0).selection = True
+        Dim poignee = f.PictureBox_Graphique.Controls.OfType(Of boutonDeplac)().Single(Function(b) b.Visible)
+
+        Lever(poignee, "MouseDown", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Lever(poignee, "MouseMove", New MouseEventArgs(MouseButtons.Left, 0, 30, 20, 0))
+        Lever(poignee, "MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 30, 20, 0))
+
+        Assert.Equal({New Point(30, 20), New Point(130, 20)}, lampes.Select(Function(l) l.Location))
+    End Sub
+
+    <Fact>
+    Public Sub Annuler_Le_Degrade_Laisse_Data_Ini()
+        Dim f = Document()
+        Dim donnees = Path.Combine(dossier, "data.ini")
+        Dim avant = File.ReadAllText(donnees)
+        Using minuteur As New Timer With {.Interval = 100}
+            AddHandler minuteur.Tick, Sub()
+                                          Dim d = Application.OpenForms.OfType(Of Fenetre_Fond_Picture)().FirstOrDefault()
+                                          If d Is Nothing OrElse Not d.Visible Then Return
+                                          d.pict1.BackColor = Color.Red
+                                          d.boutonAnnul.PerformClick()
+                                      End Sub
+            minuteur.Start()
+            Lever(f.picture_tempo_graph, "MouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 10, 10, 0))
+        End Using
+        Assert.Equal(avant, File.ReadAllText(donnees))
+    End Sub
+
     <Fact>
     Public Sub Langues_Retraduit_La_Fenetre()
         Dim f = Document()
@@ -183,18 +244,8 @@ Public Class ElementsPlanTests
         Assert.Equal(INI.GetIni("fenetre", "copier", anglais), f.CopierLelementTool.Text)
         Assert.Equal(INI.GetIni("fenetre", "lampes", anglais), f.checkLampe.Text)
         Assert.NotEqual(INI.GetIni("fenetre", "lampes", Path.Combine(Application.StartupPath, "langues", "Français.ini")), f.checkLampe.Text)
-    End Sub
-    <Fact>
-    Public Sub ZZEssaiPeinture()
-        Dim f = Document()
-        f.WindowState = FormWindowState.Maximized
-        Dim n = 0
-        AddHandler f.PictureBox_Graphique.Paint, Sub() n += 1
-        Dim t = DateTime.Now
-        While (DateTime.Now - t).TotalSeconds < 3
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        End While
-        Console.WriteLine("peintures " & n & " taille " & f.PictureBox_Graphique.Size.ToString())
+        For Each item As ToolStripMenuItem In p.Languesmenu.DropDownItems
+            If item.Text = "Français" Then item.PerformClick()
+        Next
     End Sub
 End Class

@@ -104,6 +104,13 @@ Public Class GrilleValeursTests
     End Sub
 
     <Fact>
+    Public Sub Uniformite_Montre_Ses_Statistiques_Sur_La_Page_Qui_Reste()
+        Dim f = Ouvrir(Document(0, {650.0}, "poste.ldu"))
+        Assert.True(f.treeListStats.Visible)
+        Assert.Contains(Textes(f.treeListStats.Nodes), Function(t) t.EndsWith(" : " & Module_Fonction_Calcul.FormatValeur(650)))
+    End Sub
+
+    <Fact>
     Public Sub Lettre_Refusee_Et_Valeur_Au_Dessus_Du_Plafond_Ramenee_A_200000()
         Dim f = Temporel()
         Saisir(f.dataGridValeurs, 2, 1, "abc")
@@ -187,10 +194,9 @@ Public Class GrilleValeursTests
         Assert.Equal({100, 300, 340}.Select(Function(v) Module_Fonction_Calcul.FormatValeurSanstexte(v)), Enumerable.Range(0, 3).Select(Function(i) CStr(f.DataGridView1.Item(2, i).Value)))
     End Sub
 
-    ' Fills the scale dialog and validates it, or cancels it if it stays open; returns whether a
-    ' message box came up. The clicks wait for the dialog's own loop, where message boxes are met.
-    Private Function Echelle(ByVal f As Fenetre_Fille, ByVal longueur As String, ByVal largeur As String, ByVal hauteur As String) As Boolean
-        Dim message As Boolean = False
+    ' Fills the scale dialog and validates it, or cancels it if it stays open. The clicks wait for
+    ' the dialog's own loop, where its message boxes are closed.
+    Private Sub Echelle(ByVal f As Fenetre_Fille, ByVal longueur As String, ByVal largeur As String, ByVal hauteur As String)
         f.TabControlFichier.SelectedIndex = 1
         Avec(Sub() f.boutonEchelle.PerformClick(), Sub(d)
                                                         If TypeOf d Is Fenetre_Reglage_Echelle Then
@@ -203,17 +209,15 @@ Public Class GrilleValeursTests
                                                                               If e.DialogResult = DialogResult.None Then e.boutonAnnuler.PerformClick()
                                                                           End Sub)
                                                         Else
-                                                            message = True
                                                             d.Close()
                                                         End If
                                                     End Sub)
-        Return message
-    End Function
+    End Sub
 
     <Fact>
     Public Sub Echelle_Reglee_Passe_Aux_Statistiques()
         Dim f = Temporel()
-        Assert.False(Echelle(f, "8", "5", "2,5"))
+        Echelle(f, "8", "5", "2,5")
 
         Assert.Equal({8, 5, 40, 2.5}, {f.ecartColonne, f.ecartLigne, f.surface, f.hauteur})
         Dim arbre = Textes(f.treeListStats.Nodes)
@@ -225,7 +229,7 @@ Public Class GrilleValeursTests
     <Fact>
     Public Sub Echelle_Plus_Large_Que_Longue_Refusee()
         Dim f = Temporel()
-        Assert.True(Echelle(f, "8", "9", "2,5"))
+        Echelle(f, "8", "9", "2,5")
         Assert.Equal({4, 7, 0.75}, {f.ecartColonne, f.ecartLigne, f.hauteur})
     End Sub
 

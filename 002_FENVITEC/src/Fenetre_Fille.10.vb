@@ -122,9 +122,11 @@ Partial Public Class Fenetre_Fille
                     PictureBox_Graphique.BackColor = Color.White
                     ' Page 2 is disposed before page 0 because disposing a page removes it from
                     ' TabPages and shifts the later indices down. After both calls, the page that
-                    ' was at index 1 is the only one left, at index 0.
+                    ' was at index 1 is the only one left, at index 0. Mono's TabControl leaves it
+                    ' hidden, as it was not the selected page, so it is shown here.
                     TabControlFichier.TabPages(2).Dispose()
                     TabControlFichier.TabPages(0).Dispose()
+                    TabControlFichier.TabPages(0).Show()
                 Else
                     ' The hidden buttons share a position with boutonGuide. The visible row is
                     ' boutonPorte, boutonReglageCarto, reglcarto, boutonGuide, boutonAffiche, each
