@@ -39,6 +39,7 @@ Public Class CommunicationTests
             If IO.File.Exists(Port) Then Exit For
             Threading.Thread.Sleep(100)
         Next
+        Installation.Reponse = DialogResult.Yes
         fenetre.Show()
         repondeur.Start()
     End Sub
@@ -50,6 +51,11 @@ Public Class CommunicationTests
             Process.Start("kill", CStr(instrument.Id)).WaitForExit()
             instrument.WaitForExit(5000)
         End If
+        Installation.Reponse = DialogResult.OK
+        For i = 1 To 50
+            If Not IO.File.Exists(Port) Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
         IO.Directory.Delete(dossier, True)
     End Sub
 

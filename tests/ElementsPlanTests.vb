@@ -151,15 +151,16 @@ Public Class ElementsPlanTests
     Public Sub Modifier_Change_La_Lampe_Selectionnee()
         Dim f = Document()
         Valider(Of Fenetre_Ajout_Lampe)(Sub() f.boutonAjoutlampe.PerformClick(), Sub(d) d.textDescription.Text = "Applique")
+        Dim lu As String = Nothing
         Valider(Of Fenetre_Ajout_Lampe)(Sub() f.ModifierLelementTool.PerformClick(),
                                         Sub(d)
-                                            Assert.Equal("Applique", d.textDescription.Text)
+                                            lu = d.textDescription.Text
                                             d.textDescription.Text = "Plafonnier"
                                             d.radioRect.Checked = True
                                         End Sub)
 
         Dim lampe = f.PictureBox_Graphique.Controls.OfType(Of elementLampe)().Single()
-        Assert.Equal({"Plafonnier", CStr(stylesLampes.neon)}, {lampe.description, CStr(lampe.skin)})
+        Assert.Equal({"Applique", "Plafonnier", CStr(stylesLampes.neon)}, {lu, lampe.description, CStr(lampe.skin)})
     End Sub
 
     <Fact>
@@ -220,16 +221,19 @@ Public Class ElementsPlanTests
         Dim f = Document()
         Dim donnees = Path.Combine(dossier, "data.ini")
         Dim avant = File.ReadAllText(donnees)
+        Dim annule As Boolean
         Using minuteur As New Timer With {.Interval = 100}
             AddHandler minuteur.Tick, Sub()
                                           Dim d = Application.OpenForms.OfType(Of Fenetre_Fond_Picture)().FirstOrDefault()
-                                          If d Is Nothing OrElse Not d.Visible Then Return
+                                          If d Is Nothing OrElse annule OrElse Not d.Visible Then Return
+                                          annule = True
                                           d.pict1.BackColor = Color.Red
                                           d.boutonAnnul.PerformClick()
                                       End Sub
             minuteur.Start()
             Lever(f.picture_tempo_graph, "MouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 10, 10, 0))
         End Using
+        Assert.True(annule)
         Assert.Equal(avant, File.ReadAllText(donnees))
     End Sub
 

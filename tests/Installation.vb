@@ -6,9 +6,10 @@ Imports System.IO
 ' Fenetre_Principale reads its language files from Application.StartupPath\langues, which in a
 ' test run is the test host's folder: the files that ship with the program are put there once.
 ' The test host's own command line reaches the program as a file to open, and its message boxes
-' would wait for a click: FermerLesMessages answers each one with OK and keeps its caption.
+' would wait for a click: FermerLesMessages answers each one with Reponse and keeps its caption.
 Public Module Installation
     Public Messages As New List(Of String)
+    Public Reponse As DialogResult = DialogResult.OK
     Private minuterie As Timer
 
     Public Sub InstallerLangues()
@@ -26,7 +27,7 @@ Public Module Installation
                                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                            If f.GetType().Name = "MessageBoxForm" Then
                                                Messages.Add(f.Text)
-                                               f.DialogResult = DialogResult.OK
+                                               f.DialogResult = Reponse
                                            End If
                                        Next
                                    End Sub
