@@ -23,6 +23,8 @@ lpstat -r | grep -q "scheduler is running" || cupsd
 for i in $(seq 20); do lpstat -r | grep -q "scheduler is running" && break; sleep 0.5; done
 lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -v cups-pdf:/ -E -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd 2>/dev/null
 lpadmin -d PDF
+# The exported values file is opened with the desktop's own program.
+command -v xdg-open >/dev/null || DEBIAN_FRONTEND=noninteractive apt-get install -y -qq xdg-utils >/dev/null
 
 export MONO_IOMAP=all LANG=fr_FR.UTF-8 LD_PRELOAD="$PWD/stubs/Instrument/modemlines.so"
 exec mono 002_FENVITEC/src/bin/Debug/net48/FENVITEC.exe "$@"
