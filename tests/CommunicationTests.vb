@@ -27,7 +27,7 @@ Public Class CommunicationTests
             "decalage -3600",
             "uniformite 1 14/03/2024 09:12:30 95", "412 398 405",
             "temporelle 1 15/03/2024 08:00:00 10", "320 -1 325",
-            "cartographie 1 2.5 1.5", "300 310", "305 318"})
+            "cartographie 1 2.5 1.5", "300 310 320", "305 318 326"})
         IO.File.WriteAllLines(IO.Path.Combine(dossier, "data.ini"), {"[data]", "COM=" & Port})
         Module_Variables_Globales.dir = dossier
         Module_Variables_Globales.dirReleve = dossier
@@ -138,13 +138,30 @@ Public Class CommunicationTests
             c.ReadBytes(8 + 4)
             Assert.Equal({1.5F, 2.5F}, {c.ReadSingle(), c.ReadSingle()})
             c.ReadBytes(4 * 2)
-            Assert.Equal(4, c.ReadInt32())
-            ' Each point: row, column, the reading, a zero, the reading again.
-            For Each point In {({0, 0, 300.0F}), ({0, 1, 310.0F}), ({1, 0, 305.0F}), ({1, 1, 318.0F})}
+            Assert.Equal(6, c.ReadInt32())
+            ' Each point, column by column: row, column (from 1), the reading, a zero, the reading again.
+            For Each point In {({1, 1, 300.0F}), ({2, 1, 305.0F}), ({1, 2, 310.0F}), ({2, 2, 318.0F}), ({1, 3, 320.0F}), ({2, 3, 326.0F})}
                 Assert.Equal({CInt(point(0)), CInt(point(1))}, {c.ReadInt32(), c.ReadInt32()})
                 Assert.Equal({point(2), 0.0F, point(2)}, {c.ReadSingle(), c.ReadSingle(), c.ReadSingle()})
             Next
+            ' The highest column and row counters, as nbcolonne and nbligne.
+            Assert.Equal({3, 2}, {c.ReadInt32(), c.ReadInt32()})
         End Using
+
+        ' Opened as the campaign list opens it: 2 rows by 3 columns (held as last indices), every reading.
+        Dim principale As New Fenetre_Principale()
+        principale.Show()
+        Dim carte As New Fenetre_Fille
+        Assert.True(carte.LectureDepuisFichier(IO.Path.Combine(dossier, "c_1_essai.ldc")))
+        carte.SaveTableauValeurs(carte.listProv)
+        carte.MdiParent = principale
+        carte.type = 1
+        carte.Show()
+        Application.DoEvents()
+        Assert.Equal({1, 2}, {carte.nbligne, carte.nbcolonne})
+        Assert.Equal({300.0, 305, 310, 318, 320, 326}, carte.tableau.OrderBy(Function(v) v))
+        Assert.Equal({300.0, 305, 310, 318, 320, 326}, carte.dataGridValeurs.Rows.Cast(Of DataGridViewRow).Select(Function(r) CDbl(r.Cells(2).Value)).OrderBy(Function(v) v))
+        principale.Dispose()
     End Sub
 
     ' The steps of boutonViderMemoire_Click past its Yes/No box, which another test's timer may

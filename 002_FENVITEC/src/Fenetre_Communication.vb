@@ -786,11 +786,11 @@ Public Class Fenetre_Communication
                     index2 = index2 - 1
                 End If
 
-                'Enregistrer le compteur "boucle 2" :
-                bin.Write(CInt(index1))
-
                 'Enregistrer le compteur "boucle 1" :
                 bin.Write(CInt(index2))
+
+                'Enregistrer le compteur "boucle 2" :
+                bin.Write(CInt(index1))
 
                 'Enregistrer l'ordonnée Y :
                 bin.Write(0.0!)

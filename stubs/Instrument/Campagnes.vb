@@ -28,7 +28,7 @@ Public Class Campagne
     ''' &amp;HBB (31 + 4·S): marker, unit, step u16, date, time, min, max, mean, uniformity, S u16,
     ''' S readings float32, end byte.
     ''' &amp;HCC (13 + 8·S): marker, unit, two spacings float32, S u16, then per point row u16, column
-    ''' u16 (from 0) and reading float32, end byte.
+    ''' u16 (from 1) and reading float32, column by column, end byte.
     ''' Date is day * 1000000 + month * 10000 + year, time hour * 10000 + minute * 100 + second.
     ''' The end byte is the XOR of the record's other bytes.
     ''' </summary>
@@ -46,10 +46,10 @@ Public Class Campagne
             ecrivain.Write(Ecart1)
             ecrivain.Write(Ecart2)
             ecrivain.Write(CUShort(releves.Count))
-            For rang = 0 To Lignes.Count - 1
-                For colonne = 0 To Lignes(rang).Length - 1
-                    ecrivain.Write(CUShort(rang))
-                    ecrivain.Write(CUShort(colonne))
+            For colonne = 0 To Lignes(0).Length - 1
+                For rang = 0 To Lignes.Count - 1
+                    ecrivain.Write(CUShort(rang + 1))
+                    ecrivain.Write(CUShort(colonne + 1))
                     ecrivain.Write(Lignes(rang)(colonne))
                 Next
             Next
