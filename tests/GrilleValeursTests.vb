@@ -27,7 +27,7 @@ Public Class GrilleValeursTests
     ' A document of 4 rows 2 m apart by 3 columns 1.5 m apart, saved as the program saves it.
     Private Function Document(ByVal typeFich As Integer, ByVal valeurs() As Double, ByVal nom As String) As String
         ' The unit is the program's shared setting, which a file opened before may have changed.
-        Module_Variables_Globales.uniteRel = unite.lux
+        Module_Variables_Globales.uniteRel = Module_Variables_Globales.unite.lux
         Dim f As New Fenetre_Fille With {.typeFich = typeFich, .nbrValeur = valeurs.Length, .tableau = valeurs, .Text = "Bureau",
             .tableauCom = valeurs.Select(Function(v) "").ToArray(), .commentaireGlobale = "",
             .nomCli = "", .adresse1Cli = "", .adresse2Cli = "", .cpCli = "", .adresse3Cli = "", .observaCli = "",
