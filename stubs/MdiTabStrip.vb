@@ -1,8 +1,8 @@
 ' Stands in for the third-party MDI tab strip (class MdiTabStrip.MdiTabStrip) of the main window,
 ' which no package registry serves: a strip on an MDI parent form with one tab per open child
 ' window, titled with the child's Text, added when the child is first activated and removed when it
-' closes; clicking a tab activates that child. The tabs scroll when AutoScroll is set and they
-' overflow. MdiNewTabImage and NewTabToolTipText are held only: the callers set no image, so no
+' is closed or disposed; clicking a tab activates that child. The tabs scroll when AutoScroll is set
+' and they overflow. MdiNewTabImage and NewTabToolTipText are held only: the callers set no image, so no
 ' new-tab button is drawn.
 
 Namespace MdiTabStrip
@@ -41,10 +41,10 @@ Namespace MdiTabStrip
             If f IsNot Nothing AndAlso Not onglets.Contains(f) Then
                 onglets.Add(f)
                 AddHandler f.TextChanged, Sub(s, a) Actualiser()
-                AddHandler f.FormClosed, Sub(s, a)
-                                             onglets.Remove(f)
-                                             Actualiser()
-                                         End Sub
+                AddHandler f.Disposed, Sub(s, a)
+                                           onglets.Remove(f)
+                                           Actualiser()
+                                       End Sub
             End If
             Actualiser()
         End Sub

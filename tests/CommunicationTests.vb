@@ -28,7 +28,7 @@ Public Class CommunicationTests
             "uniformite 1 14/03/2024 09:12:30 95", "412 398 405",
             "temporelle 1 15/03/2024 08:00:00 10", "320 -1 325",
             "cartographie 1 2.5 1.5", "300 310 320", "305 318 326"})
-        IO.File.WriteAllLines(IO.Path.Combine(dossier, "data.ini"), {"[data]", "COM=" & Port})
+        IO.File.WriteAllLines(IO.Path.Combine(dossier, "data.ini"), {"[data]", "COM=" & Port, "dossierreleve=" & dossier})
         Module_Variables_Globales.dir = dossier
         Module_Variables_Globales.dirReleve = dossier
         Module_Variables_Globales.cheminlangue = IO.Path.Combine(racine, "002_FENVITEC/src/langues/Français.ini")
@@ -161,6 +161,42 @@ Public Class CommunicationTests
         Assert.Equal({1, 2}, {carte.nbligne, carte.nbcolonne})
         Assert.Equal({300.0, 305, 310, 318, 320, 326}, carte.tableau.OrderBy(Function(v) v))
         Assert.Equal({300.0, 305, 310, 318, 320, 326}, carte.dataGridValeurs.Rows.Cast(Of DataGridViewRow).Select(Function(r) CDbl(r.Cells(2).Value)).OrderBy(Function(v) v))
+        principale.Dispose()
+    End Sub
+
+    ' LX200 > Déchargement, twice: each time a new window connects and downloads ("save and
+    ' show"), then the campaign list opens and the explorer panel lists the files.
+    <Fact>
+    Public Sub Dechargement_Du_Menu_Montre_Les_Campagnes_A_Chaque_Fois()
+        InstallerLangues()
+        Dim principale As New Fenetre_Principale()
+        principale.Show()
+        Dim occupe As Boolean
+        Using minuteur As New Timer With {.Interval = 100}
+            AddHandler minuteur.Tick, Sub()
+                                          Dim d = Application.OpenForms.OfType(Of Fenetre_Communication)().FirstOrDefault(Function(c) c IsNot fenetre AndAlso c.Visible)
+                                          If d Is Nothing OrElse occupe Then Return
+                                          occupe = True
+                                          Dim connexion = CType(d.Controls.Find("boutonConnexPort", True)(0), Button)
+                                          If connexion.Enabled Then
+                                              connexion.PerformClick()
+                                              CType(d.Controls.Find("GlassButton1", True)(0), Button).PerformClick()
+                                          Else
+                                              d.Close()
+                                          End If
+                                      End Sub
+            minuteur.Start()
+            For fois = 1 To 2
+                principale.MenuDechargement.PerformClick()
+                occupe = False
+                Assert.Equal(fois, Application.OpenForms.OfType(Of Fenetre_Liste_Campagne_Transfert)().Count())
+            Next
+        End Using
+
+        Assert.Contains("t_1_essai.ldt", principale.treeFichiers.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text))
+        For Each liste In Application.OpenForms.OfType(Of Fenetre_Liste_Campagne_Transfert)().ToList()
+            liste.Close()
+        Next
         principale.Dispose()
     End Sub
 

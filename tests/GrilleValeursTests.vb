@@ -180,6 +180,21 @@ Public Class GrilleValeursTests
         Assert.Equal("263", f.dataGridValeurs.Item(4, 5).Value)
     End Sub
 
+    ' Exporter > valeurs on a map whose point without value was replaced when it opened: a line
+    ' a point, the replaced value where the point has one, no field where it has none.
+    <Fact>
+    Public Sub Export_Des_Valeurs_D_Une_Carte_A_Valeur_Remplacee()
+        Dim f = Ouvrir(Document(2, salle, "salle.ldc"), Sub(d) CType(d, Fenetre_Non_Valeur).boutonValid.PerformClick())
+        Avec(Sub() principale.ExportValeurMenu.PerformClick(), Sub(d)
+                                                                    If d.GetType().Name = "MessageBoxForm" Then d.Close() Else CType(d.AcceptButton, Button).PerformClick()
+                                                                End Sub)
+
+        Dim lignes = IO.File.ReadAllLines(IO.Directory.GetFiles(IO.Path.Combine(dossier, "export")).Single(), Text.Encoding.Default)
+        Assert.Equal(13, lignes.Length)
+        Assert.EndsWith(vbTab & "263", lignes(6))
+        Assert.Equal(lignes(0).Split(vbTab).Length - 1, lignes(1).Split(vbTab).Length)
+    End Sub
+
     <Fact>
     Public Sub Ordre_Des_Valeurs_Choisi_Sur_Un_Releve_Telecharge()
         Dim f = Ouvrir(Telecharge(Document(2, salle.Select(Function(v) If(v = 0, 310, v)).ToArray(), "salle.ldc")))

@@ -97,6 +97,25 @@ Public Class LectureFichierTests
         VerifierCommun(g)
     End Sub
 
+    ' The statistics a file holds are the instrument's: a temporal record shows them beside those
+    ' computed from its readings.
+    <Fact>
+    Public Sub Temporel_Montre_Les_Statistiques_De_L_Appareil()
+        Module_Variables_Globales.uniteRel = Module_Variables_Globales.unite.lux
+        Dim g = Rouvrir(Releve(1, {120, 80.5, 300}), "ldt")
+        Assert.Equal(0, Dialogues(Sub() g.Show()))
+        Dim fin = DateTime.Now.AddSeconds(20)
+        While g.dataGridValeurs.RowCount < 3 AndAlso DateTime.Now < fin
+            Application.DoEvents()
+        End While
+
+        Assert.Equal({80.5, 300, 100, 650}, {g.min, g.max, g.minapp, g.maxapp})
+        Dim appareil = g.treeListStats.Nodes(0).Nodes.Cast(Of HybridTools.Forms.TreeListNode)().SelectMany(Function(n) n.Nodes.Cast(Of HybridTools.Forms.TreeListNode)()).Select(Function(n) n.Text)
+        Assert.Contains(appareil, Function(t) t.EndsWith(": " & Module_Fonction_Calcul.FormatValeur(100)))
+        Assert.Contains(appareil, Function(t) t.EndsWith(": " & Module_Fonction_Calcul.FormatValeur(650)))
+        g.Dispose()
+    End Sub
+
     ' Rows and columns as Fenetre_Fille_Load reads them: counts and spacing between points.
     Private Sub VerifierCarto(ByVal g As Fenetre_Fille)
         Assert.Equal({3, 2}, {g.nbligne, g.nbcolonne})

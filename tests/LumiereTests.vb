@@ -49,6 +49,34 @@ Public Class LumiereTests
         Assert.Equal(New Rectangle(20, 30, 10, 10), l.Bounds)
     End Sub
 
+    ' A lamp grown from 80 x 80 to 160 x 140 by its bottom-right handle is painted whole on the
+    ' screen, past its first 80 x 80.
+    <Fact>
+    Public Sub Poignee_Agrandit_La_Lampe_Peinte_En_Entier()
+        Using plan As New Form With {.Size = New Size(500, 500), .BackColor = Color.White, .StartPosition = FormStartPosition.Manual, .Location = New Point(0, 0)}
+            plan.Show()
+            Dim l = LampeDans(plan, 20, 30)
+            l.SelectControl()
+            l.Refresh()
+            Dim poignee = plan.Controls.OfType(Of Lumiere.LumiereControle.boutonRedim)().Single(Function(b) b.Location = New Point(96, 106))
+            For Each evenement In {"MouseDown", "MouseMove", "MouseUp"}
+                GetType(Control).GetMethod("On" & evenement, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(poignee, {New MouseEventArgs(MouseButtons.Left, 1, If(evenement = "MouseDown", 0, 80), If(evenement = "MouseDown", 0, 60), 0)})
+            Next
+            Assert.Equal(New Size(160, 140), l.Size)
+            l.Refresh()
+            Application.DoEvents()
+
+            Using ecran As New Bitmap(160, 140)
+                Using g = Graphics.FromImage(ecran)
+                    g.CopyFromScreen(l.PointToScreen(Point.Empty), Point.Empty, ecran.Size)
+                End Using
+                ' Inside the bulb, past the first 80 px as within them, the plan shows through.
+                Assert.Equal(ecran.GetPixel(40, 70), ecran.GetPixel(120, 70))
+                Assert.Equal(ecran.GetPixel(80, 40), ecran.GetPixel(80, 110))
+            End Using
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Clic_Sans_Ctrl_Deselectionne_Les_Autres_Lampes()
         Dim plan As New Panel With {.Size = New Size(500, 500)}

@@ -3,8 +3,8 @@ Imports Lumiere.LumiereControle
 
 ' The reports and settings of the main window, each run from its menu or button as a person runs
 ' it, a timer answering the dialogs it opens: the values export, the PDF report, the printed
-' report and values table, the print header and footer, the records folder, the client and
-' campaign dialogs, and About.
+' report and values table, the print header and footer, the records folder and its explorer
+' panel, Enregistrer, Fermer, the client and campaign dialogs, and About.
 Public Class RapportsTests
     Private ReadOnly dossier As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
     Private p As Fenetre_Principale
@@ -224,7 +224,7 @@ Public Class RapportsTests
         Ouvrir(0, {})
         Dim nouveau = Directory.CreateDirectory(Path.Combine(dossier, "campagnes")).FullName
         File.Copy(g.cheminFichier, Path.Combine(nouveau, "salle.ldu"))
-        Dim noeuds = Function() p.treeFichiers.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text.TrimStart("/"c)).ToArray()
+        Dim noeuds = Function() p.treeFichiers.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray()
 
         Repondre(Sub() p.menuDossierSauvegarde.PerformClick(), Choisir(nouveau))
         Assert.Equal(nouveau, Module_Variables_Globales.dirReleve)
@@ -280,6 +280,94 @@ Public Class RapportsTests
         Assert.True(relu.LectureDepuisFichier(g.cheminFichier))
         Assert.Equal({"Salle 12", "LX-2045", "CEL-77", "02/01/2024", "CERT-991", "REF-A"},
                      {relu.commentaireGlobale, relu.numSerieAppareil, relu.numSerieCellule, relu.dateEtalonnage, relu.numeroCertificat, relu.referenceFichier})
+    End Sub
+
+    ' The explorer panel listed again from the records folder, as a save or a download lists it.
+    Private Function Panneau() As IEnumerable(Of TreeNode)
+        p.treeFichiers.Nodes.Clear()
+        Dim lister As New ListerRepertoire(p.treeFichiers)
+        lister.ListerMesRepertoire(dossier, Nothing)
+        Return p.treeFichiers.Nodes.Cast(Of TreeNode)()
+    End Function
+
+    ' A double-click on noeud in the explorer panel, its question answered Yes; returns the
+    ' active document.
+    Private Function DoubleCliquer(ByVal noeud As TreeNode, ByVal ParamArray reponses() As Action(Of Form)) As Fenetre_Fille
+        p.treeFichiers.SelectedNode = noeud
+        Installation.Reponse = DialogResult.Yes
+        Try
+            Repondre(Sub() GetType(TreeView).GetMethod("OnNodeMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p.treeFichiers, {New TreeNodeMouseClickEventArgs(noeud, MouseButtons.Left, 2, 0, 0)}), reponses)
+        Finally
+            Installation.Reponse = DialogResult.OK
+        End Try
+        Return p.ActiveMdiChild
+    End Function
+
+    <Fact>
+    Public Sub Explorateur_NomsSansSeparateur_DoubleClicOuvreSousCeNom()
+        Ouvrir(1, {120, 80.5, 300})
+        File.Copy(g.cheminFichier, Path.Combine(Directory.CreateDirectory(Path.Combine(dossier, "lyon")).FullName, "salle.ldt"))
+
+        Dim noeuds = Panneau()
+        Assert.Equal({"bureau.ldt", "export", "lyon"}, noeuds.Select(Function(n) n.Text).OrderBy(Function(t) t))
+        Dim salle = noeuds.Single(Function(n) n.Text = "lyon").Nodes(0)
+        Assert.Equal("salle.ldt", salle.Text)
+        Assert.Equal("salle.ldt", DoubleCliquer(salle).Text)
+    End Sub
+
+    ' A backup opened from the panel asks for a new name and opens the copy made under it.
+    <Fact>
+    Public Sub Explorateur_SauvegardeBackOuverteSousUnNouveauNom()
+        Ouvrir(1, {120, 80.5, 300})
+        File.Copy(g.cheminFichier, Path.Combine(Directory.CreateDirectory(Path.Combine(dossier, "backup")).FullName, "back_bureau.ldt"))
+
+        Dim back = Panneau().Single(Function(n) n.Text = "backup").Nodes(0)
+        Dim f = DoubleCliquer(back, Sub(d)
+                                        d.Controls.Find("textBoxNom", True)(0).Text = "copie"
+                                        Valider(d)
+                                    End Sub)
+
+        Assert.Equal("copie.ldc", f.Text)
+        Assert.True(File.Exists(Path.Combine(dossier, "copie.ldc")))
+    End Sub
+
+    ' Enregistrer from the toolbar, then from the Fichier menu: the first asks where (the records
+    ' folder), the second writes that file again without asking.
+    <Fact>
+    Public Sub Enregistrer_LaSecondeFoisReecritLeFichierDeLaPremiere()
+        Ouvrir(1, {120, 80.5, 300})
+        Dim depart = Directory.GetCurrentDirectory()
+        Installation.Reponse = DialogResult.Yes
+        Try
+            For Each bouton As ToolStripItem In {p.boutonEnregistrer, p.EnregistrerTool}
+                g.DejaSave = False
+                g.commentaireGlobale = "premier"
+                Assert.Equal(1, Repondre(Sub() bouton.PerformClick(), AddressOf Accepter))
+                g.commentaireGlobale = "second"
+                Assert.Equal(0, Repondre(Sub() bouton.PerformClick()))
+
+                Dim relu As New Fenetre_Fille With {.typeFich = 1}
+                Assert.True(relu.LectureDepuisFichier(Path.Combine(dossier, "bureau.ldt")))
+                Assert.Equal("second", relu.commentaireGlobale)
+                Assert.False(File.Exists(Path.Combine(depart, "bureau.ldt")))
+            Next
+        Finally
+            Installation.Reponse = DialogResult.OK
+            Directory.SetCurrentDirectory(depart)
+        End Try
+    End Sub
+
+    ' Fichier > Fermer on one of two documents leaves the tab of the other.
+    <Fact>
+    Public Sub Fermer_Retire_L_Onglet_Du_Document()
+        Ouvrir(1, {120, 80.5, 300})
+        DoubleCliquer(Panneau().Single(Function(n) n.Text = "bureau.ldt"))
+        Dim onglets = CType(GetType(MdiTabStrip.MdiTabStrip).GetField("onglets", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(p.MdiTabStrip1), List(Of Form))
+        Assert.Equal(2, onglets.Count)
+
+        p.MenuFermer.PerformClick()
+
+        Assert.Equal({g}, onglets)
     End Sub
 
     <Fact>

@@ -59,6 +59,8 @@ Partial Public Class Fenetre_Fille
                 max = lecteur.ReadSingle()
                 moy = lecteur.ReadSingle()
                 uniformite = lecteur.ReadSingle()
+                ' The file's figures are the instrument's; Fenetre_Fille_Load recomputes min to uniformite.
+                minapp = min : maxapp = max : moyapp = moy : uniapp = uniformite
 
                 'Lecture du graphique
                 '--------------------------------------------------------------------

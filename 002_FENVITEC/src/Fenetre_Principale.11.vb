@@ -171,6 +171,8 @@ Partial Public Class Fenetre_Principale
                 Dim listeRep2 As ListerRepertoire
 
 B2:             If boiteSauvegarder.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    ' The dialog's folder becomes the current one, as on Windows: the saves without it land there.
+                    ChDir(Path.GetDirectoryName(boiteSauvegarder.FileName))
                     ' This check repeats after each OK, so the dialog keeps reopening until the
                     ' name differs or the user cancels.
                     If Module_Fonction_Calcul.RecupereRepertoire(fenFille.cheminFichier) = "mples" AndAlso boiteSauvegarder.FileName = fenFille.cheminFichier Then

@@ -253,9 +253,7 @@ Partial Public Class Fenetre_Principale
 
     Private Sub MenuDechargement_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _
         MenuDechargement.Click
-        ' This opens the default form instance modally, so the same instance is reused on every
-        ' call.
-        Fenetre_Communication.ShowDialog()
+        boutonDecharge_Click(sender, e)
     End Sub
 
     Private Sub ConfigurationsMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _

@@ -44,6 +44,8 @@ Partial Public Class Fenetre_Principale
             If f.DejaSave Then GoTo actions
 respsauvegarder:
             If boiteSauvegarder.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ' The dialog's folder becomes the current one, as on Windows: the saves without it land there.
+                ChDir(Path.GetDirectoryName(boiteSauvegarder.FileName))
 
                 ' When the current file's folder, as returned by RecupereRepertoire, is "mples"
                 ' and the chosen path is that same file, the user is warned and the dialog

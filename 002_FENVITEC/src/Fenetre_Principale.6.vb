@@ -69,7 +69,7 @@ Partial Public Class Fenetre_Principale
                         ' culture. An empty cell there adds no tab, so that row has one field
                         ' fewer than the header.
                         If k = 2 Or k = 4 Then
-                            If fi.dataGridValeurs.Item(k, j).Value <> "" Then
+                            If CStr(fi.dataGridValeurs.Item(k, j).Value) <> "" Then
                                 ligne = ligne & vbTab & CStr(CSng(fi.dataGridValeurs.Item(k, j).Value))
                             End If
                         Else

@@ -32,10 +32,10 @@ Public Class ListerRepertoire
             ListeRep = System.IO.Directory.GetFileSystemEntries(Rep) 'retourne un tableau de tout les documents et repertoires du repertoire donné
 
             For Each IndexRep In ListeRep 'Pour chaque document et repertoire
-                ' Keeps the part after Rep and drops every backslash. For example, Rep "C:\P" and
+                ' Keeps the part after Rep and drops every separator. For example, Rep "C:\P" and
                 ' entry "C:\P\a.ldu" give "a.ldu".
                 RepName = Mid(IndexRep, Len(Rep) + 1) 'recuperer uniquement le nom du document/repertoire sans le chemin
-                RepName = Replace(RepName, "\", "") ' enlever les / inutiles
+                RepName = Replace(Replace(RepName, "\", ""), "/", "") ' enlever les / inutiles
 
                 If File.Exists(IndexRep) Then 'Si c'est un fichier
                     ' Only the last three characters are tested, case-sensitively, so "A.LDU" is

@@ -521,6 +521,7 @@ Public Class Lumiere
     ''' Refresh repaints at once, so the dashed border follows the new size.
     ''' </summary>
     Protected Overrides Sub OnResize(ByVal eventargs As EventArgs)
+        MyBase.OnResize(eventargs)
         Me.Refresh()
     End Sub 'OnResize
 
@@ -530,6 +531,7 @@ Public Class Lumiere
     End Sub
 
     Protected Overrides Sub OnSizeChanged(ByVal e As System.EventArgs)
+        MyBase.OnSizeChanged(e)
         'Lègue de l'info à la selection pour qu'elle se redimensionne.
         UpdateSelectionLocation()
     End Sub
