@@ -70,20 +70,23 @@ Public Class CrystalProgressBar : Inherits PictureBox
     Private Sub CrystalProgressBar_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim g As Graphics = e.Graphics
         Dim viewRect As New Rectangle(0, 0, Width, Height)
-        Dim grPth As New GraphicsPath
+        Dim grPth As GraphicsPath
         grPth = DesignModule.GetRoundedRectangle(viewRect)
         ' Both the track and the fill are cut to the notched rectangle.
-        g.Clip = New Region(grPth)
+        Dim clipRgn As New Region(grPth)
+        g.Clip = clipRgn
 
         Dim grBrush As LinearGradientBrush
         grBrush = New LinearGradientBrush(New Point(0, 0), New Point(0, Me.Height / 2), _
                                           Color.FromArgb(252, 252, 252), Color.FromArgb(220, 220, 220))
         g.FillRectangle(grBrush, 0, 0, Me.Width, Me.Height \ 2)
+        grBrush.Dispose()
         grBrush = New LinearGradientBrush(New Point(0, 0), New Point(0, Me.Height / 2 - 1), _
                                           Color.FromArgb(200, 200, 200), Color.FromArgb(213, 213, 213))
         ' The lower half starts one pixel above the middle and overlaps the upper half, so no gap
         ' shows between them.
         g.FillRectangle(grBrush, 0, Me.Height \ 2 - 1, Me.Width, Me.Height)
+        grBrush.Dispose()
 
 
         ' Maximum equal to Minimum makes the integer division throw. Only the fill is skipped, and
@@ -92,17 +95,23 @@ Public Class CrystalProgressBar : Inherits PictureBox
             grBrush = New LinearGradientBrush(New Point(0, 0), New Point(0, Me.Height / 2), _
                                               Color.FromArgb(191, 255, 184), Color.FromArgb(161, 230, 169))
             g.FillRectangle(grBrush, 0, 0, (Width * (p_value - p_minimum)) \ (p_maximum - p_minimum), Me.Height \ 2)
+            grBrush.Dispose()
             grBrush = New LinearGradientBrush(New Point(0, 0), New Point(0, Me.Height / 2 - 1), _
                                               Color.FromArgb(33, 192, 58), Color.FromArgb(60, 230, 79))
             g.FillRectangle(grBrush, 0, Me.Height \ 2 - 1, (Width * (p_value - p_minimum)) \ (p_maximum - p_minimum), Me.Height)
         Catch ex As Exception
 
         End Try
+        grBrush.Dispose()
 
 
         g.ResetClip()
+        clipRgn.Dispose()
+        grPth.Dispose()
         ' Drawn after ResetClip so the outline is not cut by the clip.
-        g.DrawPath(Pens.DarkGray, DesignModule.GetRoundedRectangle(viewRect))
+        Using outlinePth As GraphicsPath = DesignModule.GetRoundedRectangle(viewRect)
+            g.DrawPath(Pens.DarkGray, outlinePth)
+        End Using
     End Sub
 
     Private p_maximum As Integer
