@@ -41,8 +41,10 @@ Public Class ComboxBoxPoints
 
         'Si l'item est sélectionné, redessine le fond
         If (e.State And DrawItemState.Focus) Then
-            e.Graphics.FillRectangle(New SolidBrush(System.Drawing.Color.FromArgb(216, 228, 248)), rectFond)
-            e.Graphics.DrawRectangle(New Pen(System.Drawing.Color.FromKnownColor(KnownColor.InactiveCaption)), rectFond)
+            Using brFond As New SolidBrush(System.Drawing.Color.FromArgb(216, 228, 248)), penFond As New Pen(System.Drawing.Color.FromKnownColor(KnownColor.InactiveCaption))
+                e.Graphics.FillRectangle(brFond, rectFond)
+                e.Graphics.DrawRectangle(penFond, rectFond)
+            End Using
         End If
 
         'Test la forme à dessiner
@@ -55,42 +57,53 @@ Public Class ComboxBoxPoints
             ' The top is centered vertically by integer division, e.g. height 16 gives Top +
             ' (16 - 10) \ 2 = Top + 3, so the marker covers rows 3 to 13.
             Case "FullCercle"
-                e.Graphics.FillEllipse(New SolidBrush(System.Drawing.Color.Black), e.Bounds.Left + _iDecal, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2, _iTailleCarre, _iTailleCarre)
+                e.Graphics.FillEllipse(Brushes.Black, e.Bounds.Left + _iDecal, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2, _iTailleCarre, _iTailleCarre)
 
             Case "FullCarre"
-                e.Graphics.FillRectangle(New SolidBrush(System.Drawing.Color.Black), e.Bounds.Left + _iDecal, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2, _iTailleCarre, _iTailleCarre)
+                e.Graphics.FillRectangle(Brushes.Black, e.Bounds.Left + _iDecal, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2, _iTailleCarre, _iTailleCarre)
 
             Case "X"
-                e.Graphics.DrawLine(New Pen(ForeColor, 2), e.Bounds.Left + _iDecal, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2, e.Bounds.Left + _iDecal + _iTailleCarre, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + _iTailleCarre)
-                e.Graphics.DrawLine(New Pen(ForeColor, 2), e.Bounds.Left + _iDecal + _iTailleCarre, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2, e.Bounds.Left + _iDecal, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + _iTailleCarre)
+                Using penForme As New Pen(ForeColor, 2)
+                    e.Graphics.DrawLine(penForme, e.Bounds.Left + _iDecal, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2, e.Bounds.Left + _iDecal + _iTailleCarre, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + _iTailleCarre)
+                    e.Graphics.DrawLine(penForme, e.Bounds.Left + _iDecal + _iTailleCarre, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2, e.Bounds.Left + _iDecal, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + _iTailleCarre)
+                End Using
             ' The vertical and horizontal strokes go through the square's middle, at offset 5.
             Case "Croix"
-                e.Graphics.DrawLine(New Pen(ForeColor, 2), e.Bounds.Left + _iDecal + 5, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2, e.Bounds.Left + _iDecal + 5, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + _iTailleCarre)
-                e.Graphics.DrawLine(New Pen(ForeColor, 2), e.Bounds.Left + _iDecal, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + 5, e.Bounds.Left + _iDecal + _iTailleCarre, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + 5)
+                Using penForme As New Pen(ForeColor, 2)
+                    e.Graphics.DrawLine(penForme, e.Bounds.Left + _iDecal + 5, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2, e.Bounds.Left + _iDecal + 5, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + _iTailleCarre)
+                    e.Graphics.DrawLine(penForme, e.Bounds.Left + _iDecal, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + 5, e.Bounds.Left + _iDecal + _iTailleCarre, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + 5)
+                End Using
             Case "EmptyCarre"
-                e.Graphics.DrawRectangle(New Pen(ForeColor, 2), e.Bounds.Left + _iDecal, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2, _iTailleCarre, _iTailleCarre)
+                Using penForme As New Pen(ForeColor, 2)
+                    e.Graphics.DrawRectangle(penForme, e.Bounds.Left + _iDecal, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2, _iTailleCarre, _iTailleCarre)
+                End Using
 
             Case "EmptyCercle"
-                e.Graphics.DrawEllipse(New Pen(ForeColor, 2), e.Bounds.Left + _iDecal, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2, _iTailleCarre, _iTailleCarre)
+                Using penForme As New Pen(ForeColor, 2)
+                    e.Graphics.DrawEllipse(penForme, e.Bounds.Left + _iDecal, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2, _iTailleCarre, _iTailleCarre)
+                End Using
 
             Case "FullLosange"
                 ' The diamond's corners are the midpoints of the square's top, right, bottom
                 ' and left sides. The fourth line returns to the start, which closes the
                 ' outline.
-                Dim gp As New Drawing2D.GraphicsPath
+                Using gp As New Drawing2D.GraphicsPath
 
-                gp.AddLine(e.Bounds.Left + _iDecal + 5, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2, e.Bounds.Left + _iDecal + _iTailleCarre, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + 5)
-                gp.AddLine(e.Bounds.Left + _iDecal + _iTailleCarre, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + 5, e.Bounds.Left + _iDecal + 5, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + _iTailleCarre)
-                gp.AddLine(e.Bounds.Left + _iDecal + 5, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + _iTailleCarre, e.Bounds.Left + _iDecal, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + 5)
-                gp.AddLine(e.Bounds.Left + _iDecal, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + 5, e.Bounds.Left + _iDecal + 5, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2)
+                    gp.AddLine(e.Bounds.Left + _iDecal + 5, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2, e.Bounds.Left + _iDecal + _iTailleCarre, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + 5)
+                    gp.AddLine(e.Bounds.Left + _iDecal + _iTailleCarre, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + 5, e.Bounds.Left + _iDecal + 5, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + _iTailleCarre)
+                    gp.AddLine(e.Bounds.Left + _iDecal + 5, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + _iTailleCarre, e.Bounds.Left + _iDecal, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + 5)
+                    gp.AddLine(e.Bounds.Left + _iDecal, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + 5, e.Bounds.Left + _iDecal + 5, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2)
 
-                e.Graphics.FillPath(New SolidBrush(System.Drawing.Color.Black), gp)
+                    e.Graphics.FillPath(Brushes.Black, gp)
+                End Using
             Case "EmptyLosange"
-                e.Graphics.DrawLine(New Pen(ForeColor, 2), e.Bounds.Left + _iDecal + 5, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2, e.Bounds.Left + _iDecal + _iTailleCarre, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + 5)
-                e.Graphics.DrawLine(New Pen(ForeColor, 2), e.Bounds.Left + _iDecal + _iTailleCarre, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + 5, e.Bounds.Left + _iDecal + 5, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + _iTailleCarre)
+                Using penForme As New Pen(ForeColor, 2)
+                    e.Graphics.DrawLine(penForme, e.Bounds.Left + _iDecal + 5, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2, e.Bounds.Left + _iDecal + _iTailleCarre, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + 5)
+                    e.Graphics.DrawLine(penForme, e.Bounds.Left + _iDecal + _iTailleCarre, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + 5, e.Bounds.Left + _iDecal + 5, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + _iTailleCarre)
 
-                e.Graphics.DrawLine(New Pen(ForeColor, 2), e.Bounds.Left + _iDecal + 5, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + _iTailleCarre, e.Bounds.Left + _iDecal, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + 5)
-                e.Graphics.DrawLine(New Pen(ForeColor, 2), e.Bounds.Left + _iDecal, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + 5, e.Bounds.Left + _iDecal + 5, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2)
+                    e.Graphics.DrawLine(penForme, e.Bounds.Left + _iDecal + 5, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + _iTailleCarre, e.Bounds.Left + _iDecal, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + 5)
+                    e.Graphics.DrawLine(penForme, e.Bounds.Left + _iDecal, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2 + 5, e.Bounds.Left + _iDecal + 5, e.Bounds.Top + (e.Bounds.Height - _iTailleCarre) \ 2)
+                End Using
 
         End Select
     End Sub
@@ -159,8 +172,10 @@ Public Class ComboxBoxLineStyle
 
         'Si l'item est sélectionné, redessine le fond
         If (e.State And DrawItemState.Focus) Then
-            e.Graphics.FillRectangle(New SolidBrush(System.Drawing.Color.FromArgb(216, 228, 248)), rectFond)
-            e.Graphics.DrawRectangle(New Pen(System.Drawing.Color.FromKnownColor(KnownColor.InactiveCaption)), rectFond)
+            Using brFond As New SolidBrush(System.Drawing.Color.FromArgb(216, 228, 248)), penFond As New Pen(System.Drawing.Color.FromKnownColor(KnownColor.InactiveCaption))
+                e.Graphics.FillRectangle(brFond, rectFond)
+                e.Graphics.DrawRectangle(penFond, rectFond)
+            End Using
         End If
 
         ' A name that matches no Case keeps the pen's default Solid style.
@@ -183,6 +198,7 @@ Public Class ComboxBoxLineStyle
 
         ' The sample line runs at mid-height, 2 pixels in from each side.
         e.Graphics.DrawLine(myPenDash, e.Bounds.Left + _iDecal, e.Bounds.Top + e.Bounds.Height \ 2, e.Bounds.Right - _iDecal, e.Bounds.Top + e.Bounds.Height \ 2)
+        myPenDash.Dispose()
     End Sub
 
     Protected Sub RemplitCombobox()
@@ -222,8 +238,10 @@ Public Class ComboxBoxLineWidth
 
         'Si l'item est sélectionné, redessine le fond
         If (e.State And DrawItemState.Focus) Then
-            e.Graphics.FillRectangle(New SolidBrush(System.Drawing.Color.FromArgb(216, 228, 248)), rectFond)
-            e.Graphics.DrawRectangle(New Pen(System.Drawing.Color.FromKnownColor(KnownColor.InactiveCaption)), rectFond)
+            Using brFond As New SolidBrush(System.Drawing.Color.FromArgb(216, 228, 248)), penFond As New Pen(System.Drawing.Color.FromKnownColor(KnownColor.InactiveCaption))
+                e.Graphics.FillRectangle(brFond, rectFond)
+                e.Graphics.DrawRectangle(penFond, rectFond)
+            End Using
         End If
 
         Dim myPenDash As New Pen(Color.Black)
@@ -234,6 +252,7 @@ Public Class ComboxBoxLineWidth
         If CDbl(strShape) > 0 Then
             e.Graphics.DrawLine(myPenDash, e.Bounds.Left + _iDecal, e.Bounds.Top + e.Bounds.Height \ 2, e.Bounds.Right - _iDecal, e.Bounds.Top + e.Bounds.Height \ 2)
         End If
+        myPenDash.Dispose()
     End Sub
 
     Protected Sub RemplitCombobox()
@@ -277,8 +296,10 @@ Public Class ComboxBoxHachures
 
         'Si l'item est sélectionné, redessine le fond
         If (e.State And DrawItemState.Focus) Then
-            e.Graphics.FillRectangle(New SolidBrush(System.Drawing.Color.FromArgb(216, 228, 248)), rectFond)
-            e.Graphics.DrawRectangle(New Pen(System.Drawing.Color.FromKnownColor(KnownColor.InactiveCaption)), rectFond)
+            Using brFond As New SolidBrush(System.Drawing.Color.FromArgb(216, 228, 248)), penFond As New Pen(System.Drawing.Color.FromKnownColor(KnownColor.InactiveCaption))
+                e.Graphics.FillRectangle(brFond, rectFond)
+                e.Graphics.DrawRectangle(penFond, rectFond)
+            End Using
         End If
 
         ' The transparent background lets the white or highlighted fill show between the hatch
@@ -289,6 +310,7 @@ Public Class ComboxBoxHachures
         ' stays visible.
         e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, e.Bounds.Width - 4, e.Bounds.Height - 4)
         e.Graphics.FillRectangle(hbHachure, e.Bounds.Left + 2, e.Bounds.Top + 2, e.Bounds.Width - 4, e.Bounds.Height - 4)
+        hbHachure.Dispose()
     End Sub
 
     ''' <summary>
