@@ -202,14 +202,19 @@ Public Class CustomMenuItem
             e.Graphics.FillRectangle(lgbFirstMarge, rectFirst) 'on dessine la marge de gauche
             ' The line sits at mid-height, from Marge + 4 to 4 px short of the right edge.
             ' With Marge 24 and a width of 150, it runs from x 28 to 146 at top + 2.
-            e.Graphics.FillRectangle(getCurrentBackColor(e.State), rectTxt) 'on dessine le fond
+            Using bBack As SolidBrush = getCurrentBackColor(e.State)
+                e.Graphics.FillRectangle(bBack, rectTxt) 'on dessine le fond
+            End Using
             'on dessine le trait de séparation 
-            e.Graphics.DrawLine( _
-                        New Pen(Me.MargeColorRight) _
-                    , e.Bounds.Left + Me.Marge + _iDecal _
-                    , e.Bounds.Top + CInt(e.Bounds.Height / 2) _
-                    , e.Bounds.Left + e.Bounds.Width - _iDecal _
-                    , e.Bounds.Top + CInt(e.Bounds.Height / 2))
+            Using pSep As New Pen(Me.MargeColorRight)
+                e.Graphics.DrawLine( _
+                            pSep _
+                        , e.Bounds.Left + Me.Marge + _iDecal _
+                        , e.Bounds.Top + CInt(e.Bounds.Height / 2) _
+                        , e.Bounds.Left + e.Bounds.Width - _iDecal _
+                        , e.Bounds.Top + CInt(e.Bounds.Height / 2))
+            End Using
+            lgbFirstMarge.Dispose()
             Return
         End If
         ' A selected, enabled item gets a rounded highlight over the whole row, margin
@@ -218,26 +223,41 @@ Public Class CustomMenuItem
         If Me.IsSelected(e.State) And (Not Me.IsDisabled(e.State)) Then
             'Si l'objet est sélectionné et pas inactif
             'On fait le dégradé du fond
-            lgbBackItem = New LinearGradientBrush(rectBack, Color.Transparent, getCurrentBackColor(e.State).Color, LinearGradientMode.Vertical)
+            Using bSel As SolidBrush = getCurrentBackColor(e.State)
+                lgbBackItem = New LinearGradientBrush(rectBack, Color.Transparent, bSel.Color, LinearGradientMode.Vertical)
+            End Using
             'On l'applique (méthode GetRoundedRectangle) 
             e.Graphics.FillPath(lgbBackItem, GetRoundedRectangle(rectBack))
+            lgbBackItem.Dispose()
             'On met le cadre
-            e.Graphics.DrawPath(New Pen(Me.SelectedBorderColor), GetRoundedRectangle(rectBack))
+            Using pBorder As New Pen(Me.SelectedBorderColor)
+                e.Graphics.DrawPath(pBorder, GetRoundedRectangle(rectBack))
+            End Using
 
         Else
             e.Graphics.FillRectangle(lgbFirstMarge, rectFirst) 'on dessine la marge de gauche
-            e.Graphics.FillRectangle(getCurrentBackColor(e.State), rectTxt) 'on dessine le fond
+            Using bBack As SolidBrush = getCurrentBackColor(e.State)
+                e.Graphics.FillRectangle(bBack, rectTxt) 'on dessine le fond
+            End Using
         End If
         ' The checked box is Marge − 4 square at offset 1. The glyph bitmap is Marge square
         ' and is drawn at the item origin so its centred mark falls over the box.
         If (e.State And DrawItemState.Checked) = DrawItemState.Checked Then
-            e.Graphics.FillPath(New SolidBrush(Me.SelectedColor), GetRoundedRectangle(New System.Drawing.Rectangle(e.Bounds.Left + 1, e.Bounds.Top + 1, Me.Marge - 4, Me.Marge - 4)))
-            e.Graphics.DrawPath(New Pen(Me.SelectedBorderColor), GetRoundedRectangle(New System.Drawing.Rectangle(e.Bounds.Left + 1, e.Bounds.Top + 1, Me.Marge - 4, Me.Marge - 4)))
+            Using bCheckBack As New SolidBrush(Me.SelectedColor)
+                e.Graphics.FillPath(bCheckBack, GetRoundedRectangle(New System.Drawing.Rectangle(e.Bounds.Left + 1, e.Bounds.Top + 1, Me.Marge - 4, Me.Marge - 4)))
+            End Using
+            Using pCheck As New Pen(Me.SelectedBorderColor)
+                e.Graphics.DrawPath(pCheck, GetRoundedRectangle(New System.Drawing.Rectangle(e.Bounds.Left + 1, e.Bounds.Top + 1, Me.Marge - 4, Me.Marge - 4)))
+            End Using
             If Me.RadioCheck Then
                 ' RadioCheck switches the mark from a check to a bullet.
-                e.Graphics.DrawImage(Me.RadioBitmap, e.Bounds.Left, e.Bounds.Top) 'radio
+                Using bmpRadio As Bitmap = Me.RadioBitmap
+                    e.Graphics.DrawImage(bmpRadio, e.Bounds.Left, e.Bounds.Top) 'radio
+                End Using
             Else
-                e.Graphics.DrawImage(Me.CheckBitmap, e.Bounds.Left, e.Bounds.Top) 'check
+                Using bmpCheck As Bitmap = Me.CheckBitmap
+                    e.Graphics.DrawImage(bmpCheck, e.Bounds.Left, e.Bounds.Top) 'check
+                End Using
             End If
         End If
 
@@ -254,14 +274,16 @@ Public Class CustomMenuItem
         g.Y = rectTxt.Y
         g.Width = rectTxt.Width - 4
         g.Height = rectTxt.Height
-        e.Graphics.DrawString(Me.Text, Me.Font, getCurrentTextColor(e.State), g, sf)
+        Dim bText As System.Drawing.Brush = getCurrentTextColor(e.State)
+        e.Graphics.DrawString(Me.Text, Me.Font, bText, g, sf)
         'on traite le shortcut 
         If (Not Me.Shortcut = Shortcut.None And Me.ShowShortcut) Then
             ' The shortcut reuses the text rectangle and is right-aligned within it.
             ' OnMeasureItem reserves its width.
             sf.Alignment = StringAlignment.Far
-            e.Graphics.DrawString(Me.ShortCutText, Me.Font, Me.getCurrentTextColor(e.State), g, sf)
+            e.Graphics.DrawString(Me.ShortCutText, Me.Font, bText, g, sf)
         End If
+        bText.Dispose()
         ' The icon is placed 4 px in from the top-left, so a 16 px icon is centred in a 24 px
         ' margin.
         If Not (Me.Bitmap Is Nothing) Then
@@ -280,6 +302,7 @@ Public Class CustomMenuItem
             Else : ControlPaint.DrawImageDisabled(e.Graphics, Me.Bitmap, e.Bounds.Left + _iDecal, e.Bounds.Top + _iDecal, Me.MargeColorRight)
             End If
         End If
+        lgbFirstMarge.Dispose()
     End Sub
 #End Region
 #Region "Helper Functions"
