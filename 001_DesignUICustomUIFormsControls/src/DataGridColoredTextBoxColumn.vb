@@ -168,6 +168,7 @@ Public Class DataGridColoredTextBoxColumn : Inherits DataGridTextBoxColumn
     Protected Overrides Sub Paint(ByVal g As System.Drawing.Graphics, ByVal bounds As System.Drawing.Rectangle, ByVal source As System.Windows.Forms.CurrencyManager, ByVal rowNum As Integer, ByVal backBrush As System.Drawing.Brush, ByVal foreBrush As System.Drawing.Brush, ByVal alignToRight As Boolean)
         ' This starts empty so that a failed cast below leaves the cell without a triangle.
         Dim tmpItemTag As String = ""
+        Dim gridForeBrush As System.Drawing.Brush = foreBrush
         Try
             ' This throws if the cell value is not a TaggedDatagridItem; the empty Catch then
             ' lets the cell paint with the grid's own brushes.
@@ -185,8 +186,11 @@ Public Class DataGridColoredTextBoxColumn : Inherits DataGridTextBoxColumn
                     ' Both tests are inclusive and the low test runs last, so it wins when a
                     ' value meets both. With limits 10 and 50, a value of 50 paints red, 10
                     ' paints blue, and 30 keeps the grid brush.
-                    If tmpItem.itemObject >= p_highLimit Then foreBrush = New SolidBrush(Color.Red)
-                    If tmpItem.itemObject <= p_lowLimit Then foreBrush = New SolidBrush(Color.Blue)
+                    If tmpItem.itemObject >= p_highLimit Then foreBrush = New SolidBrush(p_highForeColor)
+                    If tmpItem.itemObject <= p_lowLimit Then
+                        If foreBrush IsNot gridForeBrush Then foreBrush.Dispose()
+                        foreBrush = New SolidBrush(p_lowForeColor)
+                    End If
                 End If
             End If
         Catch ex As Exception
@@ -208,6 +212,8 @@ Public Class DataGridColoredTextBoxColumn : Inherits DataGridTextBoxColumn
 
                 g.FillPolygon(foreBrush, points)
             End If
+
+            If foreBrush IsNot gridForeBrush Then foreBrush.Dispose()
         End Try
     End Sub
 
