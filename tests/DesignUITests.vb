@@ -121,7 +121,7 @@ Public Class DesignUITests
     End Sub
 
     <Fact>
-    Public Sub Long_Texte_Agrandit_La_Ligne_A_Partir_De_La_Septieme()
+    Public Sub Long_Texte_Agrandit_Sa_Ligne()
         Dim table As New Data.DataTable("Notes")
         table.Columns.Add("Commentaire", GetType(String))
         For i As Integer = 0 To 6
@@ -130,7 +130,8 @@ Public Class DesignUITests
         Using f As New Form
             Dim g = Grille(f, table, New DesignUI.CustomUI.Forms.Controls.DataGridMultilineTextBoxColumn)
             Dim normale As Integer = g.GetCellBounds(0, 0).Height
-            Assert.Equal(normale, g.GetCellBounds(5, 0).Height)
+            Assert.Equal(normale, g.GetCellBounds(4, 0).Height)
+            Assert.True(g.GetCellBounds(5, 0).Height > normale)
             Assert.True(g.GetCellBounds(6, 0).Height > normale)
         End Using
     End Sub

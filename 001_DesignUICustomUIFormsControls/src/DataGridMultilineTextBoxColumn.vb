@@ -99,8 +99,8 @@ Public Class DataGridMultilineTextBoxColumn
             CInt(g.MeasureString(sValue, Me.TextBox.Font _
              , Me.Width, mDrawTxt).Height + 4)
 
-        ' Rows 0 to 5 are never resized.
-        If mbAdjustHeight And rowNum >= 6 Then
+        ' Every row may be resized.
+        If mbAdjustHeight Then
             Try
                 Dim intOrigHeight As Integer
                 Dim info As PropertyInfo
@@ -157,11 +157,12 @@ Public Class DataGridMultilineTextBoxColumn
             Dim intCurHeight As Integer
             Dim info As PropertyInfo
 
+            GetHeightList()
             For i = 0 To arHeights.Count - 1
                 info = arHeights(i).GetType().GetProperty("Height")
-                intCurHeight = CInt(info.GetValue(arHeights(i), Nothing))
-                ' Each row's current height is written back unchanged, then the resize below
-                ' forces a redraw.
+                intCurHeight = Me.DataGridTableStyle.PreferredRowHeight
+                ' Each row's height is set back to the preferred row height, then the resize
+                ' below forces a redraw.
                 info.SetValue(arHeights(i), intCurHeight, Nothing)
             Next
 
