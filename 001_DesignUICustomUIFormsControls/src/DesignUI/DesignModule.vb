@@ -29,6 +29,8 @@ Public Module DesignModule
         For i As Integer = 0 To types.Length - 1
             types(i) = 1
         Next
+        types(0) = CByte(PathPointType.Start)
+        types(11) = CByte(PathPointType.Line Or PathPointType.CloseSubpath)
         Return New GraphicsPath(corners, types)
     End Function
 End Module
