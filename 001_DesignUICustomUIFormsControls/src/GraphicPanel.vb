@@ -191,7 +191,7 @@ Public Class GraphicPanel : Inherits Panel
         pth.CloseFigure()
         ' Dessin de l'ombre portée
         If p_ombre Then
-            Dim chemin As New Drawing2D.GraphicsPath
+            Dim chemin As Drawing2D.GraphicsPath
             chemin = pth.Clone()
             Dim mtx As New Drawing2D.Matrix
             mtx.Translate(OMBRE_W, OMBRE_W)
@@ -217,6 +217,10 @@ Public Class GraphicPanel : Inherits Panel
             pthGrBrush.FocusScales = New PointF(xScale, yScale)
 
             g.FillPath(pthGrBrush, chemin)
+            pthGrBrush.Dispose()
+            b.Dispose()
+            mtx.Dispose()
+            chemin.Dispose()
         End If
         ' Dessin du panel
         Dim gr As LinearGradientBrush
@@ -226,7 +230,7 @@ Public Class GraphicPanel : Inherits Panel
                                      p_gradientColor1, p_gradientColor2)
         g.FillPath(gr, pth)
         ' Clipping here makes the title band follow the rounded top corners.
-        g.Clip = New Region(pth)
+        g.SetClip(pth)
         ' Dessin des couleurs du titre 
         Dim gr1 As LinearGradientBrush
         Dim gr2 As SolidBrush
@@ -243,15 +247,17 @@ Public Class GraphicPanel : Inherits Panel
         Dim tmpTitle As String = p_title
         Dim fontSize As SizeF = g.MeasureString(tmpTitle, p_titleFont)
         ' The available width is lrg - TITRE_H. Width 200 with no shadow gives 198 - 30 = 168. The
-        ' loop lengthens the prefix one character at a time and stops at the first prefix whose
-        ' text plus "..." reaches that width.
-        If fontSize.Width >= lrg - TITRE_H Then
+        ' loop lengthens the prefix one character at a time and keeps the longest prefix whose
+        ' text plus "..." stays under that width.
+        If fontSize.Width >= lrg - TITRE_H AndAlso p_title.Length > 0 Then
             Dim j As Integer = 0
-            Do
+            tmpTitle = "..."
+            Do While j < p_title.Length
+                fontSize = g.MeasureString(p_title.Substring(0, j + 1) & "...", p_titleFont)
+                If fontSize.Width >= lrg - TITRE_H Then Exit Do
                 j = j + 1
                 tmpTitle = p_title.Substring(0, j) & "..."
-                fontSize = g.MeasureString(tmpTitle, p_titleFont)
-            Loop While ((fontSize.Width < lrg - TITRE_H) And j <= p_title.Length)
+            Loop
         End If
         ' Centred in the band using the height of the full title, plus a 2 px offset. A text
         ' height of 18 gives y = 2 + 6 = 8.
@@ -260,6 +266,12 @@ Public Class GraphicPanel : Inherits Panel
         g.ResetClip()
         ' Drawn after ResetClip so the centred pen is not halved at the edge.
         g.DrawPath(stylo, pth)
+        gr.Dispose()
+        gr1.Dispose()
+        gr2.Dispose()
+        gr3.Dispose()
+        stylo.Dispose()
+        pth.Dispose()
 
     End Sub
     Protected Overrides Sub OnResize(ByVal e As EventArgs)
