@@ -98,7 +98,7 @@ Public Class RoundedPictureBox : Inherits PictureBox
         ' Dessin de l'ombre portée
         Dim colo As Color
         If p_ombre Then
-            Dim chemin As New Drawing2D.GraphicsPath
+            Dim chemin As Drawing2D.GraphicsPath
             ' The shadow is a shifted copy, so pth stays in place for the clip and the border.
             chemin = pth.Clone()
             Dim mtx As New Drawing2D.Matrix
@@ -127,15 +127,23 @@ Public Class RoundedPictureBox : Inherits PictureBox
             pthGrBrush.FocusScales = New PointF(xScale, yScale)
 
             g.FillPath(pthGrBrush, chemin)
+            pthGrBrush.Dispose()
+            b.Dispose()
+            mtx.Dispose()
+            chemin.Dispose()
         End If
         ' Dessin du panel
-        g.Clip = New Region(pth)
+        Dim clipRgn As New Region(pth)
+        g.Clip = clipRgn
         MyBase.OnPaint(pe)
         g.ResetClip()
+        clipRgn.Dispose()
         ' Dessin du cadre
         If p_border Then
             g.DrawPath(stylo, pth)
         End If
+        stylo.Dispose()
+        pth.Dispose()
     End Sub
 
     ''' <summary>
