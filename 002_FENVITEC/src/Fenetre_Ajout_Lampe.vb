@@ -122,6 +122,7 @@ Public Class Fenetre_Ajout_Lampe
         ' If the user cancels, the previous colour is kept, but couleur and the preview are still
         ' refreshed.
         If choixCouleurFond.ShowDialog = Windows.Forms.DialogResult.OK Then : pictureCouleurFond.BackColor = choixCouleurFond.Color : End If
+        pictureCouleurFond.BackColor = Color.FromArgb(255, pictureCouleurFond.BackColor)
 
         couleur = pictureCouleurFond.BackColor
 
@@ -166,9 +167,8 @@ Public Class Fenetre_Ajout_Lampe
             ap.affichageValeur = affValeur.Checked
             ap.couleurFond = pictureCouleurFond.BackColor
             ap.alpha = sliderAlpha.Value
-            ' Reads the Shared trans, which is set only by the checkbox handler and on validation,
-            ' rather than transparence.Checked directly.
-            ap.transparentBackGround = trans
+            ' Reads transparence.Checked directly, so the preview always matches the checkbox.
+            ap.transparentBackGround = transparence.Checked
 
             pictureApercu.Controls.Add(ap)
             ap.Parent = pictureApercu
@@ -192,7 +192,7 @@ Public Class Fenetre_Ajout_Lampe
             ap.affichageValeur = affValeur.Checked
             ap.couleurFond = pictureCouleurFond.BackColor
             ap.alpha = sliderAlpha.Value
-            ap.transparentBackGround = trans
+            ap.transparentBackGround = transparence.Checked
 
             pictureApercu.Controls.Add(ap)
             ap.Parent = pictureApercu
