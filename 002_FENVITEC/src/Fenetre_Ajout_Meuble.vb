@@ -157,8 +157,8 @@ Public Class Fenetre_Ajout_Meuble
             s.couleurFond = pictureCouleurFond.BackColor
             s.rotate = TrackBar1.Value
             s.alpha = sliderAlpha.Value
-            ' This is True for any opacity above 0.
-            s.transparentBackGround = CBool(sliderAlpha.Value)
+            ' Follows the transparent-background checkbox.
+            s.transparentBackGround = transparence.Checked
             pictureApercu.Controls.Add(s)
             s.Parent = pictureApercu
             s.InitInteractiveControl()
@@ -176,7 +176,7 @@ Public Class Fenetre_Ajout_Meuble
             m.couleurFond = pictureCouleurFond.BackColor
             m.angle = TrackBar1.Value
             m.alpha = sliderAlpha.Value
-            m.transparentBackGround = CBool(sliderAlpha.Value)
+            m.transparentBackGround = transparence.Checked
             pictureApercu.Controls.Add(m)
             m.Parent = pictureApercu
             m.InitInteractiveControl()
@@ -274,6 +274,7 @@ Public Class Fenetre_Ajout_Meuble
 
     Private Sub pictureCouleurFond_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles pictureCouleurFond.Click
         'On sélectionne une couleur de fond.
+        pictureCouleurFond.BackColor = Color.FromArgb(255, pictureCouleurFond.BackColor)
         If choixCouleurFond.ShowDialog() = Windows.Forms.DialogResult.OK Then
             pictureCouleurFond.BackColor = choixCouleurFond.Color
         End If
