@@ -86,9 +86,7 @@ Public Class Fenetre_Ajout_porte
             porteApercu.affichageValeur = affValeur.Checked
             porteApercu.couleurFond = Me.pictureCouleurFond.BackColor
             porteApercu.alpha = Me.sliderAlpha.Value
-            ' Reads the shared trans field rather than the checkbox, so
-            ' transparence_CheckedChanged must assign trans before calling this.
-            porteApercu.transparentBackGround = trans
+            porteApercu.transparentBackGround = transparence.Checked
             Me.pictureApercu.Controls.Add(porteApercu)
             ' The element is added and parented before InitInteractiveControl, BringToFront and
             ' Refresh run on it.
@@ -109,7 +107,7 @@ Public Class Fenetre_Ajout_porte
             fenetreApercu.affichageValeur = affValeur.Checked
             fenetreApercu.couleurFond = Me.pictureCouleurFond.BackColor
             fenetreApercu.alpha = Me.sliderAlpha.Value
-            fenetreApercu.transparentBackGround = trans
+            fenetreApercu.transparentBackGround = transparence.Checked
             Me.pictureApercu.Controls.Add(fenetreApercu)
             fenetreApercu.Parent = pictureApercu
             fenetreApercu.InitInteractiveControl()
@@ -159,6 +157,7 @@ Public Class Fenetre_Ajout_porte
         If choixCouleurFond.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Me.pictureCouleurFond.BackColor = choixCouleurFond.Color
         End If
+        Me.pictureCouleurFond.BackColor = Color.FromArgb(255, Me.pictureCouleurFond.BackColor)
         couleur = Me.pictureCouleurFond.BackColor
         MiseAJourApercu()
     End Sub
@@ -197,8 +196,10 @@ Public Class Fenetre_Ajout_porte
 
     Private Sub radioMur_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radioMur.CheckedChanged
         ' A wall is forced to a gray background and an empty description.
-        Me.pictureCouleurFond.BackColor = Color.Gray
-        Me.textDescription.Text = ""
+        If radioMur.Checked Then
+            Me.pictureCouleurFond.BackColor = Color.Gray
+            Me.textDescription.Text = ""
+        End If
         Me.MiseAJourApercu()
     End Sub
 End Class
