@@ -115,22 +115,22 @@ Public Class Fenetre_Configuration_Impression
                 End If
             End If
 
-            If INI.GetIni("data", "raisonsociale", dir & "\data.ini") <> textRS.Text Then
+            If INI.GetIni("data", "raisonsociale", dir & "\data.ini") <> monNom Then
                 monNom = INI.GetIni("data", "raisonsociale", dir & "\data.ini")
             End If
-            If INI.GetIni("data", "adresse1", dir & "\data.ini") <> textAdresse1.Text Then
+            If INI.GetIni("data", "adresse1", dir & "\data.ini") <> monAdr1 Then
                 monAdr1 = INI.GetIni("data", "adresse1", dir & "\data.ini")
             End If
-            If INI.GetIni("data", "adresse2", dir & "\data.ini") <> textAdresse2.Text Then
+            If INI.GetIni("data", "adresse2", dir & "\data.ini") <> monAdr2 Then
                 monAdr2 = INI.GetIni("data", "adresse2", dir & "\data.ini")
             End If
-            If INI.GetIni("data", "adresse3", dir & "\data.ini") <> textAdresse3.Text Then
+            If INI.GetIni("data", "adresse3", dir & "\data.ini") <> monAdr3 Then
                 monAdr3 = INI.GetIni("data", "adresse3", dir & "\data.ini")
             End If
-            If INI.GetIni("data", "cp", dir & "\data.ini") <> textCP.Text Then
+            If INI.GetIni("data", "cp", dir & "\data.ini") <> monCP Then
                 monCP = INI.GetIni("data", "cp", dir & "\data.ini")
             End If
-            If INI.GetIni("data", "mentionslegales", dir & "\data.ini") <> textMention.Text Then
+            If INI.GetIni("data", "mentionslegales", dir & "\data.ini") <> monObs Then
                 monObs = INI.GetIni("data", "mentionslegales", dir & "\data.ini")
             End If
 
