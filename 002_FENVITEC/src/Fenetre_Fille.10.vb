@@ -8,8 +8,8 @@ Partial Public Class Fenetre_Fille
     Inherits System.Windows.Forms.Form
 
     Private Sub Fenetre_Fille_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' A failure at any step ends the load without a message. The steps after it, including
-        ' resetting fromOpening, do not run.
+        ' A failure at any step ends the load with a message. The steps after it do not run,
+        ' but fromOpening is reset.
         Try
             ChangerCouleurPanel(Graphicpanel_Graphique)
             ChangerCouleurPanel(GraphicPanel_Valeurs)
@@ -176,6 +176,7 @@ Partial Public Class Fenetre_Fille
                 If typeFich = 2 Then
                     Dim n As Integer
                     Dim i As Integer
+                    Dim pasAuto As Boolean = (pas = 0)
                     If nbcolonne > 1 Then
                         ' Missing readings are added as 0 so that tableau covers every cell. For
                         ' example, 4 × 3 = 12 cells with 10 readings fill indices 10 and 11 and
@@ -296,18 +297,16 @@ Partial Public Class Fenetre_Fille
                         Me.Cursor = Cursors.WaitCursor
 
                         ' The statistics are recomputed because the dialog may have replaced
-                        ' readings in tableau. The first pass still determined pas and decim
-                        ' before the dialog.
+                        ' readings in tableau.
                         min = ChercherMin(tableau)
                         max = ChercherMax(tableau)
                         moy = CalculMoy(tableau)
                         uniformite = min / moy
                         uniformite2 = min / max
 
-                        ' pas was already set by the first pass, so it is recomputed here only if
-                        ' that pass gave 0, for example when max equals min. Otherwise a step
-                        ' derived before the dialog changed tableau is kept.
-                        If pas = 0 Then
+                        ' When no step was given in taillePas, pas is recomputed here from the
+                        ' readings as the dialog left them.
+                        If pasAuto Then
                             pas = Math.Ceiling((max - min) / 10)
                             taillePas.Text = pas
                         End If
@@ -660,7 +659,10 @@ Partial Public Class Fenetre_Fille
                 reglcarto.Enabled = False
             End If
             fromOpening = False
-        Catch
+        Catch ex As Exception
+            fromOpening = False
+            Me.Cursor = Cursors.Arrow
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 End Class
