@@ -331,7 +331,7 @@ Partial Public Class Fenetre_Fille
                         Next
                     End If
                     'Remplire TreeListBox 
-                    RemplirStats(treeListStats, min, max, moy, uniformite, uniformite2, IIf(ordre = 3 Or ordre = 4, ecartLigne, ecartColonne), IIf(ordre = 3 Or ordre = 4, ecartColonne, ecartLigne), nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, nbrValeur, True, False, Text, True, minapp, maxapp, moyapp, uniapp, typeFich)
+                    RemplirStats(treeListStats, min, max, moy, uniformite, uniformite2, IIf(ordre = 3 Or ordre = 4, ecartLigne, ecartColonne), IIf(ordre = 3 Or ordre = 4, ecartColonne, ecartLigne), IIf(ordre = 3 Or ordre = 4, nbcolonne, nbligne), IIf(ordre = 3 Or ordre = 4, nbligne, nbcolonne), surface, hauteur, heureDepart, pasTempo, nbrValeur, True, False, Text, True, minapp, maxapp, moyapp, uniapp, typeFich)
                     RemplirStats(treeListStats_un, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, nbrValeur, False, False, Text, True, minapp, maxapp, moyapp, uniapp, typeFich)
                     RemplirStats(TreeListStatTempo, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, nbrValeur, False, True, Text, True, minapp, maxapp, moyapp, uniapp, typeFich)
                     TabControlFichier.TabPages(1).Show()
