@@ -67,8 +67,8 @@ Inherits System.Windows.Forms.Form
             If Me.type = 0 Then
                 If Not Me.treeeListLampe.SelectedNode Is Nothing Then
                     For i = 0 To Me.PictureBox_Graphique.Controls.Count - 1
-                        ' Child 0 of the picture box is never compared with the selected node.
-                        If i <> 0 Then
+                        ' Every child of the picture box, child 0 included, is compared with the selected node.
+                        If Me.PictureBox_Graphique.Controls(i) IsNot Nothing Then
                             If TypeOf (Me.PictureBox_Graphique.Controls(i)) Is elementLampe Then
                                 lampe = Me.PictureBox_Graphique.Controls(i)
                                 ' Matching is by valeur against the node text, so every element
@@ -115,7 +115,9 @@ Inherits System.Windows.Forms.Form
                         If ((Me.treeeListLampe.SelectedNode.Text <> INI.GetIni("fenetre", "eclairage", cheminlangue)) And (Me.treeeListLampe.SelectedNode.Text <> INI.GetIni("fenetre", "postetravail", cheminlangue)) And (Me.treeeListLampe.SelectedNode.Text <> INI.GetIni("fenetre", "ouverture", cheminlangue))) Then
                             Module_Fonctions_TreeView.SelectionElement(Me.treeeListLampe.SelectedNode.Text(), Me.PictureBox_Graphique)
                             Me.menuContext.Items("titreTool").Text = Me.treeeListLampe.SelectedNode.Text
-                            Me.menuContext.Items(0).Font = New Font(Me.Font.FontFamily, 12, FontStyle.Bold)
+                            If Not (Me.menuContext.Items(0).Font.Bold AndAlso Me.menuContext.Items(0).Font.Size = 12) Then
+                                Me.menuContext.Items(0).Font = New Font(Me.Font.FontFamily, 12, FontStyle.Bold)
+                            End If
                             ' The first menu item is shown bold and disabled, so it cannot be
                             ' clicked.
                             Me.menuContext.Items(0).Enabled = False
