@@ -155,6 +155,7 @@ Partial Public Class Fenetre_Fille
                 End If
 
                 fenetre.Refresh()
+                nouveau = True
 
             Else
 
@@ -451,7 +452,7 @@ Partial Public Class Fenetre_Fille
 
     Private Sub boutonDeplace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles boutonDeplace.Click
 
-        If typeActTempo <> 2 Then
+        If typeAct <> 2 Then
 
             boutonDeplace.Selected = True
             boutonZoomAvant.Selected = False
@@ -461,6 +462,7 @@ Partial Public Class Fenetre_Fille
         Else
 
             boutonFleche.Selected = False
+            boutonDeplace.Selected = False
             boutonZoomAvant.Selected = False
             typeAct = 0
             Me.Cursor = Cursors.Arrow
