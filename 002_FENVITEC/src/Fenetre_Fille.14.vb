@@ -268,6 +268,7 @@ Partial Public Class Fenetre_Fille
         backBrush.AddRectangle(newBounds)
 
         FondDegrade(e.Graphics, backBrush)
+        backBrush.Dispose()
 
         'Code rajouter car differentes tailles de la picturebox
 
@@ -552,6 +553,17 @@ Partial Public Class Fenetre_Fille
 
     End Sub
 
+    Private curseurMainFermee As System.Windows.Forms.Cursor
+
+    Private Function CurseurMainFermeeCharge() As System.Windows.Forms.Cursor
+        If curseurMainFermee Is Nothing Then
+            Using flux As Stream = Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("FENVITEC.mainferme.ico")
+                curseurMainFermee = New System.Windows.Forms.Cursor(flux)
+            End Using
+        End If
+        Return curseurMainFermee
+    End Function
+
     Private Sub picture_tempo_graph_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles picture_tempo_graph.MouseMove
 
         ' Any exception during the move, such as a row index outside the grid, is swallowed and
@@ -602,7 +614,7 @@ Partial Public Class Fenetre_Fille
 
                 If e.Button = MouseButtons.Left Then
 
-                    Me.Cursor = New System.Windows.Forms.Cursor(Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("FENVITEC.mainferme.ico"))
+                    Me.Cursor = CurseurMainFermeeCharge()
 
                     Dim nbrRow As Integer = dataGridValeurs.Rows.Count - 1 - decalageDebut - decalageFin
 
@@ -705,7 +717,7 @@ Partial Public Class Fenetre_Fille
 
                     If dateSelection >= 0 And dateSelection <= nbrRow Then
 
-                        dataGridValeurs.FirstDisplayedScrollingRowIndex = CInt(dateSelection)
+                        dataGridValeurs.FirstDisplayedScrollingRowIndex = CInt(dateSelection) + decalageDebut
 
                     End If
 
@@ -730,7 +742,7 @@ Partial Public Class Fenetre_Fille
 
                     If dateSelection >= 0 And dateSelection <= nbrRow Then
 
-                        dataGridValeurs.FirstDisplayedScrollingRowIndex = CInt(dateSelection)
+                        dataGridValeurs.FirstDisplayedScrollingRowIndex = CInt(dateSelection) + decalageDebut
 
                     End If
 
