@@ -143,6 +143,7 @@ Partial Public Class Fenetre_Fille
             GraphicsPath = New Drawing2D.GraphicsPath()
             GraphicsPath.AddRectangle(rectangle)
             FondDegrade(e.Graphics, GraphicsPath)
+            GraphicsPath.Dispose()
         End If
 
         ' These ratios map the detail graph onto the overview. For example, a 200-pixel overview
@@ -162,6 +163,7 @@ Partial Public Class Fenetre_Fille
             GraphicsPath = New Drawing2D.GraphicsPath()
             GraphicsPath.AddRectangle(rectangle)
             FondDegrade(e.Graphics, GraphicsPath)
+            GraphicsPath.Dispose()
         End If
         ' The overview bitmap is cached and rebuilt only when it is Nothing.
         ' GraphicPanelTempoGlo_Resize clears it so the next paint rebuilds it at the new size.
@@ -197,17 +199,28 @@ Partial Public Class Fenetre_Fille
 #Region "CurseurSouris"
 
 #Region "Courbe Temporelle"
+    Private curseurPerso As System.Windows.Forms.Cursor
+
+    Private Sub ChargerCurseur(ByVal nom As String)
+        Dim ancien As System.Windows.Forms.Cursor = curseurPerso
+        Using flux As System.IO.Stream = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(nom)
+            curseurPerso = New System.Windows.Forms.Cursor(flux)
+        End Using
+        Me.Cursor = curseurPerso
+        If ancien IsNot Nothing Then ancien.Dispose()
+    End Sub
+
     Private Sub picture_tempo_graph_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles picture_tempo_graph.MouseEnter
         ' The precedence is pan, then zoom-in, then guide, then the arrow. The time curve uses
         ' zoomP.ico while the spectrum uses zoomD.ico.
         If deplaceTempo.Selected Then
-            Me.Cursor = New System.Windows.Forms.Cursor(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("FENVITEC.openHand.ico"))
+            ChargerCurseur("FENVITEC.openHand.ico")
         Else
             If zoomAvantTempo.Selected Then
-                Me.Cursor = New System.Windows.Forms.Cursor(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("FENVITEC.zoomP.ico"))
+                ChargerCurseur("FENVITEC.zoomP.ico")
             Else
                 If boutonFleche2.Selected Then
-                    Me.Cursor = New System.Windows.Forms.Cursor(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("FENVITEC.cross.ico"))
+                    ChargerCurseur("FENVITEC.cross.ico")
                 Else
                     Me.Cursor = Cursors.Arrow
                 End If
@@ -219,13 +232,13 @@ Partial Public Class Fenetre_Fille
 
     Private Sub GraphicPanelTempoGraph_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles GraphicPanelTempoGraph.MouseEnter
         If deplaceTempo.Selected Then
-            Me.Cursor = New System.Windows.Forms.Cursor(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("FENVITEC.openHand.ico"))
+            ChargerCurseur("FENVITEC.openHand.ico")
         Else
             If zoomAvantTempo.Selected Then
-                Me.Cursor = New System.Windows.Forms.Cursor(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("FENVITEC.zoomP.ico"))
+                ChargerCurseur("FENVITEC.zoomP.ico")
             Else
                 If boutonFleche2.Selected Then
-                    Me.Cursor = New System.Windows.Forms.Cursor(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("FENVITEC.cross.ico"))
+                    ChargerCurseur("FENVITEC.cross.ico")
                 Else
                     Me.Cursor = Cursors.Arrow
                 End If
@@ -248,13 +261,13 @@ Partial Public Class Fenetre_Fille
     Private Sub Graphicpanel_Graphique_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Graphicpanel_Graphique.MouseEnter
         ' This is the same precedence as the time curve, but driven by the spectrum's own buttons.
         If boutonDeplace.Selected Then
-            Me.Cursor = New System.Windows.Forms.Cursor(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("FENVITEC.openHand.ico"))
+            ChargerCurseur("FENVITEC.openHand.ico")
         Else
             If boutonZoomAvant.Selected Then
-                Me.Cursor = New System.Windows.Forms.Cursor(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("FENVITEC.zoomD.ico"))
+                ChargerCurseur("FENVITEC.zoomD.ico")
             Else
                 If boutonFleche.Selected Then
-                    Me.Cursor = New System.Windows.Forms.Cursor(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("FENVITEC.cross.ico"))
+                    ChargerCurseur("FENVITEC.cross.ico")
                 Else
                     Me.Cursor = Cursors.Arrow
                 End If
@@ -265,13 +278,13 @@ Partial Public Class Fenetre_Fille
 
     Private Sub PictureBox_Graphique_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox_Graphique.MouseEnter
         If boutonDeplace.Selected Then
-            Me.Cursor = New System.Windows.Forms.Cursor(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("FENVITEC.openHand.ico"))
+            ChargerCurseur("FENVITEC.openHand.ico")
         Else
             If boutonZoomAvant.Selected Then
-                Me.Cursor = New System.Windows.Forms.Cursor(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("FENVITEC.zoomD.ico"))
+                ChargerCurseur("FENVITEC.zoomD.ico")
             Else
                 If boutonFleche.Selected Then
-                    Me.Cursor = New System.Windows.Forms.Cursor(System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("FENVITEC.cross.ico"))
+                    ChargerCurseur("FENVITEC.cross.ico")
                 Else
                     Me.Cursor = Cursors.Arrow
                 End If
