@@ -114,25 +114,22 @@ Partial Public Class Fenetre_Fille
         Me.PictureBox_Graphique.Width = (taille.Width - 45) * rapportZoomY
         ' pour que le scrollbar n'appercait pas sous le panel graphique
         Me.PictureBox_Graphique.Location = New Point(25, 33)
-        ' Both values come from the box just sized, so the ratios below compare the box with
-        ' itself.
-        tailleEcranH = Me.PictureBox_Graphique.Height
-        tailleEcranW = Me.PictureBox_Graphique.Width
         ' Files with versionFichier of 10 or less keep their elements where they are; only newer
         ' files are rescaled here.
         If versionFichier > 10 Then
             Dim polW As Single
             Dim polH As Single
-            If tailleEcranH <> 0 Then
-                ' polW is the box width over its height and polH the inverse. Example: a 500 x 250
-                ' box gives polW 2 and polH 0.5. A zero side falls back to 1 so the division is
-                ' never by zero.
-                polW = (Me.PictureBox_Graphique.Width / tailleEcranH)
+            If tailleEcranW <> 0 Then
+                ' polW is the box width over the recorded screen width and polH the box height
+                ' over the recorded screen height. Example: a 500 x 250 box with a recorded
+                ' screen of 250 x 500 gives polW 2 and polH 0.5. A zero side falls back to 1 so
+                ' the division is never by zero.
+                polW = (Me.PictureBox_Graphique.Width / tailleEcranW)
             Else
                 polW = 1
             End If
-            If tailleEcranW <> 0 Then
-                polH = (Me.PictureBox_Graphique.Height / tailleEcranW)
+            If tailleEcranH <> 0 Then
+                polH = (Me.PictureBox_Graphique.Height / tailleEcranH)
             Else
                 polH = 1
             End If
@@ -193,6 +190,9 @@ Partial Public Class Fenetre_Fille
                 End If
             Next
         End If
+        ' The box just sized becomes the recorded screen size.
+        tailleEcranH = Me.PictureBox_Graphique.Height
+        tailleEcranW = Me.PictureBox_Graphique.Width
 
     End Sub
 
@@ -205,7 +205,7 @@ Partial Public Class Fenetre_Fille
                 ' The text is set by name but the font and state by index, so titreTool must stay
                 ' the first item of menuContext.
                 Me.menuContext.Items("titreTool").Text = elem.valeur
-                Me.menuContext.Items(0).Font = New Font(Me.Font.FontFamily, 12, Drawing.FontStyle.Bold)
+                If Not (Me.menuContext.Items(0).Font.Bold AndAlso Me.menuContext.Items(0).Font.Size = 12) Then Me.menuContext.Items(0).Font = New Font(Me.Font.FontFamily, 12, Drawing.FontStyle.Bold)
                 ' Disabled so the value shows as a bold title that can't be clicked.
                 Me.menuContext.Items(0).Enabled = False
                 Me.menuContext.Show(MousePosition)
@@ -217,7 +217,7 @@ Partial Public Class Fenetre_Fille
             If e.Button = Windows.Forms.MouseButtons.Right Then
                 Dim elem As elementMeuble = sender
                 Me.menuContext.Items("titreTool").Text = elem.valeur
-                Me.menuContext.Items(0).Font = New Font(Me.Font.FontFamily, 12, Drawing.FontStyle.Bold)
+                If Not (Me.menuContext.Items(0).Font.Bold AndAlso Me.menuContext.Items(0).Font.Size = 12) Then Me.menuContext.Items(0).Font = New Font(Me.Font.FontFamily, 12, Drawing.FontStyle.Bold)
                 Me.menuContext.Items(0).Enabled = False
                 Me.menuContext.Show(MousePosition)
             End If
@@ -232,12 +232,12 @@ Partial Public Class Fenetre_Fille
                 ' Walls and the other door types show the same menu.
                 If elem.type <> optionsLampes.typePorte.Mur Then
                     Me.menuContext.Items("titreTool").Text = elem.valeur
-                    Me.menuContext.Items(0).Font = New Font(Me.Font.FontFamily, 12, Drawing.FontStyle.Bold)
+                    If Not (Me.menuContext.Items(0).Font.Bold AndAlso Me.menuContext.Items(0).Font.Size = 12) Then Me.menuContext.Items(0).Font = New Font(Me.Font.FontFamily, 12, Drawing.FontStyle.Bold)
                     Me.menuContext.Items(0).Enabled = False
                     Me.menuContext.Show(MousePosition)
                 Else
                     Me.menuContext.Items("titreTool").Text = elem.valeur
-                    Me.menuContext.Items(0).Font = New Font(Me.Font.FontFamily, 12, Drawing.FontStyle.Bold)
+                    If Not (Me.menuContext.Items(0).Font.Bold AndAlso Me.menuContext.Items(0).Font.Size = 12) Then Me.menuContext.Items(0).Font = New Font(Me.Font.FontFamily, 12, Drawing.FontStyle.Bold)
                     Me.menuContext.Items(0).Enabled = False
                     Me.menuContext.Show(MousePosition)
                 End If
@@ -312,6 +312,7 @@ Partial Public Class Fenetre_Fille
                         Element.effiLumi = fenetre.textEffi.Text
                         Element.dureeLumi = fenetre.textDureeVie.Text
                     End If
+                    fenetre.Dispose()
                 End If
 
             End If
@@ -356,6 +357,7 @@ Partial Public Class Fenetre_Fille
 
 
                     End If
+                    fenetre.Dispose()
                 End If
 
             End If
@@ -397,6 +399,7 @@ Partial Public Class Fenetre_Fille
 
 
                     End If
+                    fenetre.Dispose()
                 End If
 
             End If
