@@ -79,7 +79,7 @@ Partial Public Class Fenetre_Fille
                     elementCopieLampe.fabricAmpou = lampeControl.fabricAmpou
                     elementCopieLampe.tempCouleur = lampeControl.tempCouleur
                     elementCopieLampe.IRC = lampeControl.IRC
-                    elementCopieLampe.fluxLumi = lampeControl.fluxLumiTube
+                    elementCopieLampe.fluxLumiTube = lampeControl.fluxLumiTube
                     elementCopieLampe.effiLumi = lampeControl.effiLumi
                     elementCopieLampe.dureeLumi = lampeControl.dureeLumi
 
