@@ -136,7 +136,7 @@ Partial Public Class Fenetre_Fille
     ''' three items hidden.
     ''' </summary>
     Private Sub dataGridValeurs_CellMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dataGridValeurs.CellMouseClick
-        If e.ColumnIndex = 4 Then
+        If e.ColumnIndex = 4 AndAlso e.RowIndex >= 0 Then
             If dataGridValeurs.Item(e.ColumnIndex, e.RowIndex).Value <> 0 Then
                 If e.Button = MouseButtons.Right Then
                     contextGrid.Show(MousePosition)
@@ -192,7 +192,7 @@ Partial Public Class Fenetre_Fille
                         ' Values up to 200000 inclusive are stored as typed. Anything larger is
                         ' stored as 200000, so an entry of 250000 is kept as 200000.
                         If dataGridValeurs.Item(2, e.RowIndex).Value < 200001 Then
-                            tableau(e.RowIndex) = dataGridValeurs.Item(e.ColumnIndex, e.RowIndex).Value
+                            tableau(e.RowIndex) = dataGridValeurs.Item(2, e.RowIndex).Value
 
                         Else
                             tableau(e.RowIndex) = 200000
