@@ -562,7 +562,9 @@ Partial Public Class Fenetre_Fille
                                     ReDim Preserve tabGPoly(n - 1)
                                     path.AddLines(tabGPoly)
                                     path.CloseFigure()
-                                    grapic.FillPath(New SolidBrush(maCouleur), path)
+                                    Using brosse As New SolidBrush(maCouleur)
+                                        grapic.FillPath(brosse, path)
+                                    End Using
                                 End If
                                 ' Reset clears this figure so the next FillPath does not paint it
                                 ' again.
@@ -583,7 +585,9 @@ Partial Public Class Fenetre_Fille
                                     ReDim Preserve tabGPoly(n - 1)
                                     path.AddLines(tabGPoly)
                                     path.CloseFigure()
-                                    grapic.FillPath(New SolidBrush(maCouleur), path)
+                                    Using brosse As New SolidBrush(maCouleur)
+                                        grapic.FillPath(brosse, path)
+                                    End Using
                                 End If
                                 path.Reset()
                             Else
@@ -595,7 +599,9 @@ Partial Public Class Fenetre_Fille
                                     ReDim Preserve tabGPoly(n - 1)
                                     path.AddLines(tabGPoly)
                                     path.CloseFigure()
-                                    grapic.FillPath(New SolidBrush(maCouleur), path)
+                                    Using brosse As New SolidBrush(maCouleur)
+                                        grapic.FillPath(brosse, path)
+                                    End Using
                                 End If
 
                                 path.Reset()
@@ -611,11 +617,14 @@ Partial Public Class Fenetre_Fille
                                     ReDim Preserve tabGPoly(n - 1)
                                     path.AddLines(tabGPoly)
                                     path.CloseFigure()
-                                    grapic.FillPath(New SolidBrush(maCouleur), path)
+                                    Using brosse As New SolidBrush(maCouleur)
+                                        grapic.FillPath(brosse, path)
+                                    End Using
                                 End If
                                 path.Reset()
 
                             End If
+                            path.Dispose()
                         End If
                         ' Moves to the next band; the colour and every point list are rebuilt for
                         ' it.
