@@ -80,13 +80,13 @@ Partial Public Class Fenetre_Fille
 
                     End If
                     If e.ColumnIndex = 2 Then
-                        If DataGridView1.Item(2, e.RowIndex).Value > 200001 Then
+                        If DataGridView1.Item(2, e.RowIndex).Value > 200000 Then
                             DataGridView1.Item(2, e.RowIndex).Value = 200000
                         End If
                         DataGridView1.Item(4, e.RowIndex).Value = DataGridView1.Item(2, e.RowIndex).Value
                     ElseIf e.ColumnIndex = 4 Then
 
-                        If DataGridView1.Item(4, e.RowIndex).Value > 200001 Then
+                        If DataGridView1.Item(4, e.RowIndex).Value > 200000 Then
                             DataGridView1.Item(4, e.RowIndex).Value = 200000
                         End If
                         ' The floor of -1 is applied only when column 4 was edited. A column 2
@@ -110,9 +110,9 @@ Partial Public Class Fenetre_Fille
                     End If
                     Try
                         If IsNumeric(DataGridView1.Item(2, e.RowIndex).Value) = False Then
-                            ' This falls back using e.RowIndex, not the column 5 index, so it only
-                            ' restores the right reading while both orders match.
-                            DataGridView1.Item(2, e.RowIndex).Value = FormatValeurSanstexte(tableau(e.RowIndex))
+                            ' This falls back using the column 5 index, so it restores the reading
+                            ' of this row whatever the order of both grids.
+                            DataGridView1.Item(2, e.RowIndex).Value = FormatValeurSanstexte(tableau(DataGridView1.Item(5, e.RowIndex).Value))
 
                         End If
                     Catch
@@ -192,15 +192,15 @@ Partial Public Class Fenetre_Fille
     End Sub
 
     ''' <summary>
-    ''' Nothing and empty both return an empty string. Otherwise every point becomes a comma. If
-    ''' Replace throws, the input is returned as it was.
+    ''' Nothing and empty both return an empty string. Otherwise every point becomes the current
+    ''' decimal separator. If Replace throws, the input is returned as it was.
     ''' </summary>
     Private Function RemplacePointToVirgule(ByRef str As String) As String
         Try
             If str IsNot Nothing Then
                 Dim str2 As String = ""
                 If str.Length > 0 Then
-                    str2 = Replace(str, ".", ",")
+                    str2 = Replace(str, ".", CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
                 End If
                 Return str2
             Else
@@ -276,7 +276,7 @@ Partial Public Class Fenetre_Fille
     Private Sub dataGridValeurs_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles dataGridValeurs.CellValidating
         Try
             If e.ColumnIndex = 2 Or e.ColumnIndex = 4 Then
-                dataGridValeurs.Item(2, e.RowIndex).Value = RemplacePointToVirgule(dataGridValeurs.Item(2, e.RowIndex).Value)
+                dataGridValeurs.Item(2, e.RowIndex).Value = RemplacePointToVirgule(IIf(e.ColumnIndex = 2, e.FormattedValue, dataGridValeurs.Item(2, e.RowIndex).Value))
                 ' A value that fails the pattern is replaced by the stored reading in tableau.
                 If regex.IsMatch(dataGridValeurs.Item(2, e.RowIndex).Value) = False Then
 
@@ -286,7 +286,7 @@ Partial Public Class Fenetre_Fille
                 ' reading, and anything from 200001 up is stored as 200000.
                 If dataGridValeurs.Item(2, e.RowIndex).Value <> 0 Then
                     If dataGridValeurs.Item(2, e.RowIndex).Value < 200001 Then
-                        tableau(e.RowIndex) = CDbl(dataGridValeurs.Item(e.ColumnIndex, e.RowIndex).Value)
+                        tableau(e.RowIndex) = CDbl(dataGridValeurs.Item(2, e.RowIndex).Value)
                     Else
                         tableau(e.RowIndex) = 200000
                     End If
