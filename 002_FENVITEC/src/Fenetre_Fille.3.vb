@@ -8,12 +8,16 @@ Partial Public Class Fenetre_Fille
     ''' </summary>
     Private Sub DessinerContourGlo(ByRef e As Graphics)
 
-        ' Width and height use absolute spans so they are never negative. The corner is always
-        ' (xstart, ystart).
-        e.FillRectangle(New SolidBrush(Color.FromArgb(100, 0, 64, 255)), New RectangleF(CSng(xstart * rapportGloX), CSng(ystart * rapportGloY), CSng(Math.Abs(xend - xstart) * rapportGloX), CSng(Math.Abs(yend - ystart) * rapportGloY)))
+        ' Width and height use absolute spans so they are never negative. The corner is the
+        ' smaller of the start and end coordinates on each axis.
+        Using brosse As New SolidBrush(Color.FromArgb(100, 0, 64, 255))
+            e.FillRectangle(brosse, New RectangleF(CSng(Math.Min(xstart, xend) * rapportGloX), CSng(Math.Min(ystart, yend) * rapportGloY), CSng(Math.Abs(xend - xstart) * rapportGloX), CSng(Math.Abs(yend - ystart) * rapportGloY)))
+        End Using
         ' The outline is rounded with CInt while the fill keeps fractional coordinates, so the two
         ' can differ by up to half a pixel.
-        e.DrawRectangle(New Pen(Color.FromArgb(200, 0, 100, 255)), New Rectangle(CInt(xstart * rapportGloX), CInt(ystart * rapportGloY), CInt(Math.Abs(xend - xstart) * rapportGloX), CInt(Math.Abs(yend - ystart) * rapportGloY)))
+        Using crayon As New Pen(Color.FromArgb(200, 0, 100, 255))
+            e.DrawRectangle(crayon, New Rectangle(CInt(Math.Min(xstart, xend) * rapportGloX), CInt(Math.Min(ystart, yend) * rapportGloY), CInt(Math.Abs(xend - xstart) * rapportGloX), CInt(Math.Abs(yend - ystart) * rapportGloY)))
+        End Using
 
     End Sub
 
@@ -33,7 +37,7 @@ Partial Public Class Fenetre_Fille
                 ' All coordinates below are computed from picture_globale's full size, not from
                 ' this bitmap's size.
                 Dim pic As Bitmap = New Bitmap(picture_globale.Width - 2, picture_globale.Height - 2)
-                Dim Graphique As Graphics = Graphics.FromImage(pic)
+                Using Graphique As Graphics = Graphics.FromImage(pic)
                 'Déclaration des variables
                 Dim couleurCalcul As Color 'variable servant à la couleur des tuiles
                 ' Fixed capacities: one cell's perimeter and diagonal points must fit in 10001
@@ -576,7 +580,9 @@ Partial Public Class Fenetre_Fille
                                     ReDim Preserve listeNewTempPoints(compteurRot - 1)
                                     iso.AddLines(listeNewTempPoints)
                                     iso.CloseFigure()
-                                    Graphique.FillPath(New SolidBrush(couleurCalcul), iso)
+                                    Using pinceau As New SolidBrush(couleurCalcul)
+                                        Graphique.FillPath(pinceau, iso)
+                                    End Using
                                 End If
                                 ' Reset clears the path so the next triangle is not filled
                                 ' together with this one.
@@ -595,7 +601,9 @@ Partial Public Class Fenetre_Fille
                                     ReDim Preserve listeNewTempPoints(compteurRot - 1)
                                     iso.AddLines(listeNewTempPoints)
                                     iso.CloseFigure()
-                                    Graphique.FillPath(New SolidBrush(couleurCalcul), iso)
+                                    Using pinceau As New SolidBrush(couleurCalcul)
+                                        Graphique.FillPath(pinceau, iso)
+                                    End Using
                                 End If
                                 iso.Reset()
                             Else
@@ -610,7 +618,9 @@ Partial Public Class Fenetre_Fille
                                     ReDim Preserve listeNewTempPoints(compteurRot - 1)
                                     iso.AddLines(listeNewTempPoints)
                                     iso.CloseFigure()
-                                    Graphique.FillPath(New SolidBrush(couleurCalcul), iso)
+                                    Using pinceau As New SolidBrush(couleurCalcul)
+                                        Graphique.FillPath(pinceau, iso)
+                                    End Using
                                 End If
                                 iso.Reset()
 
@@ -627,7 +637,9 @@ Partial Public Class Fenetre_Fille
                                     ReDim Preserve listeNewTempPoints(compteurRot - 1)
                                     iso.AddLines(listeNewTempPoints)
                                     iso.CloseFigure()
-                                    Graphique.FillPath(New SolidBrush(couleurCalcul), iso)
+                                    Using pinceau As New SolidBrush(couleurCalcul)
+                                        Graphique.FillPath(pinceau, iso)
+                                    End Using
                                 End If
                                 iso.Reset()
                             End If
@@ -636,6 +648,7 @@ Partial Public Class Fenetre_Fille
                     Loop
                     i += 1
                 Next
+                End Using
                 ' The picture box only receives a fully drawn map. On any exception the previous
                 ' image stays and Nothing is returned.
                 Me.picture_globale.Image = pic
