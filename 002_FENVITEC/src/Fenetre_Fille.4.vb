@@ -26,6 +26,9 @@ Partial Public Class Fenetre_Fille
 
         ' Removes the copies from the previous redraw, so repeated calls do not stack duplicates
         ' on top of each other.
+        For i As Integer = picture_globale.Controls.Count - 1 To 0 Step -1
+            picture_globale.Controls(i).Dispose()
+        Next
         picture_globale.Controls.Clear()
 
         ' Controls of any other type are ignored, and hidden elements of the three handled types
