@@ -53,9 +53,13 @@ Partial Public Class Fenetre_Fille
                 ' 10 to 80 are drawn.
                 nbrV = nbrT - decalageDebut - decalageFin 'nombre d'occurences entre la selection
                 nbrElem = nbrV + 1 'necessaire pour calcul lors selection
-                ' Pixels per reading. If nbrV is 0 this floating division does not throw; it
-                ' gives an infinite step.
-                pasTempo = (TraitX) / nbrV 'ecart temporel entre deux points
+                ' Pixels per reading. If nbrV is 0 the step is 0, so the single reading sits
+                ' at time zero.
+                If nbrV > 0 Then
+                    pasTempo = (TraitX) / nbrV 'ecart temporel entre deux points
+                Else
+                    pasTempo = 0
+                End If
                 'Division de l'axe vert par le maximum
                 If max - min <> 0 Then
                     ' Pixels per unit of reading, keeping 5 px of headroom. Example: TraitY =
@@ -68,19 +72,21 @@ Partial Public Class Fenetre_Fille
                 'Trace les traits pour les gradations verticales
                 'Programme principal 
                 pasGradY = CalculPasTempo(TraitY, 20, max - min)
+                Dim policeGrad As New Font(Font.FontFamily, 7, FontStyle.Regular)
                 ' The loop goes one step past max, so a gridline sits above the highest
                 ' reading. The step is an Integer.
                 For j As Double = min To max + pasGradY Step pasGradY
                     If min - max <> 0 Then
                         gr.DrawLine(Pens.Black, CInt(pointX.X), CInt(pointX.Y - (j - min) * y2), CInt(pointX.X - 5), CInt(pointX.Y - (j - min) * y2))
                         gr.DrawLine(penGrise, CInt(pointX2.X), CInt(pointX.Y - (j - min) * y2), CInt(pointX2.X + TraitX), CInt(pointX.Y - (j - min) * y2))
-                        gr.DrawString(FormatValeurSanstexte(j), New Font(Font.FontFamily, 7, FontStyle.Regular), Brushes.Black, CInt(pointX.X - 40), CInt(pointX.Y - (j - min) * y2) - 5)
+                        gr.DrawString(FormatValeurSanstexte(j), policeGrad, Brushes.Black, CInt(pointX.X - 40), CInt(pointX.Y - (j - min) * y2) - 5)
                     Else
                         gr.DrawLine(Pens.Black, CInt(pointX.X), CInt((pointX.Y - (j - min) * y2) / 2), CInt(pointX.X - 5), CInt((pointX.Y - (j - min) * y2) / 2))
                         gr.DrawLine(penGrise, CInt(pointX2.X), CInt((pointX.Y - (j - min) * y2) / 2), CInt(pointX2.X + TraitX), CInt((pointX.Y - (j - min) * y2) / 2))
-                        gr.DrawString(FormatValeurSanstexte(j), New Font(Font.FontFamily, 7, FontStyle.Regular), Brushes.Black, CInt(pointX.X - 40), CInt((pointX.Y - (j - min) * y2 - 5) / 2))
+                        gr.DrawString(FormatValeurSanstexte(j), policeGrad, Brushes.Black, CInt(pointX.X - 40), CInt((pointX.Y - (j - min) * y2 - 5) / 2))
                     End If
                 Next
+                policeGrad.Dispose()
                 'Définition du rectangle de clip
                 Dim ClipRectangle As New Rectangle(46, 0, picture.Width - 43, picture.Height)
                 Dim clipRegion As New System.Drawing.Region(ClipRectangle)
@@ -151,6 +157,7 @@ Partial Public Class Fenetre_Fille
                             chemAnimation.AddLine(New PointF(pointX2.X + (j - decalageDebut) * pasTempo - 0, (pointX.Y - (CSng(dataGridValeurs(2, j).Value) - min) * y2 - 4) / 2), New PointF(pointX2.X + (j - decalageDebut) * pasTempo + 4, (pointX.Y - (CSng(dataGridValeurs(2, j).Value) - min) * y2 - 12) / 2))
                             gr.FillPath(Brushes.Green, chemAnimation)
                         End If
+                        chemAnimation.Dispose()
                     End If
                     '<<<<<<<<<<<<<<<<<<<<<Affichage des gommes
                 Next
@@ -246,6 +253,14 @@ Partial Public Class Fenetre_Fille
                     Uni2Select.Visible = False
                     labelDuree.Visible = False
                 End If
+                penGrise.Dispose()
+                penRouge.Dispose()
+                Bleu.Dispose()
+                penNor.Dispose()
+                cheminNor.Dispose()
+                cheminMax.Dispose()
+                clipRegion.Dispose()
+                ClipRegionAxeY.Dispose()
             Catch ex As Exception
             End Try
         End If
