@@ -8,9 +8,9 @@ Partial Public Class Fenetre_Fille
     Private Function DessinerTemporelleGlo() As Image
         Try
             Dim bmp As New Bitmap(picture_tempo_glo.Width - 2, picture_tempo_glo.Height - 2)  'on initialise une nouvelle image
-            Dim g As Graphics = Graphics.FromImage(bmp)    'on initialise un nouveau graphique sur cette image
+            Using g As Graphics = Graphics.FromImage(bmp)    'on initialise un nouveau graphique sur cette image
 
-            Dim myPen As Pen = New Pen(System.Drawing.Color.Gray)
+            Using myPen As Pen = New Pen(System.Drawing.Color.Gray)
             myPen.DashStyle = Drawing2D.DashStyle.Dot    'donc ca sera en pointillés
             Dim W As Integer = picture_tempo_glo.Width - 15 'on recupère les hauteurs et largeurs de la picture box
             Dim H As Integer = picture_tempo_glo.Height - 15
@@ -38,7 +38,7 @@ Partial Public Class Fenetre_Fille
                 deltaY = H / 2
             End If
 
-            Dim gP As New GraphicsPath    'on instancie un objet "GraphicsPath"
+            Using gP As New GraphicsPath    'on instancie un objet "GraphicsPath"
             Dim i As Integer
             For i = 0 To nbre             'Pour chaque valeur
                 If boutonPoints.Selected = True Then 'on affiche les points
@@ -65,6 +65,9 @@ Partial Public Class Fenetre_Fille
                 g.DrawPath(System.Drawing.Pens.Blue, gP)
             End If
             Return bmp
+            End Using
+            End Using
+            End Using
         Catch ex As Exception
             Return Nothing
         End Try
@@ -76,12 +79,16 @@ Partial Public Class Fenetre_Fille
         Dim deltaX As Double = picture_tempo_glo.Width / dataGridValeurs.Rows.Count   'variation de x en pixels proportionnel au nombre de valeurs
 
         ' The fill alpha of 50 keeps the preview visible under the highlight.
-        e.FillRectangle(New SolidBrush(Color.FromArgb(50, 0, 64, 255)), New Rectangle(decalageDebut * deltaX, 0, nbrElem * deltaX, picture_tempo_glo.Height - 2))
-        e.DrawRectangle(New Pen(Color.FromArgb(100, 0, 120, 255)), New Rectangle(decalageDebut * deltaX, 0, nbrElem * deltaX, picture_tempo_glo.Height - 2))
+        Using br As New SolidBrush(Color.FromArgb(50, 0, 64, 255))
+            e.FillRectangle(br, New Rectangle(decalageDebut * deltaX, 0, nbrElem * deltaX, picture_tempo_glo.Height - 2))
+        End Using
+        Using pn As New Pen(Color.FromArgb(100, 0, 120, 255))
+            e.DrawRectangle(pn, New Rectangle(decalageDebut * deltaX, 0, nbrElem * deltaX, picture_tempo_glo.Height - 2))
+        End Using
     End Sub
     Public Sub DessinerGrilleGuide(ByVal picture As PictureBox, ByVal gr As Graphics)
         Try
-            Dim myPen As Pen = New Pen(Color.Gray, 1)   'on initialise un outil "stylo"
+            Using myPen As Pen = New Pen(Color.Gray, 1)   'on initialise un outil "stylo"
 
             myPen.DashStyle = Drawing2D.DashStyle.Dash    'donc ca sera en pointillés
             gr.SmoothingMode = SmoothingMode.HighQuality            'pour avoir des traits lisses
@@ -96,6 +103,7 @@ Partial Public Class Fenetre_Fille
             For j = 0 To ecartColonne Step CalculPasCarto(pictureGuideHaut.Width, 30, ecartColonne)
                 gr.DrawLine(myPen, CInt(j * pasGuideHaut), 0, CInt(j * pasGuideHaut), picture.Height)
             Next
+            End Using
         Catch ex As Exception
         End Try
     End Sub
@@ -170,6 +178,7 @@ Partial Public Class Fenetre_Fille
 
                 End If
                 If valeur = True Then
+                    Using police As New Font(Font.FontFamily, 7, FontStyle.Regular)
                     Dim decal1 As Integer
                     Dim decal2 As Integer
                     Dim i As Integer
@@ -199,19 +208,19 @@ Partial Public Class Fenetre_Fille
                                         str = FormatNumber(Math.Max(tableau(k), 0), decim)
                                     End If
 
-                                    ' In this branch sizef is not measured again: it keeps the
-                                    ' size of the last black value, or zero before any. The clamp
-                                    ' holds text at least that size plus 4 px inside the box.
+                                    ' In this branch sizef is measured on the text shown. The
+                                    ' clamp holds text of that size plus 4 px inside the box.
+                                    sizef = gr.MeasureString(str, police)
                                     decal1 = Math.Min(Math.Max(decalage21, CInt(decalage21 + (i * deltaX))), picture.Width - sizef.Width - 4)
                                     decal2 = Math.Min(Math.Max(decalage22, CInt(decalage22 + (j * deltaY))), picture.Height - sizef.Height - 4)
-                                    gr.DrawString(str, New Font(Font.FontFamily, 7, FontStyle.Regular), Brushes.Blue, decal1, decal2)
+                                    gr.DrawString(str, police, Brushes.Blue, decal1, decal2)
                                 Else
                                     str = FormatNumber(Math.Max(tableau(k), 0), decim)
-                                    sizef = gr.MeasureString(str, New Font(Font.FontFamily, 7, FontStyle.Regular))
+                                    sizef = gr.MeasureString(str, police)
 
                                     decal1 = Math.Min(Math.Max(decalage21, CInt(decalage21 + (i * deltaX))), picture.Width - sizef.Width - 4)
                                     decal2 = Math.Min(Math.Max(decalage22, CInt(decalage22 + (j * deltaY))), picture.Height - sizef.Height - 4)
-                                    gr.DrawString(str, New Font(Font.FontFamily, 7, FontStyle.Regular), Brushes.Black, decal1, decal2)
+                                    gr.DrawString(str, police, Brushes.Black, decal1, decal2)
                                 End If
                                 k = k + 1
                             Next
@@ -231,22 +240,24 @@ Partial Public Class Fenetre_Fille
                                     ' Without the grid, text is pulled left 3 px per character and
                                     ' up 8 px so it sits over the intersection rather than in the
                                     ' cell corner.
+                                    sizef = gr.MeasureString(str, police)
                                     decal1 = Math.Min(Math.Max(decalage21, CInt(decalage21 + (i * deltaX)) - FormatNumber(tableau(k), decim).Length * 3), picture.Width - sizef.Width - 4)
                                     decal2 = Math.Min(Math.Max(decalage22, CInt(decalage22 + (j * deltaY)) - 8), picture.Height - sizef.Height - 4)
-                                    gr.DrawString(str, New Font(Font.FontFamily, 7, FontStyle.Regular), Brushes.Blue, decal1, decal2)
+                                    gr.DrawString(str, police, Brushes.Blue, decal1, decal2)
 
                                 Else
                                     str = FormatNumber(Math.Max(tableau(k), 0), decim)
-                                    sizef = gr.MeasureString(str, New Font(Font.FontFamily, 7, FontStyle.Regular))
+                                    sizef = gr.MeasureString(str, police)
 
                                     decal1 = Math.Min(Math.Max(decalage21, CInt(decalage21 + (i * deltaX)) - FormatNumber(tableau(k), decim).Length * 3), picture.Width - sizef.Width - 4)
                                     decal2 = Math.Min(Math.Max(decalage22, CInt(decalage22 + (j * deltaY)) - 8), picture.Height - sizef.Height - 4)
-                                    gr.DrawString(str, New Font(Font.FontFamily, 7, FontStyle.Regular), Brushes.Black, decal1, decal2)
+                                    gr.DrawString(str, police, Brushes.Black, decal1, decal2)
                                 End If
                                 k = k + 1
                             Next
                         Next
                     End If
+                    End Using
                 End If
 
             End If
