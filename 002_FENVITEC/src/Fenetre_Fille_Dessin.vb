@@ -669,7 +669,9 @@ Partial Public Class Fenetre_Fille
                                         ReDim Preserve Chemin(m - 1)
                                         Path.AddLines(Chemin)
                                         Path.CloseFigure()
-                                        g.FillPath(New SolidBrush(coulMat), Path)
+                                        Using pinceau As New SolidBrush(coulMat)
+                                            g.FillPath(pinceau, Path)
+                                        End Using
                                     End If
 
                                     'on initalise l'objet graphique
@@ -692,7 +694,9 @@ Partial Public Class Fenetre_Fille
                                         ReDim Preserve Chemin(m - 1)
                                         Path.AddLines(Chemin)
                                         Path.CloseFigure()
-                                        g.FillPath(New SolidBrush(coulMat), Path)
+                                        Using pinceau As New SolidBrush(coulMat)
+                                            g.FillPath(pinceau, Path)
+                                        End Using
                                     End If
                                     'on initalise l'objet graphique
                                     Path.Reset()
@@ -708,7 +712,9 @@ Partial Public Class Fenetre_Fille
                                         ReDim Preserve Chemin(m - 1)
                                         Path.AddLines(Chemin)
                                         Path.CloseFigure()
-                                        g.FillPath(New SolidBrush(coulMat), Path)
+                                        Using pinceau As New SolidBrush(coulMat)
+                                            g.FillPath(pinceau, Path)
+                                        End Using
                                     End If
                                     'on initalise l'objet graphique
                                     Path.Reset()
@@ -727,11 +733,14 @@ Partial Public Class Fenetre_Fille
                                         ReDim Preserve Chemin(m - 1)
                                         Path.AddLines(Chemin)
                                         Path.CloseFigure()
-                                        g.FillPath(New SolidBrush(coulMat), Path)
+                                        Using pinceau As New SolidBrush(coulMat)
+                                            g.FillPath(pinceau, Path)
+                                        End Using
                                     End If
                                     'on initalise l'objet graphique
                                     Path.Reset()
                                 End If
+                                Path.Dispose()
                             End If
                             'on incrémente la valeur
                             interval = interval + pas
