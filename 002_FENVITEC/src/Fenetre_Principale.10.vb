@@ -417,6 +417,7 @@ Partial Public Class Fenetre_Principale
                         End If
                         If confirm Then
                             Dim fenetre As New Fenetre_Fille
+                            fenetre.LectureDepuisFichier(test)
                             If fenetre.typeFich = 0 Then
                                 GraphiqueTool.Enabled = False
                                 boutonImprimGraph.Enabled = False
@@ -428,7 +429,6 @@ Partial Public Class Fenetre_Principale
                                 exportValBouton.Enabled = True
                                 ExportValeurMenu.Enabled = True
                             End If
-                            fenetre.LectureDepuisFichier(test)
 
                             ' Takes the text after the last backslash, so "C:\r\a.ldc" gives
                             ' "a.ldc".
@@ -468,6 +468,7 @@ Partial Public Class Fenetre_Principale
                         End If
                         If confirm Then
                             Dim fenetre As New Fenetre_Fille
+                            fenetre.LectureDepuisFichier(test)
                             If fenetre.typeFich = 0 Then
                                 GraphiqueTool.Enabled = False
                                 boutonImprimGraph.Enabled = False
@@ -479,7 +480,6 @@ Partial Public Class Fenetre_Principale
                                 exportValBouton.Enabled = True
                                 ExportValeurMenu.Enabled = True
                             End If
-                            fenetre.LectureDepuisFichier(test)
 
                             fenetre.Text = Mid(test, test.LastIndexOf("\") + 2)
                             fenetre.MdiParent = Me
