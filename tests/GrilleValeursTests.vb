@@ -181,7 +181,7 @@ Public Class GrilleValeursTests
     End Sub
 
     ' Exporter > valeurs on a map whose point without value was replaced when it opened: a line
-    ' a point, the replaced value where the point has one, no field where it has none.
+    ' a point, the replaced value where the point has one, an empty field where it has none.
     <Fact>
     Public Sub Export_Des_Valeurs_D_Une_Carte_A_Valeur_Remplacee()
         Dim f = Ouvrir(Document(2, salle, "salle.ldc"), Sub(d) CType(d, Fenetre_Non_Valeur).boutonValid.PerformClick())
@@ -192,7 +192,7 @@ Public Class GrilleValeursTests
         Dim lignes = IO.File.ReadAllLines(IO.Directory.GetFiles(IO.Path.Combine(dossier, "export")).Single(), Text.Encoding.Default)
         Assert.Equal(13, lignes.Length)
         Assert.EndsWith(vbTab & "263", lignes(6))
-        Assert.Equal(lignes(0).Split(vbTab).Length - 1, lignes(1).Split(vbTab).Length)
+        Assert.Equal(lignes(0).Split(vbTab).Length, lignes(1).Split(vbTab).Length)
     End Sub
 
     <Fact>

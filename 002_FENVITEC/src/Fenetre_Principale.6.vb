@@ -46,6 +46,7 @@ Partial Public Class Fenetre_Principale
             Dim fe As New System.IO.FileStream(fichier, IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
             ' Encoding.Default is the system ANSI code page, not UTF-8.
             Dim be As New System.IO.StreamWriter(fe, System.Text.Encoding.Default)
+            Try
             ' Column 0 is always written, whatever its width or visibility.
             Dim ligne As String = fi.dataGridValeurs.Columns(0).HeaderText
 
@@ -66,11 +67,13 @@ Partial Public Class Fenetre_Principale
                 For k As Integer = 1 To fi.dataGridValeurs.Columns.Count - 1
                     If fi.dataGridValeurs.Columns(k).Width > 0 AndAlso fi.dataGridValeurs.Columns(k).Visible Then
                         ' Columns 2 and 4 go through Single, so they are formatted in the current
-                        ' culture. An empty cell there adds no tab, so that row has one field
-                        ' fewer than the header.
+                        ' culture. An empty cell there adds an empty field, so that row keeps
+                        ' the same field count as the header.
                         If k = 2 Or k = 4 Then
                             If CStr(fi.dataGridValeurs.Item(k, j).Value) <> "" Then
                                 ligne = ligne & vbTab & CStr(CSng(fi.dataGridValeurs.Item(k, j).Value))
+                            Else
+                                ligne = ligne & vbTab
                             End If
                         Else
                             ligne = ligne & vbTab & fi.dataGridValeurs.Item(k, j).Value
@@ -83,8 +86,10 @@ Partial Public Class Fenetre_Principale
             ' The writer is flushed and closed before the stream so buffered text reaches the
             ' file.
             be.Flush()
+            Finally
             be.Close()
             fe.Close()
+            End Try
 
             If MessageBox.Show(INI.GetIni("save", "verif", Module_Variables_Globales.cheminlangue) & " ?", INI.GetIni("commun", "apercu", Module_Variables_Globales.cheminlangue), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 Try
@@ -210,8 +215,11 @@ Partial Public Class Fenetre_Principale
         Dim w As Integer = CInt((g.MeasureString(text, font)).Width)
         Dim h As Integer = CInt((g.MeasureString(text, font)).Height)
 
+        Dim fontOrigine As Font = font
         While ((w > tailledispo) Or (h > (hauteurdispo + 5)))
+            Dim fontPrecedente As Font = font
             font = New Font(font.FontFamily, CSng(font.Size - 0.1), font.Style)
+            If fontPrecedente IsNot fontOrigine Then fontPrecedente.Dispose()
             w = CInt((g.MeasureString(text, font)).Width)
             h = CInt((g.MeasureString(text, font)).Height)
         End While
