@@ -69,6 +69,9 @@ Partial Public Class Fenetre_Principale
                 Next
                 PrevisionImpression.ShowDialog()
             End If
+            PrevisionImpression.Dispose()
+            FaireMiseEnPage.Dispose()
+            DialogueImpression.Dispose()
 
         End If
     End Sub
