@@ -176,11 +176,11 @@ Partial Public Class Fenetre_Principale
 
             g.DrawRectangle(penCadre, New Rectangle(x, y + 638, e.MarginBounds.Width, 120))
             g.DrawString(INI.GetIni("commun", "commentaire", cheminlangue) + " :", fontData, Brushes.Black, x + 10, y + 640)
-            g.DrawString(enfen.commentaireGlobale, fontData, Brushes.Black, x + 10, y + 640)
+            g.DrawString(enfen.commentaireGlobale, fontData, Brushes.Black, x + 10, y + 660)
 
             g.DrawRectangle(penCadre, New Rectangle(x, y + 778, e.MarginBounds.Width, 120))
             g.DrawString(INI.GetIni("societe", "observation", cheminlangue) + " :", fontData, Brushes.Black, x + 10, y + 780)
-            g.DrawString(enfen.observaCli, fontData, Brushes.Black, x + 10, y + 780)
+            g.DrawString(enfen.observaCli, fontData, Brushes.Black, x + 10, y + 800)
 
             g.DrawRectangle(penCadre, New Rectangle(x, y + 918, e.MarginBounds.Width, 60))
             ' The legal notes block is filled only when data.ini exists in dir. Its label comes
@@ -301,6 +301,15 @@ Partial Public Class Fenetre_Principale
                 e.HasMorePages = True
             End If
         End If
+
+        fontTitre.Dispose()
+        fontTableauTitre.Dispose()
+        fontTableauTexte.Dispose()
+        fontData.Dispose()
+        fontInfo.Dispose()
+        penCadre.Dispose()
+        penCadreFin.Dispose()
+        penCadreTiret.Dispose()
 
     End Sub
 
