@@ -85,17 +85,17 @@ Partial Public Class Fenetre_Principale
     ''' it to the destination size. The last argument selects the raster operation.
     ''' </summary>
     Private Declare Function StretchBlt Lib "gdi32" _
-       (ByVal hdc As Long, _
-       ByVal x As Long, _
-       ByVal y As Long, _
-       ByVal nWidth As Long, _
-       ByVal nHeight As Long, _
-       ByVal hSrcDC As Long, _
-       ByVal xSrc As Long, _
-       ByVal ySrc As Long, _
-       ByVal nSrcWidth As Long, _
-       ByVal nSrcHeight As Long, _
-       ByVal dwRop As Long) As Long
+       (ByVal hdc As IntPtr, _
+       ByVal x As Integer, _
+       ByVal y As Integer, _
+       ByVal nWidth As Integer, _
+       ByVal nHeight As Integer, _
+       ByVal hSrcDC As IntPtr, _
+       ByVal xSrc As Integer, _
+       ByVal ySrc As Integer, _
+       ByVal nSrcWidth As Integer, _
+       ByVal nSrcHeight As Integer, _
+       ByVal dwRop As Integer) As Integer
 
     Private menulang As ToolStripMenuItem
 End Class
