@@ -218,8 +218,8 @@ Public Class Fenetre_Reglage_Carto
                         AddHandler p_pict.MouseClick, AddressOf ClickPicture
                         AddHandler p_pict.MouseEnter, AddressOf EnterPicture
                         AddHandler p_pict.MouseLeave, AddressOf LeavePicture
-                        ' The tags must stay exactly "pict0" and "pict1", because the colour copy
-                        ' below matches on these strings.
+                        ' The tags must stay "pict" followed by the index, because the colour copy
+                        ' below matches the first and last swatches on these strings.
                         p_pict.Name = "pict" & i
                         p_pict.Tag = "pict" & i
                         p_pict.BackColor = Color.Black
@@ -260,7 +260,7 @@ Public Class Fenetre_Reglage_Carto
                 If TypeOf (ctrl) Is PictureBox Then
                     If ctrl.Tag = "pict0" Then
                         ctrl.BackColor = couleurDeb.BackColor
-                    ElseIf ctrl.Tag = "pict1" Then
+                    ElseIf ctrl.Tag = "pict" & Convert.ToInt32(NumericUpDown1.Value) Then
                         ctrl.BackColor = couleurFin.BackColor
                     End If
                 End If
