@@ -42,11 +42,11 @@ Public Class Fenetre_Splash
 
         Try
             'Appel de l'éditeur de registre pour les dossier communs
-            Dim regkey As Microsoft.Win32.RegistryKey
             ' If the key is missing, regkey is Nothing and the next line throws. The Catch turns
             ' that into the CommonApplicationData fallback.
-            regkey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders")
-            result = regkey.GetValue("Common Documents")
+            Using regkey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Shell Folders")
+                result = regkey.GetValue("Common Documents")
+            End Using
             ' A missing value comes back as Nothing, which VB compares equal to "", so it takes
             ' the same fallback.
             If result = "" Then
