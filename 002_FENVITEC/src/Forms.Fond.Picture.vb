@@ -56,6 +56,7 @@ Public Class Fenetre_Fond_Picture
         ' Draws from the swatches, not the saved settings, so the preview shows colours that have
         ' not yet been confirmed.
         FondDegrade(e.Graphics, path, pict1.BackColor.ToArgb, pict2.BackColor.ToArgb, pict3.BackColor.ToArgb, pict4.BackColor.ToArgb, Me.comboStyle.SelectedIndex)
+        path.Dispose()
     End Sub
 
     Private Sub pict1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pict1.MouseClick
