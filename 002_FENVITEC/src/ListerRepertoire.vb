@@ -67,14 +67,14 @@ Public Class ListerRepertoire
                 ' Invoke runs the Add on the TreeView's own thread. TN_Delegate matches
                 ' TreeNodeCollection.Add(TreeNode), which returns the new index.
                 TheTreeview.Invoke(New TN_Delegate(AddressOf Parent.Nodes.Add), nd) 'Deléguer car "Travaille" comme un thread
-                nd.ImageKey = "vide" ' ajouter l'image du treeview correspondante
+                nd.ImageKey = If(BlFile, "vide", "dossier") ' ajouter l'image du treeview correspondante
                 ndx = nd
             Else 'si à la racine
                 Dim nd2 As TreeNode
                 nd2 = New TreeNode
                 nd2.Text = StrNom
                 TheTreeview.Invoke(New TN_Delegate(AddressOf TheTreeview.Nodes.Add), nd2) 'Deléguer car "Travaille" comme un thread
-                nd2.ImageKey = "dossier" ' ajouter l'image du treeview correspondante
+                nd2.ImageKey = If(BlFile, "vide", "dossier") ' ajouter l'image du treeview correspondante
                 ndx = nd2
             End If
             Application.DoEvents()
