@@ -58,7 +58,13 @@ Public Class Module_Fonction_Calcul
         If (filePathOne = filePathTwo) Then Return True
 
         Dim fichierUn As New IO.FileStream(filePathOne, IO.FileMode.Open)
-        Dim fichierDeux As New IO.FileStream(filePathTwo, IO.FileMode.Open)
+        Dim fichierDeux As IO.FileStream
+        Try
+            fichierDeux = New IO.FileStream(filePathTwo, IO.FileMode.Open)
+        Catch
+            fichierUn.Close()
+            Throw
+        End Try
 
         'Fichier de même longueur sinon différent, inutile de poursuivre
         If fichierUn.Length <> fichierDeux.Length Then
@@ -190,7 +196,7 @@ Public Class Module_Fonction_Calcul
             ' It's a point not a line segment.
             dx = px - X1
             dy = py - Y1
-            Return Math.Pow(dx * dx + dy * dy, 2)
+            Return Math.Sqrt(dx * dx + dy * dy)
         End If
 
         ' Calculate the t that minimizes the distance.
@@ -218,7 +224,7 @@ Public Class Module_Fonction_Calcul
             dy = py - closestY
         End If
 
-        Return Math.Pow(dx * dx + dy * dy, 2)
+        Return Math.Sqrt(dx * dx + dy * dy)
     End Function
     '*******************************************************************************************
     '*
@@ -411,8 +417,8 @@ Public Class Module_Fonction_Calcul
                 chaine2 = FormatNumber(val, 2) + " Kfc"
             End If
         Else
+            val = val / 1000
             If uniteRel = 0 Then
-                val = val / 1000
                 chaine2 = FormatNumber(val, 1) + " Klx"
             Else
                 chaine2 = FormatNumber(val, 1) + " Kfc"
