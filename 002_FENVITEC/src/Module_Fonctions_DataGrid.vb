@@ -241,8 +241,7 @@ Public Class Module_Fonctions_DataGrid
                 ' Any change of position resets the value in column 2 to 0.
                 datagrid(2, i).Value = 0
                 i = i - 1
-            End If
-            If datagrid(1, i).Value <> tabY(i) Then
+            ElseIf datagrid(1, i).Value <> tabY(i) Then
                 datagrid(1, i).Value = tabY(i)
                 datagrid(2, i).Value = 0
                 i = i - 1
