@@ -127,9 +127,9 @@ Public Class Module_Fonctions_Tableau
                 k = 0
                 For j = 1 To nbcolonne + 1
                     For i = 0 To nbligne
-                        tabOrd(k) = tabOrdoTempo(nbligne * j + j - 1 - i)
-                        tabComOrd(k) = tabComOrdoTempo(nbligne * j + j - 1 - i)
-                        tabNonValOrd(k) = tabNonValOrdoTempo(nbligne * j + j - 1 - i)
+                        tabOrd(k) = tabOrdoTempo((j - 1) * (nbligne + 1) + i)
+                        tabComOrd(k) = tabComOrdoTempo((j - 1) * (nbligne + 1) + i)
+                        tabNonValOrd(k) = tabNonValOrdoTempo((j - 1) * (nbligne + 1) + i)
                         k = k + 1
                     Next
                 Next
@@ -150,7 +150,7 @@ Public Class Module_Fonctions_Tableau
             Case 4
                 k = 0
                 For j = 0 To nbligne
-                    For i = 0 To nbcolonne
+                    For i = nbcolonne To 0 Step -1
                         tabOrd(k) = tabOrdoTempo(j + i * (nbligne + 1))
                         tabComOrd(k) = tabComOrdoTempo(j + i * (nbligne + 1))
                         tabNonValOrd(k) = tabNonValOrdoTempo(j + i * (nbligne + 1))
@@ -240,11 +240,11 @@ Public Class Module_Fonctions_Tableau
                 'sens=6 de bas en haut puis de droite à gauche
             Case 6
                 k = 0
-                ' Unlike the overload with comments, each column here is read forwards. Example:
-                ' with nbligne 1 and nbcolonne 2, the order is 4,5,2,3,0,1.
+                ' As in the overload with comments, each column here is read backwards. Example:
+                ' with nbligne 1 and nbcolonne 2, the order is 5,4,3,2,1,0.
                 For i = nbcolonne To 0 Step -1
                     For j = 0 To nbligne
-                        tabOrd(k) = tabOrdoTempo(i * (nbligne + 1) + j)
+                        tabOrd(k) = tabOrdoTempo(i * (nbligne + 1) + (nbligne - j))
                         k = k + 1
                     Next
                 Next
@@ -272,17 +272,17 @@ Public Class Module_Fonctions_Tableau
             'sens = 1 de bas en haut puis droite
             Case 1
                 k = 0
-                ' The read position starts at the end and steps back one column height. When it
-                ' goes below 0, it restarts one slot lower than the previous start. Example: with
-                ' 6 entries and nbligne 1, the order is 5,3,1,4,2,0.
-                j_ = tabOrdoTempo.Length - 1
+                ' The read position starts at the end of the first column and steps back one slot.
+                ' When it passes the start of a column, it jumps to the end of the next one. Example: with
+                ' 6 entries and nbligne 1, the order is 1,0,3,2,5,4.
+                j_ = nbligne
                 For i = 0 To nbligne
                     For j = 0 To nbcolonne
                         tabOrd(k) = tabOrdoTempo(j_)
                         k = k + 1
-                        j_ = j_ - (nbligne + 1)
-                        If j_ < 0 Then
-                            j_ = tabOrdoTempo.Length - 1 - (i + 1)
+                        j_ = j_ - 1
+                        If (j_ + 1) Mod (nbligne + 1) = 0 Then
+                            j_ = j_ + 2 * (nbligne + 1)
                         End If
                     Next
                 Next
@@ -395,12 +395,17 @@ Public Class Module_Fonctions_Tableau
         evol = 0
         For j = 0 To tabCoor.Length - 1
             If tabCoor(j) <> a Then
-                ' On a mismatch, placeholder slots are inserted at position evol. Then j is
-                ' stepped back and a is reset to 1, so the same entry is read again as the first
-                ' row of a new column.
-                Decale(tabVal, tabCom, tabNonVal, evol + 1, nbligne - a + 1, evol)
+                ' On a mismatch, placeholder slots are inserted at position evol and j is
+                ' stepped back, so the same entry is read again. A higher number fills the
+                ' missing rows of the column; a lower one completes it and resets a to 1.
+                If tabCoor(j) > a Then
+                    Decale(tabVal, tabCom, tabNonVal, evol + 1, tabCoor(j) - a, evol)
+                    a = tabCoor(j) - 1
+                Else
+                    Decale(tabVal, tabCom, tabNonVal, evol + 1, nbligne - a + 1, evol)
+                    a = 0
+                End If
                 j = j - 1
-                a = 0
             End If
             a = a + 1
             evol = evol + 1
