@@ -110,7 +110,7 @@ Module Module_Fonctions_TreeView
                             Else
                                 ampoule.SubItems.Add("")
                             End If
-                            If l.fluxLumi <> 0 Then
+                            If l.fluxLumiTube <> 0 Then
                                 ampoule.SubItems.Add(CStr(l.fluxLumiTube))
                             Else
                                 ampoule.SubItems.Add("")
