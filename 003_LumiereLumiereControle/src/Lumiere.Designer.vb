@@ -4,7 +4,7 @@ Partial Class Lumiere
     ''' <summary>
     ''' Clean up any resources being used.
     ''' </summary>
-    Protected Overloads Sub Dispose(ByVal disposing As Boolean)
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         If (disposing And Not (components Is Nothing)) Then
             components.Dispose()
         End If

@@ -3,7 +3,7 @@ Partial Class boutonRedim
 
     Private components As System.ComponentModel.IContainer = Nothing
 
-    Protected Overloads Sub Dispose(ByVal disposing As Boolean)
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         If CBool(disposing And (Not (components) Is Nothing)) Then
             components.Dispose()
         End If
