@@ -361,15 +361,18 @@ Public Class elementLampe
     ''' parametre graphique en C.
     ''' </param>
     Private Sub DessineLampe(ByVal jGr As Graphics)
+        If brushText IsNot Nothing Then brushText.Dispose()
         brushText = New SolidBrush(couleursLampe(Couleurs.valeur))
         ' FromArgb throws ArgumentException unless alpha is between 0 and 255. With the
         ' default alpha of 0, the fill is fully transparent and only the outlines show.
+        If brushFond IsNot Nothing Then brushFond.Dispose()
         brushFond = New SolidBrush(Color.FromArgb(p_Alpha, p_couleurFond))
         ' This runs before the skin is drawn, so DessineAmpoule rotates by 0 on every paint,
         ' whatever was assigned to angle beforehand.
         angle = 0
         ' A fresh path is built on each paint so that shapes from an earlier size or skin do
         ' not remain in the region.
+        If pathRegionJauge IsNot Nothing Then pathRegionJauge.Dispose()
         pathRegionJauge = New GraphicsPath
 
         Select Case p_skin
@@ -388,7 +391,12 @@ Public Class elementLampe
         End If
 
         'applique la region a la lampe 
-        Me.Region = New Region(pathRegionJauge)
+        Dim nouvelleRegion As New Region(pathRegionJauge)
+        If Me.Region Is Nothing OrElse Not Me.Region.Equals(nouvelleRegion, jGr) Then
+            Me.Region = nouvelleRegion
+        Else
+            nouvelleRegion.Dispose()
+        End If
     End Sub
     '''<summary>
     '''dessin de la lampe
@@ -468,6 +476,7 @@ Public Class elementLampe
                 jGr.FillPath(brushFond, ligne)
                 jGr.DrawPath(bordure1, ligne)
                 path.AddPath(ligne, False)
+                ligne.Dispose()
 
         End Select
 
@@ -479,16 +488,18 @@ Public Class elementLampe
 
             ' The font starts at 6 and grows by 0.5 point per pass until the value no longer
             ' fits the control width or the frame height. Because it is a Do…Loop While, at
-            ' least one pass always runs, so the size is never below 6.5.
+            ' least one pass always runs, so the first size tried is 6.5.
             Do
                 taille = taille + 0.5F
+                maFont.Dispose()
                 maFont = New Font(Me.Font.FontFamily, taille, FontStyle.Regular)
             Loop While (jGr.MeasureString(p_Valeur, maFont).Width < Me.Width) And (jGr.MeasureString(p_Valeur, maFont).Height < calculCadre)
-            ' Together with the next line, this leaves the font at the size the loop stopped
-            ' on. For example, if the loop exits at 11, taille becomes 11.5 and the font is
-            ' built with 11.5 - 0.5 = 11.
-            taille = taille + 0.5F
-            maFont = New Font(Me.Font.FontFamily, taille - 0.5F, FontStyle.Regular)
+            ' Together with the next line, this steps back to the last size that fit. For
+            ' example, if the loop exits at 11, taille becomes 10.5 and the font is built
+            ' with 10.5.
+            taille = taille - 0.5F
+            maFont.Dispose()
+            maFont = New Font(Me.Font.FontFamily, taille, FontStyle.Regular)
 
             ' The text is centred horizontally. Its bottom sits at the frame height plus 30%
             ' of the control height: with height 100 and text height 15, y = 20 - 15 + 30 =
@@ -505,6 +516,7 @@ Public Class elementLampe
                     maFont, brushText, CSng(Me.Width / 2 - jGr.MeasureString(p_Valeur, maFont).Width / 2), _
                 calculCadre - jGr.MeasureString(p_Valeur, maFont).Height + Me.Height * 0.7)
             End If
+            maFont.Dispose()
 
         End If
 
@@ -516,6 +528,10 @@ Public Class elementLampe
             pathRegionJauge = New GraphicsPath
             pathRegionJauge.AddRectangle(New Rectangle(0, 0, Me.Width, Me.Height))
         End If
+        path.Dispose()
+        bordure1.Dispose()
+        bordure2.Dispose()
+        bordure3.Dispose()
 
     End Sub
     '''<summary>
@@ -581,6 +597,7 @@ Public Class elementLampe
                 ligne.AddLine(New Point(CInt(Me.Width * 0.8), CInt(Me.Height * 0.85)), New Point(CInt(Me.Width * 0.1), CInt(Me.Height * 0.7)))
                 ligne.AddLine(New Point(CInt(Me.Width * 0.1), CInt(Me.Height * 0.7)), New Point(CInt(Me.Width * 0.1), CInt(Me.Height * 0.45)))
                 jGr.DrawPath(bordure2, ligne)
+                ligne.Dispose()
         End Select
 
         'cadre valuer
@@ -591,10 +608,12 @@ Public Class elementLampe
 
             Do
                 taille = taille + 0.5F
+                maFont.Dispose()
                 maFont = New Font(Me.Font.FontFamily, taille, FontStyle.Regular)
             Loop While (jGr.MeasureString(p_Valeur, maFont).Width < Me.Width) And (jGr.MeasureString(p_Valeur, maFont).Height < calculCadre)
-            taille = taille + 0.5F
-            maFont = New Font(Me.Font.FontFamily, taille - 0.5F, FontStyle.Regular)
+            taille = taille - 0.5F
+            maFont.Dispose()
+            maFont = New Font(Me.Font.FontFamily, taille, FontStyle.Regular)
 
             ' The same placement is used as for the bulb, but offset by 20% of the height
             ' instead of 30%, with the count 40% lower.
@@ -607,6 +626,7 @@ Public Class elementLampe
                     maFont, brushText, CSng(Me.Width / 2 - jGr.MeasureString(p_Valeur, maFont).Width / 2), _
                 calculCadre - jGr.MeasureString(p_Valeur, maFont).Height + Me.Height * 0.6)
             End If
+            maFont.Dispose()
 
         End If
 
@@ -618,6 +638,10 @@ Public Class elementLampe
             pathRegionJauge = New GraphicsPath
             pathRegionJauge.AddRectangle(New Rectangle(0, 0, Me.Width, Me.Height))
         End If
+        path.Dispose()
+        bordure1.Dispose()
+        bordure2.Dispose()
+        bordure3.Dispose()
 
     End Sub
     '''<summary>
