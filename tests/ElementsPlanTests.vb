@@ -128,10 +128,12 @@ Public Class ElementsPlanTests
     Public Sub Copier_Coller_Donne_Une_Seconde_Lampe()
         Dim f = Document()
         Valider(Of Fenetre_Ajout_Lampe)(Sub() f.boutonAjoutlampe.PerformClick())
+        f.PictureBox_Graphique.Controls.OfType(Of elementLampe)().Single().fluxLumi = 2600
         f.CopierLelementTool.PerformClick()
         f.CollerLelementTool.PerformClick()
 
         Assert.Equal({"E1", "E2"}, f.PictureBox_Graphique.Controls.OfType(Of elementLampe)().Select(Function(l) l.valeur).OrderBy(Function(v) v))
+        Assert.All(f.PictureBox_Graphique.Controls.OfType(Of elementLampe)(), Sub(l) Assert.Equal(2600, l.fluxLumi))
         Assert.Equal({"E1", "E2"}, Noms(f))
     End Sub
 

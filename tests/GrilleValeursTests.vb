@@ -162,6 +162,9 @@ Public Class GrilleValeursTests
 
         ' Reading 5, shown on row 6, lies between readings 4 and 6 in its column and 1 and 9 beside.
         Assert.EndsWith(" : 300 : 180 : 150 : 420", f.contextGrid.Items(0).Text)
+        ' A click on the column's header, as to sort it, shows nothing.
+        clic = New DataGridViewCellMouseEventArgs(4, -1, 0, 0, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
+        GetType(Fenetre_Fille).GetMethod("dataGridValeurs_CellMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.dataGridValeurs, clic})
     End Sub
 
     <Fact>
@@ -294,7 +297,7 @@ Public Class GrilleValeursTests
     <Fact>
     Public Sub Ordre_Des_Valeurs_Emporte_Commentaires_Et_Non_Valeurs()
         ' 3 columns of 2 points, read column by column.
-        For Each cas In {({1, 0, 3, 2, 5, 4}, 1), ({0, 2, 4, 1, 3, 5}, 3), ({5, 4, 3, 2, 1, 0}, 6)}
+        For Each cas In {({1, 0, 3, 2, 5, 4}, 1), ({0, 1, 2, 3, 4, 5}, 2), ({0, 2, 4, 1, 3, 5}, 3), ({4, 2, 0, 5, 3, 1}, 4), ({5, 4, 3, 2, 1, 0}, 6)}
             Dim valeurs = {0, 1, 2, 3, 4, 5.0}
             Dim commentaires = {"a", "b", "c", "d", "e", "f"}
             Dim nonValeurs = valeurs.Select(Function(v) v * 10).ToArray()
@@ -303,6 +306,16 @@ Public Class GrilleValeursTests
             Assert.Equal(cas.Item1.Select(Function(i) "abcdef"(i).ToString()), commentaires)
             Assert.Equal(cas.Item1.Select(Function(i) i * 10.0), nonValeurs)
         Next
+
+        ' 2 columns of 3 points, the second point of the first column missing: a slot is put in its
+        ' place.
+        Dim lus = {10, 30, 40, 50, 60, 0.0}
+        Dim notes = {"a", "c", "d", "e", "f", ""}
+        Dim nv = {10, 30, 40, 50, 60, 0.0}
+        Dim placement = Threading.Tasks.Task.Run(Sub() Module_Fonctions_Tableau.ChercherZero({1, 3, 1, 2, 3}, lus, notes, nv, 3, 2))
+        Assert.True(placement.Wait(5000))
+        Assert.Equal({10, 0, 30, 40, 50, 60.0}, lus)
+        Assert.Equal({"a", "", "c", "d", "e", "f"}, notes)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
