@@ -100,20 +100,20 @@ Partial Public Class Fenetre_Fille
                 ' line above it. Example: min 0, max 670 and step 100 give lines at 0, 100 ...
                 ' 700.
                 Using policeGrille As New System.Drawing.Font(Me.Font.FontFamily, 7, FontStyle.Regular)
-                For tempos = min To max + pasTempoYU Step pasTempoYU
+                    For tempos = min To max + pasTempoYU Step pasTempoYU
 
-                    If min - max <> 0 Then
-                        gr.DrawLine(Pens.Black, origineGrapheXY.X, CSng(origineGrapheXY.Y - (tempos - min) * pasTempoPxYU), origineGrapheXY.X - 5, CSng(origineGrapheXY.Y - (tempos - min) * pasTempoPxYU))
-                        gr.DrawLine(cheminGraphe, origineGrapheXT.X, CSng(origineGrapheXY.Y - (tempos - min) * pasTempoPxYU), origineGrapheXT.X + largeurTotTrceXU, CSng(origineGrapheXY.Y - (tempos - min) * pasTempoPxYU))
-                        gr.DrawString(FormatValeurSanstexte(tempos), policeGrille, Brushes.Black, CInt(origineGrapheXY.X - 40), CInt(origineGrapheXY.Y - (tempos - min) * pasTempoPxYU) - 5)
-                    Else
-                        gr.DrawLine(Pens.Black, origineGrapheXY.X, CSng((origineGrapheXY.Y - (tempos - min) * pasTempoPxYU) / 2), origineGrapheXY.X - 5, CSng((origineGrapheXY.Y - (tempos - min) * pasTempoPxYU) / 2))
-                        gr.DrawLine(cheminGraphe, origineGrapheXT.X, CSng((origineGrapheXY.Y - (tempos - min) * pasTempoPxYU) / 2), origineGrapheXT.X + largeurTotTrceXU, CSng((origineGrapheXY.Y - (tempos - min) * pasTempoPxYU) / 2))
-                        gr.DrawString(FormatValeurSanstexte(tempos), policeGrille, Brushes.Black, CInt(origineGrapheXY.X - 40), CInt((origineGrapheXY.Y - (tempos - min) * pasTempoPxYU - 5) / 2))
-                    End If
+                        If min - max <> 0 Then
+                            gr.DrawLine(Pens.Black, origineGrapheXY.X, CSng(origineGrapheXY.Y - (tempos - min) * pasTempoPxYU), origineGrapheXY.X - 5, CSng(origineGrapheXY.Y - (tempos - min) * pasTempoPxYU))
+                            gr.DrawLine(cheminGraphe, origineGrapheXT.X, CSng(origineGrapheXY.Y - (tempos - min) * pasTempoPxYU), origineGrapheXT.X + largeurTotTrceXU, CSng(origineGrapheXY.Y - (tempos - min) * pasTempoPxYU))
+                            gr.DrawString(FormatValeurSanstexte(tempos), policeGrille, Brushes.Black, CInt(origineGrapheXY.X - 40), CInt(origineGrapheXY.Y - (tempos - min) * pasTempoPxYU) - 5)
+                        Else
+                            gr.DrawLine(Pens.Black, origineGrapheXY.X, CSng((origineGrapheXY.Y - (tempos - min) * pasTempoPxYU) / 2), origineGrapheXY.X - 5, CSng((origineGrapheXY.Y - (tempos - min) * pasTempoPxYU) / 2))
+                            gr.DrawLine(cheminGraphe, origineGrapheXT.X, CSng((origineGrapheXY.Y - (tempos - min) * pasTempoPxYU) / 2), origineGrapheXT.X + largeurTotTrceXU, CSng((origineGrapheXY.Y - (tempos - min) * pasTempoPxYU) / 2))
+                            gr.DrawString(FormatValeurSanstexte(tempos), policeGrille, Brushes.Black, CInt(origineGrapheXY.X - 40), CInt((origineGrapheXY.Y - (tempos - min) * pasTempoPxYU - 5) / 2))
+                        End If
 
 
-                Next tempos
+                    Next tempos
                 End Using
                 cheminGraphe.Dispose()
 
@@ -129,13 +129,13 @@ Partial Public Class Fenetre_Fille
                 ' Time ticks fall every pasTempoXT rows, counted from the first visible row. Each
                 ' label is shifted 12 px left of its tick.
                 Using policeTemps As New System.Drawing.Font(Me.Font.FontFamily, 6.5, FontStyle.Regular)
-                For increment As Integer = decalageDebut To decalageDebut + variationTempo Step pasTempoXT
-                    gr.DrawLine(Pens.Black, CSng(origineGrapheXT.X + pasTempoPxXU * (increment - decalageDebut)), origineGrapheXT.Y, CSng(origineGrapheXT.X + pasTempoPxXU * (increment - decalageDebut)), origineGrapheXT.Y + 5)
-                    ' Column 0 must hold a value that CDate accepts. A failure here ends the whole
-                    ' drawing through the empty Catch.
-                    gr.DrawString(CDate(dataGridValeurs(0, increment).Value).ToShortTimeString, policeTemps, Brushes.Black, CInt(origineGrapheXT.X + pasTempoPxXU * (increment - decalageDebut)) - 12, origineGrapheXT.Y + 10)
+                    For increment As Integer = decalageDebut To decalageDebut + variationTempo Step pasTempoXT
+                        gr.DrawLine(Pens.Black, CSng(origineGrapheXT.X + pasTempoPxXU * (increment - decalageDebut)), origineGrapheXT.Y, CSng(origineGrapheXT.X + pasTempoPxXU * (increment - decalageDebut)), origineGrapheXT.Y + 5)
+                        ' Column 0 must hold a value that CDate accepts. A failure here ends the whole
+                        ' drawing through the empty Catch.
+                        gr.DrawString(CDate(dataGridValeurs(0, increment).Value).ToShortTimeString, policeTemps, Brushes.Black, CInt(origineGrapheXT.X + pasTempoPxXU * (increment - decalageDebut)) - 12, origineGrapheXT.Y + 10)
 
-                Next increment
+                    Next increment
                 End Using
 
                 'DESSIN DU GRAPHE'
