@@ -6,7 +6,7 @@ cd "$(dirname "$0")"
 donnees="/usr/share/NORNEREN Instruments/LLX200"
 if [ ! -f "$donnees/data.ini" ]; then
   mkdir -p "$donnees/releves"
-  cp 002_FENVITEC/src/data.ini "$donnees/data.ini"
+  cp FENVITEC/data.ini "$donnees/data.ini"
 fi
 [ -f stubs/Instrument/modemlines.so ] || gcc -shared -fPIC -o stubs/Instrument/modemlines.so stubs/Instrument/modemlines.c -ldl
 if [ -z "${DISPLAY:-}" ]; then
@@ -27,4 +27,4 @@ lpadmin -d PDF
 command -v xdg-open >/dev/null || DEBIAN_FRONTEND=noninteractive apt-get install -y -qq xdg-utils >/dev/null
 
 export MONO_IOMAP=all LANG=fr_FR.UTF-8 LD_PRELOAD="$PWD/stubs/Instrument/modemlines.so"
-exec mono 002_FENVITEC/src/bin/Debug/net48/FENVITEC.exe "$@"
+exec mono FENVITEC/bin/Debug/net48/FENVITEC.exe "$@"

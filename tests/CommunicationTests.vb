@@ -31,7 +31,7 @@ Public Class CommunicationTests
         IO.File.WriteAllLines(IO.Path.Combine(dossier, "data.ini"), {"[data]", "COM=" & Port, "dossierreleve=" & dossier})
         Module_Variables_Globales.dir = dossier
         Module_Variables_Globales.dirReleve = dossier
-        Module_Variables_Globales.cheminlangue = IO.Path.Combine(racine, "002_FENVITEC/src/langues/Français.ini")
+        Module_Variables_Globales.cheminlangue = IO.Path.Combine(racine, "FENVITEC/langues/Français.ini")
 
         Dim exe = IO.Path.Combine(racine, "stubs/Instrument/bin/Debug/net48/Instrument.exe")
         instrument = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" 90 ""{1}""", exe, IO.Path.Combine(dossier, "campagnes.txt"))) With {.UseShellExecute = False, .RedirectStandardOutput = True})

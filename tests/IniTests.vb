@@ -1,4 +1,4 @@
-' The profile functions of stubs/Kernel32.vb, called the way 002_FENVITEC/src/INI.vb calls them.
+' The profile functions of stubs/Kernel32.vb, called the way FENVITEC/INI.vb calls them.
 Public Class IniTests
     Private ReadOnly fichier As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName() & ".ini")
 
