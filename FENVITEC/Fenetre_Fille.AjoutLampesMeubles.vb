@@ -140,7 +140,7 @@ Inherits System.Windows.Forms.Form
         image = Nothing
     End Sub
 
-    Private Sub HoverGradientButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles boutonAjoutlampe.Click
+    Private Sub boutonAjoutlampe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles boutonAjoutlampe.Click
         If Fenetre_Ajout_Lampe.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
             ' The picture box size from before the refit is kept here, because the lines below

@@ -64,8 +64,8 @@ Partial Public Class Fenetre_Fille
         Try
             If e.RowIndex >= 0 Then
                 If e.ColumnIndex = 2 Or e.ColumnIndex = 4 Then
-                    DataGridView1.Item(4, e.RowIndex).Value = RemplacePointToVirgule(DataGridView1.Item(4, e.RowIndex).Value)
-                    DataGridView1.Item(2, e.RowIndex).Value = RemplacePointToVirgule(DataGridView1.Item(2, e.RowIndex).Value)
+                    DataGridView1.Item(4, e.RowIndex).Value = RemplacePointParSeparateurDecimal(DataGridView1.Item(4, e.RowIndex).Value)
+                    DataGridView1.Item(2, e.RowIndex).Value = RemplacePointParSeparateurDecimal(DataGridView1.Item(2, e.RowIndex).Value)
                     ' Columns 2 and 4 show the same reading. If column 2 fails the pattern, a
                     ' non-empty, non-zero column 4 value replaces it, capped at 200000.
                     If regex.IsMatch(DataGridView1.Item(2, e.RowIndex).Value) = False Then
@@ -195,7 +195,7 @@ Partial Public Class Fenetre_Fille
     ''' Nothing and empty both return an empty string. Otherwise every point becomes the current
     ''' decimal separator. If Replace throws, the input is returned as it was.
     ''' </summary>
-    Private Function RemplacePointToVirgule(ByRef str As String) As String
+    Private Function RemplacePointParSeparateurDecimal(ByRef str As String) As String
         Try
             If str IsNot Nothing Then
                 Dim str2 As String = ""
@@ -276,7 +276,7 @@ Partial Public Class Fenetre_Fille
     Private Sub dataGridValeurs_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles dataGridValeurs.CellValidating
         Try
             If e.ColumnIndex = 2 Or e.ColumnIndex = 4 Then
-                dataGridValeurs.Item(2, e.RowIndex).Value = RemplacePointToVirgule(IIf(e.ColumnIndex = 2, e.FormattedValue, dataGridValeurs.Item(2, e.RowIndex).Value))
+                dataGridValeurs.Item(2, e.RowIndex).Value = RemplacePointParSeparateurDecimal(IIf(e.ColumnIndex = 2, e.FormattedValue, dataGridValeurs.Item(2, e.RowIndex).Value))
                 ' A value that fails the pattern is replaced by the stored reading in tableau.
                 If regex.IsMatch(dataGridValeurs.Item(2, e.RowIndex).Value) = False Then
 

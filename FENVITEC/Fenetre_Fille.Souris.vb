@@ -258,7 +258,7 @@ Partial Public Class Fenetre_Fille
 
     End Sub
 
-    Private Sub PictureBox1_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PictureBox_Graphique.Paint
+    Private Sub PictureBox_Graphique_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PictureBox_Graphique.Paint
 
 
         Dim newBounds As RectangleF = New RectangleF(0.0F, 0.0F, PictureBox_Graphique.Width, PictureBox_Graphique.Height)

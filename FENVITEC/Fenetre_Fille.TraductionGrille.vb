@@ -181,7 +181,7 @@ Partial Public Class Fenetre_Fille
         Try
             If e.ColumnIndex = 2 Or e.ColumnIndex = 4 Then
                 ' Column 2 is normalized even when the edit was made in column 4.
-                dataGridValeurs.Item(2, e.RowIndex).Value = RemplacePointToVirgule(dataGridValeurs.Item(2, e.RowIndex).Value)
+                dataGridValeurs.Item(2, e.RowIndex).Value = RemplacePointParSeparateurDecimal(dataGridValeurs.Item(2, e.RowIndex).Value)
                 ' Text that fails the pattern is replaced by the value already held in tableau, so
                 ' an unreadable entry reverts instead of reaching the numeric comparisons below.
                 If Not regex.IsMatch(dataGridValeurs.Item(2, e.RowIndex).Value) Then

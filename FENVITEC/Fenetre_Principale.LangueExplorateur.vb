@@ -267,7 +267,7 @@ Partial Public Class Fenetre_Principale
     ''' visible before Timer1 widens it. Closing leaves it visible until Timer1 has shrunk it. The
     ''' pulsing border from Timer2 is stopped here.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bouton_explor.Click
+    Private Sub bouton_explor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bouton_explor.Click
         treeFichiers.Location = New Point(panel_explor.Location.X + 25, 2)
         treeFichiers.Width = panel_explor.Width - 39
         If panel_explor.Visible = False Then
