@@ -300,7 +300,7 @@ Partial Public Class Fenetre_Fille
 
             treeListStats.Nodes.Clear()
 
-            If typeFich = 2 Then
+            If typeFich = typeFichier.Cartographie Then
 
                 ' Only for file type 2, and only in the global tree, the row and column spacings
                 ' and counts are swapped when ordre is 3 or 4. IIf evaluates both branches and
@@ -308,7 +308,7 @@ Partial Public Class Fenetre_Fille
                 RemplirStats(treeListStats, min, max, moy, uniformite, uniformite2, IIf(ordre = 3 Or ordre = 4, ecartLigne, ecartColonne), IIf(ordre = 3 Or ordre = 4, ecartColonne, ecartLigne), IIf(ordre = 3 Or ordre = 4, nbcolonne, nbligne), IIf(ordre = 3 Or ordre = 4, nbligne, nbcolonne), surface, hauteur, heureDepart, pasTempo, nbrValeur, True, False, Me.Text, True, minapp, maxapp, moyapp, uniapp, typeFich)
                 RemplirStats(treeListStats_un, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, nbrValeur, False, False, Me.Text, True, minapp, maxapp, moyapp, uniapp, typeFich)
                 RemplirStats(TreeListStatTempo, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, nbrValeur, False, True, Me.Text, True, minapp, maxapp, moyapp, uniapp, typeFich)
-            ElseIf typeFich = 1 Then
+            ElseIf typeFich = typeFichier.Temporel Then
 
                 RemplirStats(treeListStats, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, nbrValeur, True, True, Me.Text, False, minapp, maxapp, moyapp, uniapp, typeFich)
                 RemplirStats(treeListStats_un, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, nbrValeur, False, True, Me.Text, False, minapp, maxapp, moyapp, uniapp, typeFich)

@@ -62,7 +62,7 @@ Partial Public Class Fenetre_Fille
 
     Private Sub AjouterUnCommentaireTool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AjouterUnCommentaireTool.Click
 
-        If typeFich = 2 Then
+        If typeFich = typeFichier.Cartographie Then
             ' For typeFich 2 the current row is DataGridView1's. Its column 5 holds that row's
             ' index in dataGridValeurs and tableauCom, which keep the order of the file.
             Fenetre_Ajout_Commentaire.Comm = DataGridView1.Item(3, DataGridView1.CurrentCell.RowIndex).Value
@@ -71,7 +71,7 @@ Partial Public Class Fenetre_Fille
             Fenetre_Ajout_Commentaire.Comm = dataGridValeurs.Item(3, dataGridValeurs.CurrentCell.RowIndex).Value
         End If
         If Fenetre_Ajout_Commentaire.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            If typeFich = 2 Then
+            If typeFich = typeFichier.Cartographie Then
                 DataGridView1.Item(3, DataGridView1.CurrentCell.RowIndex).Value = Fenetre_Ajout_Commentaire.Comm
                 dataGridValeurs.Item(3, DataGridView1.Item(5, DataGridView1.CurrentCell.RowIndex).Value).Value = Fenetre_Ajout_Commentaire.Comm
             Else
@@ -79,7 +79,7 @@ Partial Public Class Fenetre_Fille
             End If
             ' The comment is also stored in tableauCom, so it is kept when the grid is rebuilt
             ' from the arrays.
-            tableauCom(If(typeFich = 2, DataGridView1.Item(5, DataGridView1.CurrentCell.RowIndex).Value, dataGridValeurs.CurrentCell.RowIndex)) = Fenetre_Ajout_Commentaire.Comm
+            tableauCom(If(typeFich = typeFichier.Cartographie, DataGridView1.Item(5, DataGridView1.CurrentCell.RowIndex).Value, dataGridValeurs.CurrentCell.RowIndex)) = Fenetre_Ajout_Commentaire.Comm
             ' The window must be an MDI child of Fenetre_Principale. Otherwise parent is Nothing
             ' and the next line throws.
             Dim parent As Fenetre_Principale = Me.MdiParent
@@ -368,21 +368,21 @@ Partial Public Class Fenetre_Fille
 
             If resultat = DialogResult.Yes Then
                 Dim fenSauve As New SaveFileDialog()
-                If typeFich = 2 Then
+                If typeFich = typeFichier.Cartographie Then
                     If Module_Variables_Globales.Version = 0 Then
                         fenSauve.Filter = GetIni("commun", "ldc", cheminlangue)
                     Else
                         fenSauve.Filter = GetIni("commun", "ldck", cheminlangue)
                     End If
 
-                ElseIf typeFich = 1 Then
+                ElseIf typeFich = typeFichier.Temporel Then
                     If Module_Variables_Globales.Version = 0 Then
                         fenSauve.Filter = GetIni("commun", "ldt", cheminlangue)
                     Else
                         fenSauve.Filter = GetIni("commun", "ldtk", cheminlangue)
                     End If
 
-                ElseIf typeFich = 0 Then
+                ElseIf typeFich = typeFichier.Uniformite Then
                     If Module_Variables_Globales.Version = 0 Then
                         fenSauve.Filter = GetIni("commun", "ldu", cheminlangue)
                     Else

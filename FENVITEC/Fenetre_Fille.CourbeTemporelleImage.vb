@@ -21,7 +21,7 @@ Partial Public Class Fenetre_Fille
     Public Sub DessinerTemporelle(ByVal picture As System.Drawing.Bitmap, ByVal gr As System.Drawing.Graphics, ByVal courbe As Boolean, ByVal point As Boolean)
 
         ' Only typeFich 1 is drawn; for any other value the bitmap is left as received.
-        If (typeFich = 1) Then
+        If (typeFich = typeFichier.Temporel) Then
             ' Any exception stops the drawing at that point and is swallowed. The bitmap is left
             ' partly drawn and the statistics labels keep their previous state.
             Try

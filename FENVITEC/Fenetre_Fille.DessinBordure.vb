@@ -16,7 +16,7 @@ Partial Public Class Fenetre_Fille
     Sub DessinBordure(ByVal picture As PictureBox, ByVal gr As Graphics, ByVal tab() As Double, ByVal size As SizeF, ByVal location As Double, ByVal horiz As Double)
         ' Types 2 and 3 get the band fill, types 0 and 1 get only the optional guide grid, and any
         ' other type draws nothing.
-        If typeFich = 2 Or typeFich = 3 Then
+        If typeFich = typeFichier.Cartographie Or typeFich = typeFichier.CartographieNonValeur Then
             Try
                 Dim grapic As Graphics
                 grapic = gr
@@ -636,12 +636,12 @@ Partial Public Class Fenetre_Fille
             Catch ex As Exception
 
             End Try
-        ElseIf typeFich = 0 Then
+        ElseIf typeFich = typeFichier.Uniformite Then
             ' The guide grid is drawn only while the guide button is selected.
             If boutonGuide.Selected = True Then
                 DessinerGrilleGuide(PictureBox_Graphique, gr)
             End If
-        ElseIf typeFich = 1 Then
+        ElseIf typeFich = typeFichier.Temporel Then
             If boutonGuide.Selected = True Then
                 DessinerGrilleGuide(PictureBox_Graphique, gr)
             End If

@@ -164,7 +164,7 @@ Partial Public Class Fenetre_Fille
             Dim k As Integer
             k = 0
             ' Only grid-type files (typeFich 2) draw anything here.
-            If typeFich = 2 Then
+            If typeFich = typeFichier.Cartographie Then
 
                 If grille = True Then
                     Dim a As Integer

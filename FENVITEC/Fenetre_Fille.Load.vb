@@ -96,12 +96,12 @@ Partial Public Class Fenetre_Fille
 
             ' Type 4 skips all layout and data setup and runs only the common steps after this
             ' block.
-            If typeFich <> 4 Then
+            If typeFich <> typeFichier.Charger Then
                 ' taillePas.Text is converted implicitly. Text that is not a number throws here
                 ' and ends the load.
                 pas = taillePas.Text
                 'Cas Local
-                If typeFich = 0 Then
+                If typeFich = typeFichier.Uniformite Then
                     SplitContainer1.Panel1Collapsed = True
                     checkGrille.Visible = False
                     checkValeurs.Visible = False
@@ -131,7 +131,7 @@ Partial Public Class Fenetre_Fille
                     ' The hidden buttons share a position with boutonGuide. The visible row is
                     ' boutonPorte, boutonReglageCarto, reglcarto, boutonGuide, boutonAffiche, each
                     ' 5 px after the previous one.
-                    If typeFich = 2 Or typeFich = 3 Then
+                    If typeFich = typeFichier.Cartographie Or typeFich = typeFichier.CartographieNonValeur Then
                         TabControlFichier.TabPages(2).Dispose()
                         boutonEchelle.Visible = False
                         boutonZoomAvant.Visible = False
@@ -173,7 +173,7 @@ Partial Public Class Fenetre_Fille
                 End If
 
                 ' Type 3 gets layout changes above but no data setup in this block.
-                If typeFich = 2 Then
+                If typeFich = typeFichier.Cartographie Then
                     Dim n As Integer
                     Dim i As Integer
                     Dim pasAuto As Boolean = (pas = 0)
@@ -553,7 +553,7 @@ Partial Public Class Fenetre_Fille
                 Else
                     ' min, max, moy and uniformite are used as they already stand; only
                     ' uniformite2 is derived here. nbligne and nbcolonne are forced to 1.
-                    If typeFich = 0 Then
+                    If typeFich = typeFichier.Uniformite Then
                         nbligne = 1
                         nbcolonne = 1
 
@@ -586,7 +586,7 @@ Partial Public Class Fenetre_Fille
                         DataGridView1.Visible = False
                         dataGridValeurs.Visible = True
                     Else
-                        If typeFich = 1 Then
+                        If typeFich = typeFichier.Temporel Then
                             nbligne = 1
                             nbcolonne = 1
 

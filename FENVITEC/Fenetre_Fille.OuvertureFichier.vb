@@ -12,13 +12,13 @@ Partial Public Class Fenetre_Fille
         Dim alpha As Double
         ' typeFich 4 skips all layout, ordering, statistics and zoom fitting. Only the tree setup
         ' at the end runs, and the zoom ratios stay at 1.
-        If typeFich <> 4 Then  ' Pour ne pas rafaichir dans le cas lampe mobile
+        If typeFich <> typeFichier.Charger Then  ' Pour ne pas rafaichir dans le cas lampe mobile
 
             ' taillePas must hold a number; the text is converted implicitly. 0 asks for an
             ' automatic step.
             pas = taillePas.Text
 
-            If typeFich = 0 Then
+            If typeFich = typeFichier.Uniformite Then
                 ' A single reading needs no grid tools, so the left panel and grid options are
                 ' hidden.
                 SplitContainer1.Panel1Collapsed = True
@@ -43,7 +43,7 @@ Partial Public Class Fenetre_Fille
                 ' method.
                 afficheGloTemp.Location = New Point(boutonCourbe.Location.X + boutonCourbe.Width + 5, boutonCourbe.Location.Y)
                 PictureBox_Graphique.BackColor = Color.White
-            ElseIf typeFich = 2 Or typeFich = 3 Then
+            ElseIf typeFich = typeFichier.Cartographie Or typeFich = typeFichier.CartographieNonValeur Then
 
                 boutonEchelle.Visible = False
                 boutonZoomAvant.Visible = False
@@ -93,7 +93,7 @@ Partial Public Class Fenetre_Fille
             End If
 
             'Modification du tableau en inversant colonne
-            If typeFich = 2 Then
+            If typeFich = typeFichier.Cartographie Then
                 ' A file with fewer readings than nbcolonne * nbligne is padded with zeros up to
                 ' the full grid. Example: 3 x 4 with 10 readings sets cells 10 and 11 to 0 and
                 ' nbrValeur to 12. The padded zeros take part in the minimum and mean computed
@@ -573,7 +573,7 @@ Partial Public Class Fenetre_Fille
                     Me.Cursor = Cursors.Arrow
                 End If
 
-            ElseIf typeFich = 0 Then ' porte mobile
+            ElseIf typeFich = typeFichier.Uniformite Then ' porte mobile
                 ' min, max and moy are not computed in this method for this type; they must
                 ' already hold the file values. The grid is forced to 1 x 1.
                 nbligne = 1
@@ -600,7 +600,7 @@ Partial Public Class Fenetre_Fille
                 End If
                 rapportZoomXSave = rapportZoomX
                 rapportZoomYSave = rapportZoomY
-            ElseIf typeFich = 1 Then ' cote
+            ElseIf typeFich = typeFichier.Temporel Then ' cote
 
                 nbligne = 1
                 nbcolonne = 1

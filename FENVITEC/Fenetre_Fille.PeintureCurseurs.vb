@@ -138,7 +138,7 @@ Partial Public Class Fenetre_Fille
         Dim rectangle As RectangleF
         Dim GraphicsPath As Drawing2D.GraphicsPath
         ' The gradient background is skipped when typeFich is 2.
-        If typeFich <> 2 Then
+        If typeFich <> typeFichier.Cartographie Then
             rectangle = New RectangleF(0, 0, picture_tempo_graph.Width, picture_tempo_graph.Height)
             GraphicsPath = New Drawing2D.GraphicsPath()
             GraphicsPath.AddRectangle(rectangle)
@@ -158,7 +158,7 @@ Partial Public Class Fenetre_Fille
     Private Sub picture_tempo_glo_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles picture_tempo_glo.Paint
         Dim rectangle As RectangleF
         Dim GraphicsPath As Drawing2D.GraphicsPath
-        If typeFich <> 2 Then
+        If typeFich <> typeFichier.Cartographie Then
             rectangle = New RectangleF(0, 0, picture_tempo_glo.Width, picture_tempo_glo.Height)
             GraphicsPath = New Drawing2D.GraphicsPath()
             GraphicsPath.AddRectangle(rectangle)

@@ -10,7 +10,7 @@ Partial Public Class Fenetre_Fille
     ''' </summary>
     Public Sub DessinBrodurePreparation(ByVal picture As PictureBox, ByVal e As Graphics)
         ' Only file types 2 and 3 have this border; for any other type nothing is drawn.
-        If typeFich = 2 Or typeFich = 3 Then
+        If typeFich = typeFichier.Cartographie Or typeFich = typeFichier.CartographieNonValeur Then
             Dim demiPasX, demiPasY As Object
             Dim indice, ligne As Integer
             Dim valeurs(3) As Double

@@ -11,7 +11,7 @@ Partial Public Class Fenetre_Fille
     ''' </summary>
     Public Sub DessinBrodurePreparationGlo(ByVal picture As PictureBox, ByVal e As System.Drawing.Graphics)
 
-        If typeFich = 2 Or typeFich = 3 Then
+        If typeFich = typeFichier.Cartographie Or typeFich = typeFichier.CartographieNonValeur Then
 
             Dim ecartW As Double, ecartH As Double
             Dim a As Integer = 0
@@ -391,7 +391,7 @@ Partial Public Class Fenetre_Fille
 
         ' Charting, chart printing and value export are disabled only for typeFich 0. Any other
         ' value enables all four.
-        If typeFich = 0 Then
+        If typeFich = typeFichier.Uniformite Then
             frm2.GraphiqueTool.Enabled = False
             frm2.boutonImprimGraph.Enabled = False
             frm2.exportValBouton.Enabled = False

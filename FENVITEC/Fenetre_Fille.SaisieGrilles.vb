@@ -151,7 +151,7 @@ Partial Public Class Fenetre_Fille
                 ' min is also 0.
                 uniformite = min / moy
                 uniformite2 = min / max
-                If typeFich = 2 Then
+                If typeFich = typeFichier.Cartographie Then
 
                     ' For this file type, orders 3 and 4 swap the row and column spacings and
                     ' counts, but only for the main tree. The other two trees always get them
@@ -161,7 +161,7 @@ Partial Public Class Fenetre_Fille
                     RemplirStats(TreeListStatTempo, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, 36, False, True, Me.Text, True, minapp, maxapp, moyapp, uniapp, typeFich)
 
 
-                ElseIf typeFich = 1 Then
+                ElseIf typeFich = typeFichier.Temporel Then
 
                     RemplirStats(treeListStats, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, 36, True, True, Me.Text, False, minapp, maxapp, moyapp, uniapp, typeFich)
                     RemplirStats(treeListStats_un, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, 36, False, True, Me.Text, False, minapp, maxapp, moyapp, uniapp, typeFich)
@@ -312,14 +312,14 @@ Partial Public Class Fenetre_Fille
             moy = CalculMoy(tableau)
             uniformite = min / moy
             uniformite2 = min / max
-            If typeFich = 2 Then
+            If typeFich = typeFichier.Cartographie Then
 
                 RemplirStats(treeListStats, min, max, moy, uniformite, uniformite2, IIf(ordre = 3 Or ordre = 4, ecartLigne, ecartColonne), IIf(ordre = 3 Or ordre = 4, ecartColonne, ecartLigne), IIf(ordre = 3 Or ordre = 4, nbcolonne, nbligne), IIf(ordre = 3 Or ordre = 4, nbligne, nbcolonne), surface, hauteur, heureDepart, pasTempo, 36, True, False, Me.Text, True, minapp, maxapp, moyapp, uniapp, typeFich)
                 RemplirStats(treeListStats_un, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, 36, False, False, Me.Text, True, minapp, maxapp, moyapp, uniapp, typeFich)
                 RemplirStats(TreeListStatTempo, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, 36, False, True, Me.Text, True, minapp, maxapp, moyapp, uniapp, typeFich)
 
 
-            ElseIf typeFich = 1 Then
+            ElseIf typeFich = typeFichier.Temporel Then
 
                 RemplirStats(treeListStats, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, nbrValeur, True, True, Me.Text, False, minapp, maxapp, moyapp, uniapp, typeFich)
                 RemplirStats(treeListStats_un, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, nbrValeur, False, True, Me.Text, False, minapp, maxapp, moyapp, uniapp, typeFich)

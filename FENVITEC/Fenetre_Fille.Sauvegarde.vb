@@ -107,14 +107,14 @@ Partial Public Class Fenetre_Fille
                 ' themselves, so the form keeps the clamped values.
                 If nbligne <= 0 Then nbligne = 1
                 If nbcolonne <= 0 Then nbcolonne = 1
-                If typeFich = 2 Then
+                If typeFich = typeFichier.Cartographie Then
                     ' For typeFich 2 the spacing is stored per row: ecartLigne 11 with nbligne 5
                     ' gives (11 − 1) / 5 = 2.
                     ecrire2.Write(CSng((ecartLigne - 1) / nbligne))
                 Else
                     ecrire2.Write(CSng(ecartLigne))
                 End If
-                If typeFich = 2 Then
+                If typeFich = typeFichier.Cartographie Then
                     ecrire2.Write(CSng((ecartColonne - 1) / nbcolonne))
                 Else
                     ecrire2.Write(CSng(ecartColonne))
@@ -134,12 +134,12 @@ Partial Public Class Fenetre_Fille
                     End If
                     ' Row and column indices are written only for typeFich 2; otherwise both slots
                     ' hold 0.
-                    If typeFich = 2 Then
+                    If typeFich = typeFichier.Cartographie Then
                         ecrire2.Write(ligneLigne)
                     Else
                         ecrire2.Write(0)
                     End If
-                    If typeFich = 2 Then
+                    If typeFich = typeFichier.Cartographie Then
                         ecrire2.Write(colLigne)
                     Else
                         ecrire2.Write(0)

@@ -64,7 +64,7 @@ Partial Public Class Fenetre_Fille
 
                 hauteur = fenCartoCouleur.textBH.Text
 
-                If typeFich = 2 Then
+                If typeFich = typeFichier.Cartographie Then
 
                     ' For typeFich 2 with ordre 3 or 4, only this first tree gets swapped row and
                     ' column gaps and counts. The two trees below always get them unswapped.
@@ -72,7 +72,7 @@ Partial Public Class Fenetre_Fille
                     RemplirStats(treeListStats_un, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, nbrValeur, False, False, Me.Text, True, minapp, maxapp, moyapp, uniapp, typeFich)
                     RemplirStats(TreeListStatTempo, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, nbrValeur, False, True, Me.Text, True, minapp, maxapp, moyapp, uniapp, typeFich)
 
-                ElseIf typeFich = 1 Then
+                ElseIf typeFich = typeFichier.Temporel Then
 
                     RemplirStats(treeListStats, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, nbrValeur, True, True, Me.Text, False, minapp, maxapp, moyapp, uniapp, typeFich)
                     RemplirStats(treeListStats_un, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, nbrValeur, False, True, Me.Text, False, minapp, maxapp, moyapp, uniapp, typeFich)
@@ -223,7 +223,7 @@ Partial Public Class Fenetre_Fille
             ' Only types other than 2 and 3 get the 99 px panel. The check boxes then land at
             ' about 6, 29, 53 and 74 px, since each Double is rounded when it is converted to a
             ' Point coordinate.
-            If Not typeFich = 2 And Not typeFich = 3 Then
+            If Not typeFich = typeFichier.Cartographie And Not typeFich = typeFichier.CartographieNonValeur Then
 
                 panelAffiche.Height = 99
                 checkLampe.Location = New System.Drawing.Point(checkLampe.Location.X, panelAffiche.Height - 99.2 + 6.0)
@@ -246,7 +246,7 @@ Partial Public Class Fenetre_Fille
     Private Sub PictureBox_Graphique_MouseDoubleClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles PictureBox_Graphique.MouseDoubleClick
 
         ' For typeFich 2 a double click does nothing.
-        If Not typeFich = 2 Then
+        If Not typeFich = typeFichier.Cartographie Then
 
             Fenetre_Fond_Picture.ShowDialog()
 

@@ -47,7 +47,7 @@ Partial Public Class Fenetre_Fille
         afficheGloTemp.ToolTipText = INI.GetIni("infobulle", "pleinecran", cheminlangue)
         ' The tab titles get a trailing period appended to the translated text.
         TabControlFichier.TabPages(0).Text = INI.GetIni("commun", "tabValeurs", cheminlangue) + "."
-        If typeFich = 2 Then
+        If typeFich = typeFichier.Cartographie Then
 
             treeListStats.Items.Clear()
             treeListStats_un.Items.Clear()
@@ -59,7 +59,7 @@ Partial Public Class Fenetre_Fille
             Module_Fonctions_TreeView.RemplirStats(treeListStats_un, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, nbrValeur, False, False, Me.Text, True, minapp, maxapp, moyapp, uniapp, typeFich)
             Module_Fonctions_TreeView.RemplirStats(TreeListStatTempo, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, nbrValeur, False, True, Me.Text, True, minapp, maxapp, moyapp, uniapp, typeFich)
 
-        ElseIf typeFich = 1 Then
+        ElseIf typeFich = typeFichier.Temporel Then
 
             treeListStats.Items.Clear()
             treeListStats_un.Items.Clear()
@@ -70,7 +70,7 @@ Partial Public Class Fenetre_Fille
 
             Module_Fonctions_TreeView.RemplirStats(TreeListStatTempo, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, nbrValeur, False, True, Me.Text, False, minapp, maxapp, moyapp, uniapp, typeFich)
 
-        ElseIf typeFich = 0 Then
+        ElseIf typeFich = typeFichier.Uniformite Then
             treeListStats.Items.Clear()
 
             ' For this file type the count argument is always 2 rather than nbrValeur.
@@ -83,7 +83,7 @@ Partial Public Class Fenetre_Fille
         Module_Fonctions_TreeView.RemplirTreeView(PictureBox_Graphique, treeeListLampe)
         ' The grid headers and lamp list headers are only translated when typeFich is not 0. The
         ' code assumes at least 5 grid columns and 10 lamp list columns.
-        If typeFich <> 0 Then
+        If typeFich <> typeFichier.Uniformite Then
             dataGridValeurs.Columns(2).HeaderText = INI.GetIni("fenetre", "valeur", cheminlangue) + " (lx)"
             dataGridValeurs.Columns(3).HeaderText = INI.GetIni("fenetre", "commentaire", cheminlangue)
             dataGridValeurs.Columns(4).HeaderText = INI.GetIni("fenetre", "nonvaleur", cheminlangue) + " (lx)"
@@ -106,7 +106,7 @@ Partial Public Class Fenetre_Fille
         End If
 
         ' The third tab is only titled for typeFich 1.
-        If typeFich = 1 Then
+        If typeFich = typeFichier.Temporel Then
             TabControlFichier.TabPages(2).Text = INI.GetIni("commun", "representationtemporelle", cheminlangue) + "."
         End If
 
@@ -229,7 +229,7 @@ Partial Public Class Fenetre_Fille
             ' is 0.6 and uniformite2 is 0.5.
             uniformite = min / moy
             uniformite2 = min / max
-            If typeFich = 2 Then
+            If typeFich = typeFichier.Cartographie Then
 
                 Module_Fonctions_TreeView.RemplirStats(treeListStats, min, max, moy, uniformite, uniformite2, IIf(ordre = 3 Or ordre = 4, ecartLigne, ecartColonne), IIf(ordre = 3 Or ordre = 4, ecartColonne, ecartLigne), IIf(ordre = 3 Or ordre = 4, nbcolonne, nbligne), IIf(ordre = 3 Or ordre = 4, nbligne, nbcolonne), surface, hauteur, heureDepart, pasTempo, 36, True, False, Me.Text, True, minapp, maxapp, moyapp, uniapp, typeFich)
 
@@ -238,7 +238,7 @@ Partial Public Class Fenetre_Fille
 
                 Module_Fonctions_TreeView.RemplirStats(TreeListStatTempo, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, 36, False, True, Me.Text, True, minapp, maxapp, moyapp, uniapp, typeFich)
 
-            ElseIf typeFich = 1 Then
+            ElseIf typeFich = typeFichier.Temporel Then
 
                 Module_Fonctions_TreeView.RemplirStats(treeListStats, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, nbrValeur, True, True, Me.Text, False, minapp, maxapp, moyapp, uniapp, typeFich)
                 Module_Fonctions_TreeView.RemplirStats(treeListStats_un, min, max, moy, uniformite, uniformite2, ecartColonne, ecartLigne, nbligne, nbcolonne, surface, hauteur, heureDepart, pasTempo, nbrValeur, False, True, Me.Text, False, minapp, maxapp, moyapp, uniapp, typeFich)

@@ -32,7 +32,7 @@ Partial Public Class Fenetre_Fille
 
         'elle va effctuer de nombreux calculs pour obtenir les coordonnées x et y ainsi que les valeurs
         'quatre par quatre
-        If Me.typeFich = 2 Or Me.typeFich = 3 Then
+        If Me.typeFich = typeFichier.Cartographie Or Me.typeFich = typeFichier.CartographieNonValeur Then
             Try
                 ' All coordinates below are computed from picture_globale's full size, not from
                 ' this bitmap's size.
@@ -657,9 +657,9 @@ Partial Public Class Fenetre_Fille
                 Return Nothing
             End Try
 
-        ElseIf Me.typeFich = 0 Then
+        ElseIf Me.typeFich = typeFichier.Uniformite Then
             Return Nothing
-        ElseIf Me.typeFich = 1 Then
+        ElseIf Me.typeFich = typeFichier.Temporel Then
             Return Nothing
         End If
         Return Nothing

@@ -17,7 +17,7 @@ Partial Public Class Fenetre_Fille
     ''' File types 0 and 1 get only the guide grid.
     ''' </summary>
     Public Sub DessinerGraph(ByVal picture As PictureBox, ByVal gr As Graphics, ByVal forPrint As Boolean)
-        If typeFich = 2 Or typeFich = 3 Then
+        If typeFich = typeFichier.Cartographie Or typeFich = typeFichier.CartographieNonValeur Then
             Try
                 ' For file types 2 and 3, nothing is drawn while imageGraph is set, not even the
                 ' guide grid.
@@ -761,13 +761,13 @@ Partial Public Class Fenetre_Fille
 
             End Try
 
-        ElseIf typeFich = 0 Then
+        ElseIf typeFich = typeFichier.Uniformite Then
             If boutonGuide.Selected = True And forPrint = False Then
                 'draw guide
                 DessinerGrilleGuide(picture, gr)
             End If
 
-        ElseIf typeFich = 1 Then
+        ElseIf typeFich = typeFichier.Temporel Then
             If boutonGuide.Selected = True And forPrint = False Then
                 'draw guide
                 DessinerGrilleGuide(picture, gr)

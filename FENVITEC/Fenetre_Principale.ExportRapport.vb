@@ -134,10 +134,10 @@ Partial Public Class Fenetre_Principale
             Dim typeMesure As String
             ' typeFich 2 prints the "carto" label, 1 the "temp" label, and any other value the
             ' "uni" label.
-            If (f.typeFich = 2) Then
+            If (f.typeFich = typeFichier.Cartographie) Then
                 typeMesure = INI.GetIni("impression", "carto", cheminlangue)
             Else
-                If (f.typeFich = 1) Then
+                If (f.typeFich = typeFichier.Temporel) Then
                     typeMesure = INI.GetIni("impression", "temp", cheminlangue)
                 Else
                     typeMesure = INI.GetIni("impression", "uni", cheminlangue)
@@ -148,11 +148,11 @@ Partial Public Class Fenetre_Principale
             cb.ShowText(INI.GetIni("impression", "type", cheminlangue) & " : " & typeMesure)
             ' Map files (typeFich 2) show no start time and no duration line. Only type 1 adds an
             ' end time.
-            If (f.typeFich <> 2) Then
+            If (f.typeFich <> typeFichier.Cartographie) Then
                 cb.SetFontAndSize(bf, 8)
                 cb.SetTextMatrix(doc.LeftMargin + 180, doc.Top - 335)
                 cb.ShowText(INI.GetIni("fenetre", "datedepart", cheminlangue) & " : " & f.heureDepart)
-                If (f.typeFich = 1) Then
+                If (f.typeFich = typeFichier.Temporel) Then
                     cb.SetFontAndSize(bf, 8)
                     cb.SetTextMatrix(doc.LeftMargin + 360, doc.Top - 335)
                     ' End time = start + step × (count − 1), because n samples span n − 1
@@ -162,15 +162,15 @@ Partial Public Class Fenetre_Principale
                 End If
             End If
 
-            If (f.typeFich <> 2) Then
+            If (f.typeFich <> typeFichier.Cartographie) Then
                 Dim duree As String = ""
                 Dim dureeSelec As String = ""
-                If (f.typeFich = 0) Then
+                If (f.typeFich = typeFichier.Uniformite) Then
                     ' For typeFich 0 the duration shown is a single step. 90061 seconds prints as
                     ' "1J : 1H : 1M : 1S".
                     duree = TimeSpan.FromSeconds(f.pasTempo).Days & "J : " & TimeSpan.FromSeconds(f.pasTempo).Hours & "H : " & TimeSpan.FromSeconds(f.pasTempo).Minutes & "M : " & TimeSpan.FromSeconds(f.pasTempo).Seconds & "S"
                 Else
-                    If (f.typeFich = 1) Then
+                    If (f.typeFich = typeFichier.Temporel) Then
                         duree = TimeSpan.FromSeconds(f.pasTempo * (f.nbrValeur - 1)).Days & "J : " & TimeSpan.FromSeconds(f.pasTempo * (f.nbrValeur - 1)).Hours & "H : " & TimeSpan.FromSeconds(f.pasTempo * (f.nbrValeur - 1)).Minutes & "M : " & TimeSpan.FromSeconds(f.pasTempo * (f.nbrValeur - 1)).Seconds & "S"
                         ' A selection line is added only when nbrValeur differs from nbrElem + 1.
                         ' Its length uses the selection step over nbrElem − 1 intervals.
@@ -216,7 +216,7 @@ Partial Public Class Fenetre_Principale
 
             ' The device statistics column appears only for type 1. The selection column is added
             ' as well when decalageDebut is not zero.
-            If (f.typeFich = 1) Then
+            If (f.typeFich = typeFichier.Temporel) Then
                 '---------------Appareil----------------------------------------------------------------------------
                 cb.SetFontAndSize(bf, 9)
                 cb.SetTextMatrix(doc.LeftMargin + 180, doc.PageSize.Height - doc.TopMargin - 405)
@@ -335,7 +335,7 @@ Partial Public Class Fenetre_Principale
                 cb.SetTextMatrix(doc.LeftMargin + 175, doc.Top - 135)
                 cb.ShowText(INI.GetIni("fenetre", "hauteur", cheminlangue) & " : " & f.hauteur & "m")
 
-                If (f.typeFich = 2) Then
+                If (f.typeFich = typeFichier.Cartographie) Then
                     ' For ordre 3 or 4 the printed column step is taken from the row dimension,
                     ' and the row step from the column dimension.
                     If (f.ordre = 3) Or (f.ordre = 4) Then
@@ -1208,7 +1208,7 @@ Partial Public Class Fenetre_Principale
 
                 ' Type 1 files have no second column, so the first column box widens from 50 to
                 ' 100 points and takes its place. The value column stays at +110 either way.
-                If (fen.typeFich = 1) Then
+                If (fen.typeFich = typeFichier.Temporel) Then
                     cb.SetFontAndSize(bf, 8)
                     cb.SetTextMatrix(doc.LeftMargin + 15, doc.PageSize.Height - doc.TopMargin - 115)
                     cb.ShowText(f.dataGridValeurs.Columns(0).HeaderText)
@@ -1223,7 +1223,7 @@ Partial Public Class Fenetre_Principale
                     cb.Rectangle(doc.LeftMargin + 10, doc.PageSize.Height - doc.TopMargin - 115 - 2, 50, 10)
                     cb.Stroke()
                 End If
-                If (fen.typeFich <> 1) Then
+                If (fen.typeFich <> typeFichier.Temporel) Then
                     cb.SetFontAndSize(bf, 8)
                     cb.SetTextMatrix(doc.LeftMargin + 65, doc.PageSize.Height - doc.TopMargin - 115)
                     cb.ShowText(f.dataGridValeurs.Columns(1).HeaderText)
@@ -1274,14 +1274,14 @@ Partial Public Class Fenetre_Principale
                 ' Only the selected range is printed: nbrElem rows starting at decalageDebut. With
                 ' decalageDebut = 10 and nbrElem = 5, that is grid rows 10 to 14.
                 For j As Integer = f.decalageDebut To (f.decalageDebut + f.nbrElem - 1)
-                    If (f.typeFich <> 2) Then
+                    If (f.typeFich <> typeFichier.Cartographie) Then
                         If (idligneY2 + 12 < ligneY) Then
                             cb.BeginText()
                             cb.SetFontAndSize(bf, 8)
                             cb.SetTextMatrix(doc.LeftMargin + 15, doc.PageSize.Height - doc.TopMargin - 115 - (idligne * 12))
                             cb.ShowText(CStr(f.dataGridValeurs.Item(0, j).Value))
 
-                            If (fen.typeFich <> 1) Then
+                            If (fen.typeFich <> typeFichier.Temporel) Then
                                 cb.SetLineWidth(0.5)
                                 cb.Rectangle(doc.LeftMargin + 10, doc.PageSize.Height - doc.TopMargin - 115 - (idligne * 12) - 2, 50, 10)
                                 cb.Stroke()
@@ -1291,7 +1291,7 @@ Partial Public Class Fenetre_Principale
                                 cb.Stroke()
                             End If
 
-                            If (fen.typeFich <> 1) Then
+                            If (fen.typeFich <> typeFichier.Temporel) Then
                                 cb.SetFontAndSize(bf, 8)
                                 cb.SetTextMatrix(doc.LeftMargin + 65, doc.PageSize.Height - doc.TopMargin - 115 - (idligne * 12))
                                 cb.ShowText(CStr(f.dataGridValeurs.Item(1, j).Value))
@@ -1343,7 +1343,7 @@ Partial Public Class Fenetre_Principale
 
                             cb.SetFontAndSize(bf, 8)
                             cb.SetTextMatrix(doc.LeftMargin + 15, doc.PageSize.Height - doc.TopMargin - 115)
-                            If (fen.typeFich = 1) Then
+                            If (fen.typeFich = typeFichier.Temporel) Then
                                 cb.SetFontAndSize(bf, 8)
                                 cb.SetTextMatrix(doc.LeftMargin + 15, doc.PageSize.Height - doc.TopMargin - 115)
                                 cb.ShowText(f.dataGridValeurs.Columns(0).HeaderText)
@@ -1359,7 +1359,7 @@ Partial Public Class Fenetre_Principale
                                 cb.Stroke()
                             End If
 
-                            If (fen.typeFich <> 1) Then
+                            If (fen.typeFich <> typeFichier.Temporel) Then
                                 cb.SetFontAndSize(bf, 8)
                                 cb.SetTextMatrix(doc.LeftMargin + 65, doc.PageSize.Height - doc.TopMargin - 115)
                                 cb.ShowText(f.dataGridValeurs.Columns(1).HeaderText)
@@ -1414,7 +1414,7 @@ Partial Public Class Fenetre_Principale
                             cb.SetTextMatrix(doc.LeftMargin + 15, doc.PageSize.Height - doc.TopMargin - 115 - (idligne * 12))
                             cb.ShowText(CStr(f.DataGridView1.Item(0, j).Value))
 
-                            If (fen.typeFich <> 1) Then
+                            If (fen.typeFich <> typeFichier.Temporel) Then
                                 cb.SetLineWidth(0.5)
                                 cb.Rectangle(doc.LeftMargin + 10, doc.PageSize.Height - doc.TopMargin - 115 - (idligne * 12) - 2, 50, 10)
                                 cb.Stroke()
@@ -1424,7 +1424,7 @@ Partial Public Class Fenetre_Principale
                                 cb.Stroke()
                             End If
 
-                            If (fen.typeFich <> 1) Then
+                            If (fen.typeFich <> typeFichier.Temporel) Then
                                 cb.SetFontAndSize(bf, 8)
                                 cb.SetTextMatrix(doc.LeftMargin + 65, doc.PageSize.Height - doc.TopMargin - 115 - (idligne * 12))
                                 cb.ShowText(CStr(f.DataGridView1.Item(1, j).Value))
@@ -1471,7 +1471,7 @@ Partial Public Class Fenetre_Principale
 
                             cb.SetFontAndSize(bf, 8)
                             cb.SetTextMatrix(doc.LeftMargin + 15, doc.PageSize.Height - doc.TopMargin - 115)
-                            If (fen.typeFich = 1) Then
+                            If (fen.typeFich = typeFichier.Temporel) Then
                                 cb.SetFontAndSize(bf, 8)
                                 cb.SetTextMatrix(doc.LeftMargin + 15, doc.PageSize.Height - doc.TopMargin - 115)
                                 cb.ShowText(f.dataGridValeurs.Columns(0).HeaderText)
@@ -1487,7 +1487,7 @@ Partial Public Class Fenetre_Principale
                                 cb.Stroke()
                             End If
 
-                            If (fen.typeFich <> 1) Then
+                            If (fen.typeFich <> typeFichier.Temporel) Then
                                 cb.SetFontAndSize(bf, 8)
                                 cb.SetTextMatrix(doc.LeftMargin + 65, doc.PageSize.Height - doc.TopMargin - 115)
                                 cb.ShowText(f.dataGridValeurs.Columns(1).HeaderText)

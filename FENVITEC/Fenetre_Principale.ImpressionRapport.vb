@@ -81,17 +81,17 @@ Partial Public Class Fenetre_Principale
                 ' typeFich selects the file-type label: 2 gives carto, 1 gives temp, and anything
                 ' else gives uni. The same codes decide which lines and columns appear further
                 ' down.
-                If Fenetre.typeFich = 2 Then
+                If Fenetre.typeFich = typeFichier.Cartographie Then
                     type = INI.GetIni("impression", "carto", cheminlangue)
-                ElseIf Fenetre.typeFich = 1 Then
+                ElseIf Fenetre.typeFich = typeFichier.Temporel Then
                     type = INI.GetIni("impression", "temp", cheminlangue)
                 Else
                     type = INI.GetIni("impression", "uni", cheminlangue)
                 End If
                 Gr.DrawString(INI.GetIni("impression", "type", cheminlangue) & " : " & type, MesureString(Gr, e.MarginBounds.Width / 3, 10, INI.GetIni("impression", "type", cheminlangue) & " : " & type, fontPetitGras), Brushes.Black, xLeft + 10, yTop + 392)
-                If Fenetre.typeFich <> 2 Then
+                If Fenetre.typeFich <> typeFichier.Cartographie Then
                     Gr.DrawString(INI.GetIni("fenetre", "datedepart", cheminlangue) & " : " & Fenetre.heureDepart, MesureString(Gr, e.MarginBounds.Width / 3, 10, INI.GetIni("fenetre", "datedepart", cheminlangue) & " : " & Fenetre.heureDepart, fontPetitGras), Brushes.Black, xLeft + 250, yTop + 392)
-                    If Fenetre.typeFich = 1 Then
+                    If Fenetre.typeFich = typeFichier.Temporel Then
                         ' The end time is the start plus one step per interval. Example: pasTempo
                         ' 60 and nbrValeur 121 give 60 × 120 = 7200 seconds, two hours after
                         ' heureDepart.
@@ -99,16 +99,16 @@ Partial Public Class Fenetre_Principale
                     End If
                 End If
                 ' typeFich 2 prints no duration line at all.
-                If Fenetre.typeFich <> 2 Then 'Permet de ne pas afficher le pas pour les cartographies
+                If Fenetre.typeFich <> typeFichier.Cartographie Then 'Permet de ne pas afficher le pas pour les cartographies
                     Dim dureeGlobale As String = ""
                     Dim dureeSelec As String = ""
-                    If Fenetre.typeFich = 0 Then
+                    If Fenetre.typeFich = typeFichier.Uniformite Then
                         ' For typeFich 0 the printed duration is a single pasTempo; for typeFich 1
                         ' it spans all intervals. The format is days, hours, minutes and seconds,
                         ' so 7200 seconds prints 0J : 2H : 0M : 0S and 90000 seconds prints 1J :
                         ' 1H : 0M : 0S.
                         dureeGlobale = TimeSpan.FromSeconds(Fenetre.pasTempo).Days & "J : " & TimeSpan.FromSeconds(Fenetre.pasTempo).Hours & "H : " & TimeSpan.FromSeconds(Fenetre.pasTempo).Minutes & "M : " & TimeSpan.FromSeconds(Fenetre.pasTempo).Seconds & "S"
-                    ElseIf Fenetre.typeFich = 1 Then
+                    ElseIf Fenetre.typeFich = typeFichier.Temporel Then
                         dureeGlobale = TimeSpan.FromSeconds(Fenetre.pasTempo * (Fenetre.nbrValeur - 1)).Days & "J : " & TimeSpan.FromSeconds(Fenetre.pasTempo * (Fenetre.nbrValeur - 1)).Hours & "H : " & TimeSpan.FromSeconds(Fenetre.pasTempo * (Fenetre.nbrValeur - 1)).Minutes & "M : " & TimeSpan.FromSeconds(Fenetre.pasTempo * (Fenetre.nbrValeur - 1)).Seconds & "S"
                         ' The selected duration is added only when nbrValeur differs from nbrElem
                         ' + 1. It uses pasTempoSelec over nbrElem - 1 intervals.
@@ -124,19 +124,19 @@ Partial Public Class Fenetre_Principale
                 ' The statistics sit in three columns: file at +10, device at +250 only for
                 ' typeFich 1, and selection at +450 only when decalageDebut is above 0. Each
                 ' statistic row is 20 below the previous one.
-                If Fenetre.typeFich = 0 Then
+                If Fenetre.typeFich = typeFichier.Uniformite Then
                     Gr.DrawString(INI.GetIni("impression", "fichier", cheminlangue) & " / " & INI.GetIni("impression", "appareil", cheminlangue) & " :", MesureString(Gr, e.MarginBounds.Width / 3, 10, INI.GetIni("impression", "fichier", cheminlangue) & " / " & INI.GetIni("impression", "appareil", cheminlangue) & " :", fontPetitGras), Brushes.Black, xLeft + 10, yTop + 476)
                 Else
                     Gr.DrawString(INI.GetIni("impression", "fichier", cheminlangue) & " :", MesureString(Gr, e.MarginBounds.Width / 3, 10, INI.GetIni("impression", "fichier", cheminlangue) & " :", fontPetitGras), Brushes.Black, xLeft + 10, yTop + 476)
                 End If
-                If Fenetre.typeFich = 1 Then
+                If Fenetre.typeFich = typeFichier.Temporel Then
                     Gr.DrawString(INI.GetIni("impression", "appareil", cheminlangue) & " :", MesureString(Gr, e.MarginBounds.Width / 3, 10, INI.GetIni("impression", "appareil", cheminlangue) & " :", fontPetitGras), Brushes.Black, xLeft + 250, yTop + 476)
                 End If
                 If Fenetre.decalageDebut > 0 Then
                     Gr.DrawString(INI.GetIni("impression", "select", cheminlangue) & " :", MesureString(Gr, e.MarginBounds.Width / 3, 10, INI.GetIni("impression", "select", cheminlangue) & " :", fontPetitGras), Brushes.Black, xLeft + 450, yTop + 476)
                 End If
                 Gr.DrawString(INI.GetIni("commun", "min", cheminlangue) & " : " & FormatValeur(Fenetre.min), MesureString(Gr, e.MarginBounds.Width / 3, 10, INI.GetIni("commun", "min", cheminlangue) & " : " & FormatValeur(Fenetre.min), fontPetitGras), Brushes.Black, xLeft + 10, yTop + 496)
-                If Fenetre.typeFich = 1 Then
+                If Fenetre.typeFich = typeFichier.Temporel Then
                     Gr.DrawString(INI.GetIni("commun", "min", cheminlangue) & " : " & FormatValeur(Fenetre.minapp), MesureString(Gr, e.MarginBounds.Width / 3, 10, INI.GetIni("commun", "min", cheminlangue) & " : " & FormatValeur(Fenetre.minapp), fontPetitGras), Brushes.Black, xLeft + 250, yTop + 496)
                 End If
                 If Fenetre.decalageDebut > 0 Then
@@ -145,14 +145,14 @@ Partial Public Class Fenetre_Principale
                     Gr.DrawString(INI.GetIni("commun", "min", cheminlangue) & " : " & FormatValeur(Fenetre.CalculMinSelec(Fenetre.nbrElem)), MesureString(Gr, e.MarginBounds.Width / 3, 10, INI.GetIni("commun", "min", cheminlangue) & " : " & FormatValeur(Fenetre.CalculMinSelec(Fenetre.nbrElem)), fontPetitGras), Brushes.Black, xLeft + 450, yTop + 496)
                 End If
                 Gr.DrawString(INI.GetIni("commun", "max", cheminlangue) & " : " & FormatValeur(Fenetre.max), MesureString(Gr, e.MarginBounds.Width / 3, 10, INI.GetIni("commun", "max", cheminlangue) & " : " & FormatValeur(Fenetre.max), fontPetitGras), Brushes.Black, xLeft + 10, yTop + 516)
-                If Fenetre.typeFich = 1 Then
+                If Fenetre.typeFich = typeFichier.Temporel Then
                     Gr.DrawString(INI.GetIni("commun", "max", cheminlangue) & " : " & FormatValeur(Fenetre.maxapp), MesureString(Gr, e.MarginBounds.Width / 3, 10, INI.GetIni("commun", "max", cheminlangue) & " : " & FormatValeur(Fenetre.maxapp), fontPetitGras), Brushes.Black, xLeft + 250, yTop + 516)
                 End If
                 If Fenetre.decalageDebut > 0 Then
                     Gr.DrawString(INI.GetIni("commun", "max", cheminlangue) & " : " & FormatValeur(Fenetre.CalculMaxSelec(Fenetre.nbrElem)), MesureString(Gr, e.MarginBounds.Width / 3, 10, INI.GetIni("commun", "max", cheminlangue) & " : " & FormatValeur(Fenetre.CalculMaxSelec(Fenetre.nbrElem)), fontPetitGras), Brushes.Black, xLeft + 450, yTop + 516)
                 End If
                 Gr.DrawString(INI.GetIni("commun", "moy", cheminlangue) & " : " & FormatValeur(Fenetre.moy), MesureString(Gr, e.MarginBounds.Width / 3, 10, INI.GetIni("commun", "moy", cheminlangue) & " : " & FormatValeur(Fenetre.moy), fontPetitGras), Brushes.Black, xLeft + 10, yTop + 536)
-                If Fenetre.typeFich = 1 Then
+                If Fenetre.typeFich = typeFichier.Temporel Then
                     Gr.DrawString(INI.GetIni("commun", "moy", cheminlangue) & " : " & FormatValeur(Fenetre.moyapp), MesureString(Gr, e.MarginBounds.Width / 3, 10, INI.GetIni("commun", "moy", cheminlangue) & " : " & FormatValeur(Fenetre.moyapp), fontPetitGras), Brushes.Black, xLeft + 250, yTop + 536)
                 End If
                 If Fenetre.decalageDebut > 0 Then
@@ -161,7 +161,7 @@ Partial Public Class Fenetre_Principale
                 ' FormatNumber rounds to two decimals, so a ratio of 0.456 prints 0.46 with the
                 ' current culture's decimal separator.
                 Gr.DrawString(INI.GetIni("commun", "uniformite", cheminlangue) & " : " & FormatNumber(Fenetre.uniformite, 2) & " (min/moy)", MesureString(Gr, e.MarginBounds.Width / 3, 10, INI.GetIni("commun", "uniformite", cheminlangue) & " : " & FormatNumber(Fenetre.uniformite, 2) & " (min/moy)", fontPetitGras), Brushes.Black, xLeft + 10, yTop + 556)
-                If Fenetre.typeFich = 1 Then
+                If Fenetre.typeFich = typeFichier.Temporel Then
                     Gr.DrawString(INI.GetIni("commun", "uniformite", cheminlangue) & " : " & FormatNumber(Fenetre.uniapp, 2) & " (min/moy)", MesureString(Gr, e.MarginBounds.Width / 3, 10, INI.GetIni("commun", "uniformite", cheminlangue) & " : " & FormatNumber(Fenetre.uniapp, 2) & " (min/moy)", fontPetitGras), Brushes.Black, xLeft + 250, yTop + 556)
                 End If
                 If Fenetre.decalageDebut > 0 Then
@@ -169,7 +169,7 @@ Partial Public Class Fenetre_Principale
                 End If
 
                 Gr.DrawString(INI.GetIni("commun", "uniformite", cheminlangue) & "2 : " & FormatNumber(Fenetre.uniformite2, 2) & " (min/max)", MesureString(Gr, e.MarginBounds.Width / 3, 10, INI.GetIni("commun", "uniformite", cheminlangue) & "2 : " & FormatNumber(Fenetre.uniformite2, 2) & " (min/max)", fontPetitGras), Brushes.Black, xLeft + 10, yTop + 576)
-                If Fenetre.typeFich = 1 Then
+                If Fenetre.typeFich = typeFichier.Temporel Then
                     ' The device min/max ratio is computed here from minapp and maxapp; for
                     ' example 200 and 400 print 0.50.
                     Gr.DrawString(INI.GetIni("commun", "uniformite", cheminlangue) & "2 : " & FormatNumber(Fenetre.minapp / Fenetre.maxapp, 2) & " (min/max)", MesureString(Gr, e.MarginBounds.Width / 3, 10, INI.GetIni("commun", "uniformite", cheminlangue) & "2 : " & FormatNumber(Fenetre.minapp / Fenetre.maxapp, 2) & " (min/max)", fontPetitGras), Brushes.Black, xLeft + 250, yTop + 576)
@@ -233,7 +233,7 @@ Partial Public Class Fenetre_Principale
                     ' The surface is the product of both spacings, for example 5 × 8 = 40 m².
                     Gr.DrawString(INI.GetIni("commun", "surface", cheminlangue) & " : " & Fenetre.ecartColonne * Fenetre.ecartLigne & "m²", MesureString(Gr, e.MarginBounds.Width / 3, 10, INI.GetIni("commun", "surface", cheminlangue) & " : " & Fenetre.ecartColonne * Fenetre.ecartLigne & "m²", fontPetitGras), Brushes.Black, e.MarginBounds.Left + 210, e.MarginBounds.Top + 150)
                     Gr.DrawString(INI.GetIni("fenetre", "hauteur", cheminlangue) & " : " & Fenetre.hauteur & "m", MesureString(Gr, e.MarginBounds.Width / 3, 10, INI.GetIni("fenetre", "hauteur", cheminlangue) & " : " & Fenetre.hauteur & "m", fontPetitGras), Brushes.Black, e.MarginBounds.Left + 210, e.MarginBounds.Top + 175)
-                    If Fenetre.typeFich = 2 Then
+                    If Fenetre.typeFich = typeFichier.Cartographie Then
                         ' For ordre 3 or 4 the line and column spacings swap roles in the step
                         ' lines. A step is the spacing less one divided by the count, for example
                         ' (10 - 1) / 3 = 3 m. With a single column or line, the whole spacing is
@@ -796,7 +796,7 @@ Partial Public Class Fenetre_Principale
 
                     ' For typeFich 1 the first grid column gets the full 160 width and column 1 is
                     ' not printed. Other types print columns 0 and 1 at 80 each.
-                    If Fenetre.typeFich = 1 Then
+                    If Fenetre.typeFich = typeFichier.Temporel Then
                         Gr.DrawRectangle(penNoir, e.MarginBounds.Left + 10, e.MarginBounds.Top + 140, 160, 20)
                         Gr.DrawString(Fenetre.dataGridValeurs.Columns(0).HeaderText, MesureString(Gr, 150, 10, Fenetre.dataGridValeurs.Columns(0).HeaderText, fontPetitGras), Brushes.Black, e.MarginBounds.Left + 15, e.MarginBounds.Top + 145)
                     Else
@@ -826,14 +826,14 @@ Partial Public Class Fenetre_Principale
                         Gr.DrawString(INI.GetIni("fenetre", "nonvaleur", cheminlangue) & " (lx)", MesureString(Gr, 100, 10, INI.GetIni("fenetre", "nonvaleur", cheminlangue), fontPetitGras), Brushes.Black, e.MarginBounds.Left + 285, e.MarginBounds.Top + 145)
                     End If
 
-                    If Fenetre.typeFich <> 2 Then
+                    If Fenetre.typeFich <> typeFichier.Cartographie Then
                         ' nbrFait is the grid row index and carries over between pages.
                         ' nbrImprimee places each row 20 lower than the last, starting at Top +
                         ' 170, so nbrImprimee = 2 is framed at Top + 210. Rows stop before
                         ' decalageDebut + nbrElem; with decalageDebut 10 and nbrElem 50, index 59
                         ' is the last row.
                         While (nbrImprimee < nbrImprimable And nbrFait < CInt(Fenetre.decalageDebut + Fenetre.nbrElem))
-                            If Fenetre.typeFich = 1 Then
+                            If Fenetre.typeFich = typeFichier.Temporel Then
                                 Gr.DrawRectangle(penNoir1, e.MarginBounds.Left + 10, e.MarginBounds.Top + 170 + nbrImprimee * 20, 160, 20)
                                 Gr.DrawString(Fenetre.dataGridValeurs(0, nbrFait).Value, MesureString(Gr, 150, 10, Fenetre.dataGridValeurs(0, nbrFait).Value, fontPetitGras), Brushes.Black, e.MarginBounds.Left + 15, e.MarginBounds.Top + 175 + nbrImprimee * 20)
 
@@ -875,7 +875,7 @@ Partial Public Class Fenetre_Principale
                         ' For typeFich 2 the printed cell text is taken from DataGridView1, with
                         ' the same column layout as above.
                         While (nbrImprimee < nbrImprimable And nbrFait < CInt(Fenetre.decalageDebut + Fenetre.nbrElem))
-                            If Fenetre.typeFich = 1 Then
+                            If Fenetre.typeFich = typeFichier.Temporel Then
                                 Gr.DrawRectangle(penNoir1, e.MarginBounds.Left + 10, e.MarginBounds.Top + 170 + nbrImprimee * 20, 160, 20)
                                 Gr.DrawString(Fenetre.DataGridView1(0, nbrFait).Value, MesureString(Gr, 150, 10, Fenetre.dataGridValeurs(0, nbrFait).Value, fontPetitGras), Brushes.Black, e.MarginBounds.Left + 15, e.MarginBounds.Top + 175 + nbrImprimee * 20)
                             Else

@@ -83,9 +83,9 @@ Partial Public Class Fenetre_Principale
             Dim typefich As String
             ' A typeFich of 2 selects "carto" and 1 selects "temp". Any other value falls through
             ' to "uni".
-            If enfen.typeFich = 2 Then
+            If enfen.typeFich = typeFichier.Cartographie Then
                 typefich = INI.GetIni("impression", "carto", cheminlangue)
-            ElseIf enfen.typeFich = 1 Then
+            ElseIf enfen.typeFich = typeFichier.Temporel Then
                 typefich = INI.GetIni("impression", "temp", cheminlangue)
             Else
                 typefich = INI.GetIni("impression", "uni", cheminlangue)
@@ -93,14 +93,14 @@ Partial Public Class Fenetre_Principale
             g.DrawString(INI.GetIni("impression", "type", cheminlangue) + " : " + typefich, fontData, Brushes.Black, x + 10, y + 392)
 
             ' The duration line is left out for typeFich 2.
-            If enfen.typeFich <> 2 Then
+            If enfen.typeFich <> typeFichier.Cartographie Then
                 Dim pas = ""
                 passelect = ""
-                If enfen.typeFich = 0 Then
+                If enfen.typeFich = typeFichier.Uniformite Then
                     ' For typeFich 0 the duration is pasTempo itself. For example, 3725 s is shown
                     ' as "0J : 1H : 2M : 5S".
                     pas = TimeSpan.FromSeconds(enfen.pasTempo).Days & "J : " & TimeSpan.FromSeconds(enfen.pasTempo).Hours & "H : " & TimeSpan.FromSeconds(enfen.pasTempo).Minutes & "M : " & TimeSpan.FromSeconds(enfen.pasTempo).Seconds & "S"
-                ElseIf enfen.typeFich = 1 Then
+                ElseIf enfen.typeFich = typeFichier.Temporel Then
                     ' For typeFich 1 the duration is the step times the number of values. For
                     ' example, pasTempo = 60 and nbrValeur = 1500 give 90000 s, shown as "1J : 1H
                     ' : 0M : 0S".
@@ -123,19 +123,19 @@ Partial Public Class Fenetre_Principale
             ' holds the device values and appears only for typeFich 1. x + 450 holds the selection
             ' values and appears only when decalageDebut > 0. For typeFich 0 the first column is
             ' labelled as both file and device.
-            If enfen.typeFich = 0 Then
+            If enfen.typeFich = typeFichier.Uniformite Then
                 g.DrawString(INI.GetIni("impression", "fichier", cheminlangue) + " / " & INI.GetIni("impression", "appareil", cheminlangue) & " :", fontData, Brushes.Black, x + 10, y + 476)
             Else
                 g.DrawString(INI.GetIni("impression", "fichier", cheminlangue) & " :", fontData, Brushes.Black, x + 10, y + 476)
             End If
-            If enfen.typeFich = 1 Then
+            If enfen.typeFich = typeFichier.Temporel Then
                 g.DrawString(INI.GetIni("impression", "appareil", cheminlangue) & " :", fontData, Brushes.Black, x + 250, y + 476)
             End If
             If enfen.decalageDebut > 0 Then
                 g.DrawString(INI.GetIni("impression", "select", cheminlangue) & " :", fontData, Brushes.Black, x + 450, y + 476)
             End If
             g.DrawString(INI.GetIni("commun", "min", cheminlangue) & " : " & FormatValeur(enfen.min), fontData, Brushes.Black, x + 10, y + 496)
-            If enfen.typeFich = 1 Then
+            If enfen.typeFich = typeFichier.Temporel Then
                 g.DrawString(INI.GetIni("commun", "min", cheminlangue) & " : " & FormatValeur(enfen.minapp), fontData, Brushes.Black, x + 250, y + 496)
             End If
             If enfen.decalageDebut > 0 Then
@@ -144,28 +144,28 @@ Partial Public Class Fenetre_Principale
                 g.DrawString(INI.GetIni("commun", "min", cheminlangue) & " : " & FormatValeur(enfen.CalculMinSelec(enfen.nbrElem)), fontData, Brushes.Black, x + 450, y + 496)
             End If
             g.DrawString(INI.GetIni("commun", "max", cheminlangue) & " : " & FormatValeur(enfen.max), fontData, Brushes.Black, x + 10, y + 516)
-            If enfen.typeFich = 1 Then
+            If enfen.typeFich = typeFichier.Temporel Then
                 g.DrawString(INI.GetIni("commun", "max", cheminlangue) & " : " & FormatValeur(enfen.maxapp), fontData, Brushes.Black, x + 250, y + 516)
             End If
             If enfen.decalageDebut > 0 Then
                 g.DrawString(INI.GetIni("commun", "max", cheminlangue) & " : " & FormatValeur(enfen.CalculMaxSelec(enfen.nbrElem)), fontData, Brushes.Black, x + 450, y + 516)
             End If
             g.DrawString(INI.GetIni("commun", "moy", cheminlangue) & " : " & FormatValeur(enfen.moy), fontData, Brushes.Black, x + 10, y + 536)
-            If enfen.typeFich = 1 Then
+            If enfen.typeFich = typeFichier.Temporel Then
                 g.DrawString(INI.GetIni("commun", "moy", cheminlangue) & " : " & FormatValeur(enfen.moyapp), fontData, Brushes.Black, x + 250, y + 536)
             End If
             If enfen.decalageDebut > 0 Then
                 g.DrawString(INI.GetIni("commun", "moy", cheminlangue) & " : " & FormatValeur(enfen.CalculMoySelec(enfen.nbrElem)), fontData, Brushes.Black, x + 450, y + 536)
             End If
             g.DrawString(INI.GetIni("commun", "uniformite", cheminlangue) & " : " & FormatValeur(enfen.uniformite), fontData, Brushes.Black, x + 10, y + 556)
-            If enfen.typeFich = 1 Then
+            If enfen.typeFich = typeFichier.Temporel Then
                 g.DrawString(INI.GetIni("commun", "uniformite", cheminlangue) & " : " & FormatValeur(enfen.uniapp), fontData, Brushes.Black, x + 250, y + 556)
             End If
             If enfen.decalageDebut > 0 Then
                 g.DrawString(INI.GetIni("commun", "uniformite", cheminlangue) & " : " & FormatValeur(enfen.CalculUniSelec(enfen.nbrElem)), fontData, Brushes.Black, x + 450, y + 556)
             End If
             g.DrawString(INI.GetIni("commun", "uniformite", cheminlangue) & "2 : " & FormatValeur(enfen.uniformite2), fontData, Brushes.Black, x + 10, y + 576)
-            If enfen.typeFich = 1 Then
+            If enfen.typeFich = typeFichier.Temporel Then
                 ' The device's second uniformity is computed here as minapp / maxapp. For example,
                 ' 150 / 300 gives 0.5 before FormatValeur.
                 g.DrawString(INI.GetIni("commun", "uniformite", cheminlangue) + "2 : " & FormatValeur(enfen.minapp / enfen.maxapp), fontData, Brushes.Black, x + 250, y + 576)
@@ -212,7 +212,7 @@ Partial Public Class Fenetre_Principale
 
             ' For typeFich 1 a single 160-wide first column covers both 80-wide slots used by the
             ' other types. The value column always starts at Left + 170.
-            If enfen.typeFich = 1 Then
+            If enfen.typeFich = typeFichier.Temporel Then
                 g.DrawRectangle(penCadre, New Rectangle(e.MarginBounds.Left + 10, e.MarginBounds.Top + 140, 160, 20))
                 g.DrawString(enfen.dataGridValeurs.Columns(0).HeaderText, fontData, Brushes.Black, e.MarginBounds.Left + 15, e.MarginBounds.Top + 145)
 
@@ -252,7 +252,7 @@ Partial Public Class Fenetre_Principale
             ' each values page picks up at the grid row where the previous page stopped.
             While (nbrImprimee < nbrImprimable) And (nbrFait) < CInt(enfen.decalageDebut + enfen.nbrElem)
 
-                If enfen.typeFich = 1 Then
+                If enfen.typeFich = typeFichier.Temporel Then
                     ' Row n of the page sits at Top + 170 + 20 * n, and its text is 5 px lower.
                     ' For example, the fifth row (nbrImprimee = 4) has its cell at Top + 250 and
                     ' its text at Top + 255.

@@ -418,7 +418,7 @@ Partial Public Class Fenetre_Principale
                         If confirm Then
                             Dim fenetre As New Fenetre_Fille
                             fenetre.LectureDepuisFichier(test)
-                            If fenetre.typeFich = 0 Then
+                            If fenetre.typeFich = typeFichier.Uniformite Then
                                 GraphiqueTool.Enabled = False
                                 boutonImprimGraph.Enabled = False
                                 exportValBouton.Enabled = False
@@ -469,7 +469,7 @@ Partial Public Class Fenetre_Principale
                         If confirm Then
                             Dim fenetre As New Fenetre_Fille
                             fenetre.LectureDepuisFichier(test)
-                            If fenetre.typeFich = 0 Then
+                            If fenetre.typeFich = typeFichier.Uniformite Then
                                 GraphiqueTool.Enabled = False
                                 boutonImprimGraph.Enabled = False
                                 exportValBouton.Enabled = False

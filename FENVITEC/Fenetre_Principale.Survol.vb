@@ -107,19 +107,19 @@ Partial Public Class Fenetre_Principale
             fenFille = Me.ActiveMdiChild
             ' The filter depends on typeFich (0, 1 or 2) and on whether Version is 0. Any other
             ' typeFich keeps the filter from the previous save.
-            If fenFille.typeFich = 0 Then
+            If fenFille.typeFich = typeFichier.Uniformite Then
                 If Module_Variables_Globales.Version = 0 Then
                     boiteSauvegarder.Filter = INI.GetIni("commun", "ldu", Module_Variables_Globales.cheminlangue)
                 Else
                     boiteSauvegarder.Filter = INI.GetIni("commun", "lduk", Module_Variables_Globales.cheminlangue)
                 End If
-            ElseIf fenFille.typeFich = 1 Then
+            ElseIf fenFille.typeFich = typeFichier.Temporel Then
                 If Module_Variables_Globales.Version = 0 Then
                     boiteSauvegarder.Filter = INI.GetIni("commun", "ldt", Module_Variables_Globales.cheminlangue)
                 Else
                     boiteSauvegarder.Filter = INI.GetIni("commun", "ldtk", Module_Variables_Globales.cheminlangue)
                 End If
-            ElseIf fenFille.typeFich = 2 Then
+            ElseIf fenFille.typeFich = typeFichier.Cartographie Then
                 If Module_Variables_Globales.Version = 0 Then
                     boiteSauvegarder.Filter = INI.GetIni("commun", "ldc", Module_Variables_Globales.cheminlangue)
                 Else
