@@ -67,29 +67,27 @@ Inherits System.Windows.Forms.Form
             If Me.type = 0 Then
                 If Not Me.treeeListLampe.SelectedNode Is Nothing Then
                     For i = 0 To Me.PictureBox_Graphique.Controls.Count - 1
-                        ' Every child of the picture box, child 0 included, is compared with the selected node.
-                        If Me.PictureBox_Graphique.Controls(i) IsNot Nothing Then
-                            If TypeOf (Me.PictureBox_Graphique.Controls(i)) Is elementLampe Then
-                                lampe = Me.PictureBox_Graphique.Controls(i)
-                                ' Matching is by valeur against the node text, so every element
-                                ' sharing that name gets selected. Unique names are what keep a
-                                ' tree selection tied to a single element.
-                                If lampe.valeur = Me.treeeListLampe.SelectedNode.Text Then
-                                    lampe.SelectControl()
-                                End If
+                        ' Every child of the picture box is compared with the selected node.
+                        If TypeOf (Me.PictureBox_Graphique.Controls(i)) Is elementLampe Then
+                            lampe = Me.PictureBox_Graphique.Controls(i)
+                            ' Matching is by valeur against the node text, so every element
+                            ' sharing that name gets selected. Unique names are what keep a
+                            ' tree selection tied to a single element.
+                            If lampe.valeur = Me.treeeListLampe.SelectedNode.Text Then
+                                lampe.SelectControl()
                             End If
+                        End If
 
-                            If TypeOf (Me.PictureBox_Graphique.Controls(i)) Is elementMeuble Then
-                                meuble = Me.PictureBox_Graphique.Controls(i)
-                                If meuble.valeur = Me.treeeListLampe.SelectedNode.Text Then
-                                    meuble.SelectControl()
-                                End If
+                        If TypeOf (Me.PictureBox_Graphique.Controls(i)) Is elementMeuble Then
+                            meuble = Me.PictureBox_Graphique.Controls(i)
+                            If meuble.valeur = Me.treeeListLampe.SelectedNode.Text Then
+                                meuble.SelectControl()
                             End If
-                            If TypeOf (Me.PictureBox_Graphique.Controls(i)) Is elementPorte Then
-                                porte = Me.PictureBox_Graphique.Controls(i)
-                                If porte.valeur = Me.treeeListLampe.SelectedNode.Text Then
-                                    porte.SelectControl()
-                                End If
+                        End If
+                        If TypeOf (Me.PictureBox_Graphique.Controls(i)) Is elementPorte Then
+                            porte = Me.PictureBox_Graphique.Controls(i)
+                            If porte.valeur = Me.treeeListLampe.SelectedNode.Text Then
+                                porte.SelectControl()
                             End If
                         End If
                     Next
