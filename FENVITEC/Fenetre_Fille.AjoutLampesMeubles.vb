@@ -113,9 +113,7 @@ Inherits System.Windows.Forms.Form
                         If ((Me.treeeListLampe.SelectedNode.Text <> INI.GetIni("fenetre", "eclairage", cheminlangue)) And (Me.treeeListLampe.SelectedNode.Text <> INI.GetIni("fenetre", "postetravail", cheminlangue)) And (Me.treeeListLampe.SelectedNode.Text <> INI.GetIni("fenetre", "ouverture", cheminlangue))) Then
                             Module_Fonctions_TreeView.SelectionElement(Me.treeeListLampe.SelectedNode.Text(), Me.PictureBox_Graphique)
                             Me.menuContext.Items("titreTool").Text = Me.treeeListLampe.SelectedNode.Text
-                            If Not (Me.menuContext.Items(0).Font.Bold AndAlso Me.menuContext.Items(0).Font.Size = 12) Then
-                                Me.menuContext.Items(0).Font = New Font(Me.Font.FontFamily, 12, FontStyle.Bold)
-                            End If
+                            TitreMenuEnGras()
                             ' The first menu item is shown bold and disabled, so it cannot be
                             ' clicked.
                             Me.menuContext.Items(0).Enabled = False

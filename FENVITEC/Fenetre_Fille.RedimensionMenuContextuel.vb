@@ -196,6 +196,14 @@ Partial Public Class Fenetre_Fille
 
     End Sub
 
+    ''' <summary>
+    ''' Shows the first item of menuContext in bold 12 points. The font is made on the first call
+    ''' and kept after it.
+    ''' </summary>
+    Private Sub TitreMenuEnGras()
+        If Not (Me.menuContext.Items(0).Font.Bold AndAlso Me.menuContext.Items(0).Font.Size = 12) Then Me.menuContext.Items(0).Font = New Font(Me.Font.FontFamily, 12, Drawing.FontStyle.Bold)
+    End Sub
+
     Private Sub menuContextuelLampe(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         ' This handler has no Handles clause, so it only runs for the elements it is attached to.
         ' The menu appears only when type is 0, and only on a right button press.
@@ -205,7 +213,7 @@ Partial Public Class Fenetre_Fille
                 ' The text is set by name but the font and state by index, so titreTool must stay
                 ' the first item of menuContext.
                 Me.menuContext.Items("titreTool").Text = elem.valeur
-                If Not (Me.menuContext.Items(0).Font.Bold AndAlso Me.menuContext.Items(0).Font.Size = 12) Then Me.menuContext.Items(0).Font = New Font(Me.Font.FontFamily, 12, Drawing.FontStyle.Bold)
+                TitreMenuEnGras()
                 ' Disabled so the value shows as a bold title that can't be clicked.
                 Me.menuContext.Items(0).Enabled = False
                 Me.menuContext.Show(MousePosition)
@@ -217,7 +225,7 @@ Partial Public Class Fenetre_Fille
             If e.Button = Windows.Forms.MouseButtons.Right Then
                 Dim elem As elementMeuble = sender
                 Me.menuContext.Items("titreTool").Text = elem.valeur
-                If Not (Me.menuContext.Items(0).Font.Bold AndAlso Me.menuContext.Items(0).Font.Size = 12) Then Me.menuContext.Items(0).Font = New Font(Me.Font.FontFamily, 12, Drawing.FontStyle.Bold)
+                TitreMenuEnGras()
                 Me.menuContext.Items(0).Enabled = False
                 Me.menuContext.Show(MousePosition)
             End If
@@ -232,12 +240,12 @@ Partial Public Class Fenetre_Fille
                 ' Walls and the other door types show the same menu.
                 If elem.type <> optionsLampes.typePorte.Mur Then
                     Me.menuContext.Items("titreTool").Text = elem.valeur
-                    If Not (Me.menuContext.Items(0).Font.Bold AndAlso Me.menuContext.Items(0).Font.Size = 12) Then Me.menuContext.Items(0).Font = New Font(Me.Font.FontFamily, 12, Drawing.FontStyle.Bold)
+                    TitreMenuEnGras()
                     Me.menuContext.Items(0).Enabled = False
                     Me.menuContext.Show(MousePosition)
                 Else
                     Me.menuContext.Items("titreTool").Text = elem.valeur
-                    If Not (Me.menuContext.Items(0).Font.Bold AndAlso Me.menuContext.Items(0).Font.Size = 12) Then Me.menuContext.Items(0).Font = New Font(Me.Font.FontFamily, 12, Drawing.FontStyle.Bold)
+                    TitreMenuEnGras()
                     Me.menuContext.Items(0).Enabled = False
                     Me.menuContext.Show(MousePosition)
                 End If
