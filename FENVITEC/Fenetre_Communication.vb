@@ -717,7 +717,7 @@ Public Class Fenetre_Communication
 
                     ' Each series takes 8 bytes starting at tab(14 + 8i): two byte pairs for the
                     ' loop counters, then a float at tab(18 + 8i).
-                    utilisé = tab(15 + i * 8) + tab(14 + i * 8)
+                    utilisé = tab(15 + i * 8) * 256 + tab(14 + i * 8)
 
                     ' index1 grows each time a value reaches the running count. With values 0, 1,
                     ' 1, 2 it goes 1, 2, 2, 3, and after the decrement below it is stored as 2.
@@ -728,7 +728,7 @@ Public Class Fenetre_Communication
                     bin.Write(CInt(utilisé))
 
 
-                    utilisé = tab(17 + i * 8) + tab(16 + i * 8)
+                    utilisé = tab(17 + i * 8) * 256 + tab(16 + i * 8)
 
                     If utilisé >= index2 Then
                         index2 = index2 + 1
@@ -994,7 +994,7 @@ Public Class Fenetre_Communication
             trame_commande(0) = CByte(0)
             trame_commande(1) = CByte(5)
             trame_commande(2) = CByte(&HD2)
-            trame_commande(3) = CByte(CalculCheckSum(trame_commande, 5, 2))
+            trame_commande(4) = CByte(CalculCheckSum(trame_commande, 5, 2))
 
             port_com.DiscardInBuffer()
             port_com.DiscardOutBuffer()
@@ -1249,7 +1249,7 @@ Public Class Fenetre_Communication
 
             trameEnvoie(7) = CByte(horlogeheure)
 
-            trameEnvoie(11) = CByte(CalculCheckSum(trameEnvoie, 11, 2))
+            trameEnvoie(11) = CByte(CalculCheckSum(trameEnvoie, 12, 2))
 
             port_com.DiscardInBuffer()
             port_com.DiscardOutBuffer()
@@ -1945,7 +1945,7 @@ Public Class Fenetre_Communication
                     numero_boucle = numero_boucle + 1
                 Else
                     If nbr_octets_lus >= 0 Then
-                        nbr_octets_lus = nbr_octets_lus - 1
+                        nbr_octets_lus = nbr_octets_lus + 1
                     End If
                 End If
 

@@ -164,6 +164,36 @@ Public Class CommunicationTests
         principale.Dispose()
     End Sub
 
+    ' Records as long as Enregistre copies them, two bytes past their fields (32 for &HAA, 14 plus 8
+    ' a point for &HCC): the scan goes on to the next record, and a counter above 255 stays whole.
+    <Fact>
+    Public Sub Dechargement_Passe_D_Un_Enregistrement_Au_Suivant()
+        Dim flux As New IO.MemoryStream
+        Dim ecrivain As New IO.BinaryWriter(flux)
+        ecrivain.Write({CByte(&HAA), CByte(1)})
+        For Each champ In {14032024, 91230, 95, 0, 0, 0, 0}
+            ecrivain.Write(champ)
+        Next
+        ecrivain.Write({CByte(0), CByte(0), CByte(&HCC), CByte(1)})
+        ecrivain.Write(2.5F) : ecrivain.Write(1.5F)
+        ecrivain.Write(CUShort(1)) : ecrivain.Write(CUShort(300)) : ecrivain.Write(CUShort(1))
+        ecrivain.Write(500.0F)
+        ecrivain.Write({CByte(0), CByte(0)})
+        Dim membre = Function(nom As String) GetType(Fenetre_Communication).GetField(nom, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        flux.ToArray().CopyTo(CType(membre("tabReponse").GetValue(fenetre), Byte()), 0)
+        membre("nom").SetValue(fenetre, "essai")
+        fenetre.Controls.Find("label_nb_camp_res", True)(0).Text = "2"
+        fenetre.tab_fichier_ouvert = New String(1) {}
+        GetType(Fenetre_Communication).GetMethod("Enregistre", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(fenetre, Nothing)
+
+        Assert.Equal({"u_1_essai.ldu", "c_1_essai.ldc"}, fenetre.tab_fichier_ouvert)
+        Using c = Fichier("c_1_essai.ldc")
+            ' Type, 0, unit, date, the spacings and the point count, as above.
+            c.ReadBytes(3 * 4 + 8 + 4 + 2 * 4 + 4 * 2 + 4)
+            Assert.Equal({300, 1}, {c.ReadInt32(), c.ReadInt32()})
+        End Using
+    End Sub
+
     ' LX200 > Déchargement, twice: each time a new window connects and downloads ("save and
     ' show"), then the campaign list opens and the explorer panel lists the files.
     <Fact>

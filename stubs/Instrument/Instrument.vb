@@ -120,9 +120,8 @@ Module Instrument
     ''' <summary>Answers one request; one whose checksum fails gets no answer.</summary>
     Private Sub Traiter(ByVal trame As Byte())
         Dim commande = trame(2)
-        ' The XOR of a whole request is 0, but &amp;HB1's checksum folds in the length as 11 while
-        ' the frame holds 12: it is taken as the program sends it.
-        Dim controle As Byte = If(commande = &HB1, 12 Xor 11, 0)
+        ' The XOR of a whole request is 0.
+        Dim controle As Byte = 0
         For Each octet In trame
             controle = controle Xor octet
         Next
