@@ -146,13 +146,13 @@ Public Class Fenetre_Non_Valeur
         Dim j As Integer = 0
 
         ' Second pass: proposals still below 1 are recomputed from tabNonVal, now holding
-        ' first-pass values. j follows the grid rows only while the missing points are met in the
-        ' same order.
+        ' first-pass values. j follows the grid rows, the missing points being found by the
+        ' first pass's test and in its order.
         For i = 0 To tab.Length - 1
 
             'cherche si une valeur de la liste a deja été calculé précédement en fonction de
             'la valeur de son voisin
-            If tab(i) < 1 Then 'on cherche tous les points à la suite
+            If Ceiling(tab(i)) < 1 Then 'on cherche tous les points à la suite
                 If tabNonVal(i) < 1 Then
                     datagridvaleurs.Item(2, j).Value = FormatNumber(CalculNonValeur(tabNonVal, i, nbligne, nbcolonne), decim)
                 End If

@@ -181,6 +181,15 @@ Public Class GrilleValeursTests
         Assert.Equal("263", proposee)
         Assert.Equal(262.5, f.tableau(5))
         Assert.Equal("263", f.dataGridValeurs.Item(4, 5).Value)
+
+        ' A reading between 0 and 1 before it is no missing point: the proposal keeps its row.
+        Dim faible = CType(salle.Clone(), Double())
+        faible(2) = 0.5
+        Ouvrir(Document(2, faible, "faible.ldc"), Sub(d)
+                                                    proposee = CType(d, Fenetre_Non_Valeur).datagridvaleurs.Item(2, 0).Value
+                                                    CType(d, Fenetre_Non_Valeur).boutonValid.PerformClick()
+                                                End Sub)
+        Assert.Equal("263", proposee)
     End Sub
 
     ' Exporter > valeurs on a map whose point without value was replaced when it opened: a line
