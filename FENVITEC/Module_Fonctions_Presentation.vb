@@ -265,9 +265,9 @@ Public Class Module_Fonctions_Presentation
             nb = nb + 1
         Loop
 
-        ' If the loop body never runs, couleur keeps the default Color value. Only valeur = 0 is
-        ' forced back to the start colour.
-        If valeur = 0 Then
+        ' If the loop body never runs, as for a value inside the first step, the value takes the
+        ' start colour.
+        If nb = 0 Then
             couleur = Color.FromArgb(255, rouge1, vert1, bleu1)
         End If
 
@@ -735,9 +735,9 @@ Public Class Module_Fonctions_Presentation
     Public Shared Function CalculPasTempo(ByVal tailleAxe As Integer, ByVal tailleEcriture As Integer, ByVal nbrAEcrire As Integer) As Integer
 
         Dim pas As Integer
-        ' This is the number of labels that fit along the axis. tailleAxe must be at least
-        ' tailleEcriture; otherwise this is 0 and the loop below never ends.
-        Dim ecrire As Integer = Math.Floor(tailleAxe / tailleEcriture)
+        ' This is the number of labels that fit along the axis, at least one so that the loop
+        ' below ends on an axis shorter than a label.
+        Dim ecrire As Integer = Math.Max(1, Math.Floor(tailleAxe / tailleEcriture))
 
         pas = 1
 

@@ -187,6 +187,7 @@ Public Class CartoTempoTests
     Public Sub Degrade_Avance_D_Un_Cran_Par_Pas()
         Dim couleur = Function(v As Double) Module_Fonctions_Presentation.CalculerCouleur(Color.Red, Color.Yellow, 0, 400, 100, v)
         Assert.Equal(Color.Red.ToArgb(), couleur(0).ToArgb())
+        Assert.Equal(Color.Red.ToArgb(), couleur(50).ToArgb())
         Assert.Equal(couleur(100), couleur(199))
         Assert.True(couleur(100).G < couleur(200).G AndAlso couleur(200).G < couleur(400).G)
         Assert.Equal(255, couleur(400).R)
@@ -208,6 +209,14 @@ Public Class CartoTempoTests
         Assert.NotEmpty(vus)
         Assert.True(vus.Max() > 0 AndAlso vus.Max() <= 100)
         Assert.Empty(Application.OpenForms.OfType(Of Fenetre_Chargement)())
+    End Sub
+
+    ' An axis shorter than one label still takes one label, every value in a step.
+    <Fact>
+    Public Sub Graduation_D_Un_Axe_Plus_Court_Qu_Une_Etiquette()
+        Dim pas = Task.Run(Function() Module_Fonctions_Presentation.CalculPasTempo(10, 20, 5))
+        Assert.True(pas.Wait(5000))
+        Assert.Equal(5, pas.Result)
     End Sub
 
     <Fact>
