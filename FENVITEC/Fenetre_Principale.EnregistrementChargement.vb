@@ -362,10 +362,10 @@ fin:
 
                     If fichOk Then
                         ' The backup is copied into the data folder under the name the user chose,
-                        ' with a .ldc extension, replacing any file of that name. If the user
+                        ' with its own extension, replacing any file of that name. If the user
                         ' cancels, nothing is opened.
-                        File.Copy(Environment.GetCommandLineArgs(1), dirReleve & "\" & nom & ".ldc", True)
-                        boiteCharger.FileName = dirReleve & "\" & nom & ".ldc"
+                        File.Copy(Environment.GetCommandLineArgs(1), dirReleve & "\" & nom & Strings.Right(Environment.GetCommandLineArgs(1), 4), True)
+                        boiteCharger.FileName = dirReleve & "\" & nom & Strings.Right(Environment.GetCommandLineArgs(1), 4)
                     End If
                 Else
                     boiteCharger.FileName = Environment.GetCommandLineArgs(1)

@@ -181,17 +181,18 @@ Partial Public Class Fenetre_Principale
 
     ''' <summary>
     ''' Returns a target size, not a resized image. A landscape image larger than the box is fitted
-    ''' by width, e.g. 800x400 into 200x100 gives 200x100. Every other image is fitted by height,
-    ''' which also enlarges small ones: 50x40 into 200x100 gives 125x100.
+    ''' by the side that overflows most, e.g. 800x400 into 200x100 gives 200x100 and 800x600 gives
+    ''' 133x100. Every other image is fitted by height, which also enlarges small ones: 50x40 into
+    ''' 200x100 gives 125x100.
     ''' </summary>
     Public Function RedimenssionImage(ByVal origine As Image, ByVal largeurVoulue As Integer, ByVal hauteurVoulue As Integer) As Point
 
         If (((origine.Width > origine.Height)) And ((origine.Height > hauteurVoulue) Or (origine.Width > largeurVoulue))) Then
 
-            Dim ratio As Double = origine.Width / largeurVoulue
+            Dim ratio As Double = Math.Max(origine.Width / largeurVoulue, origine.Height / hauteurVoulue)
 
-            'redimensionner largeur à la taille voulue, et hauteur en consequence
-            RedimenssionImage.X = CInt(largeurVoulue)
+            'redimensionner selon le côté qui dépasse le plus, et l'autre en consequence
+            RedimenssionImage.X = CInt((origine.Width) / ratio)
             RedimenssionImage.Y = CInt((origine.Height) / ratio)
         Else
 

@@ -499,8 +499,8 @@ Partial Public Class Fenetre_Principale
                     pageimpri += 1
                     e.HasMorePages = True
                 End If
-                ' tailleDispoImprElem is assigned only when spa is True, but the temp and val page
-                ' tests below read it too.
+                ' tailleDispoImprElem is 700 only when spa is True; BeginPrint sets it to 0, so
+                ' without the plan the temp and val page tests below count no element page.
                 tailleDispoImprElem = 700
                 ' Element-list pages run from 3 to 3 + N. N comes from NombrePageElements with 700
                 ' units per page and a height estimate of 75 per lamp and 15 per furniture or
@@ -913,6 +913,7 @@ Partial Public Class Fenetre_Principale
             End If
 5:
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub

@@ -20,11 +20,12 @@ Partial Public Class Fenetre_Principale
         nbrFait = CType(ActiveMdiChild, Fenetre_Fille).decalageDebut
     End Sub
     ''' <summary>
-    ''' Same reset as the chart document, since both jobs share the counters, and the element lists'.
+    ''' Same reset as the chart document, since both jobs share the counters, and the element lists',
+    ''' whose page height a report without the plan leaves at 0.
     ''' </summary>
     Private Sub documentImpression_BeginPrint(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles documentImpression.BeginPrint
         numpage = 0
-        nbrFait = CType(ActiveMdiChild, Fenetre_Fille).decalageDebut : nbrElemFaitE = 0 : nbrElemFaitP = 0 : nbrElemFaitO = 0
+        nbrFait = CType(ActiveMdiChild, Fenetre_Fille).decalageDebut : nbrElemFaitE = 0 : nbrElemFaitP = 0 : nbrElemFaitO = 0 : tailleDispoImprElem = 0
     End Sub
     Private Sub boutonImprim_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles boutonImprim.ButtonClick
         boutonImprimRapport_Click(sender, e)
@@ -372,8 +373,8 @@ Partial Public Class Fenetre_Principale
 
     ''' <summary>
     ''' Only nodes whose text ends in ldu, ldt, ldc or ldp are opened, and the match is
-    ''' case-sensitive. A file name starting with "back" is first copied to a .ldc under a name the
-    ''' user enters, overwriting any existing file. Cancelling that dialog opens nothing. The tree
+    ''' case-sensitive. A file name starting with "back" is first copied, with its extension, under
+    ''' a name the user enters, overwriting any existing file. Cancelling that dialog opens nothing. The tree
     ''' is rebuilt afterwards in every case.
     ''' </summary>
     Private Sub treeFichiers_NodeMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles treeFichiers.NodeMouseDoubleClick
@@ -408,8 +409,8 @@ Partial Public Class Fenetre_Principale
                                 confirm = False
                             End If
                             If confirm Then
-                                File.Copy(dirReleve & "\" & e.Node.FullPath, dirReleve & "\" & nomchang & ".ldc", True)
-                                test = dirReleve & "\" & nomchang & ".ldc"
+                                File.Copy(dirReleve & "\" & e.Node.FullPath, dirReleve & "\" & nomchang & Strings.Right(e.Node.FullPath, 4), True)
+                                test = dirReleve & "\" & nomchang & Strings.Right(e.Node.FullPath, 4)
 
                             End If
                         Else
@@ -459,8 +460,8 @@ Partial Public Class Fenetre_Principale
                                 confirm = False
                             End If
                             If confirm Then
-                                File.Copy(dirReleve & "\" & e.Node.FullPath, dirReleve & "\" & nomchang & ".ldc", True)
-                                test = dirReleve & "\" & nomchang & ".ldc"
+                                File.Copy(dirReleve & "\" & e.Node.FullPath, dirReleve & "\" & nomchang & Strings.Right(e.Node.FullPath, 4), True)
+                                test = dirReleve & "\" & nomchang & Strings.Right(e.Node.FullPath, 4)
 
                             End If
                         Else

@@ -110,13 +110,13 @@ Partial Public Class Fenetre_Principale
                     ' Si on a cliqué sur annuler, on ne doit pas ouvrir le fichier.
                     exist = False
                 End If
-                ' The copy always gets the .ldc extension, whatever the source type, and
-                ' overwrites a file of that name in dirReleve. The window then reads the copy, and
-                ' the "back" file stays where it was.
+                ' The copy keeps the extension of the source type and overwrites a file of that
+                ' name in dirReleve. The window then reads the copy, and the "back" file stays
+                ' where it was.
                 If exist Then
-                    ' Si on a cliqué sur ok, il faut renommer le fichier en .ldc
-                    File.Copy(boiteCharger.FileName, dirReleve & "\" & nom & ".ldc", True)
-                    boiteCharger.FileName = dirReleve & "\" & nom & ".ldc"
+                    ' Si on a cliqué sur ok, il faut renommer le fichier, avec son extension
+                    File.Copy(boiteCharger.FileName, dirReleve & "\" & nom & Strings.Right(boiteCharger.FileName, 4), True)
+                    boiteCharger.FileName = dirReleve & "\" & nom & Strings.Right(boiteCharger.FileName, 4)
                 End If
             End If
 
@@ -125,8 +125,8 @@ Partial Public Class Fenetre_Principale
                 nouvFen = New Fenetre_Fille
 
                 ' Strings.Right compares the last three characters case-sensitively, so anything
-                ' other than "ldu" or "ldt" opens as eclair, including renamed backups. The
-                ' toolbar states follow the file opened last, not the active window.
+                ' other than "ldu" or "ldt" opens as eclair. The toolbar states follow the file
+                ' opened last, not the active window.
                 If Strings.Right(boiteCharger.FileName, 3) = "ldu" Then
                     nouvFen.typeFich = typeFichier.Uniformite
                     GraphiqueTool.Enabled = False
@@ -335,9 +335,9 @@ Partial Public Class Fenetre_Principale
                     exist = False
                 End If
                 If exist Then
-                    ' Si on a cliqué sur ok, il faut renommer le fichier en .ldc
-                    File.Copy(boiteCharger.FileName, dirReleve & "\" & nom & ".ldc", True)
-                    boiteCharger.FileName = dirReleve & "\" & nom & ".ldc"
+                    ' Si on a cliqué sur ok, il faut renommer le fichier, avec son extension
+                    File.Copy(boiteCharger.FileName, dirReleve & "\" & nom & Strings.Right(boiteCharger.FileName, 4), True)
+                    boiteCharger.FileName = dirReleve & "\" & nom & Strings.Right(boiteCharger.FileName, 4)
                 End If
             End If
 

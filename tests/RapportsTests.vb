@@ -177,6 +177,16 @@ Public Class RapportsTests
 
         ' Statistics, plan, elements, time curve, then the values at 35 rows a page.
         Assert.Equal({6, 6, 6}, Imprimer(p.documentImpression, Sub() p.RapportTool.PerformClick(), AddressOf ToutChoisir))
+
+        ' Again without the plan, the plan now of ten lamps: the statistics, the curve, the values.
+        For i = 2 To 10
+            g.PictureBox_Graphique.Controls.Add(New elementLampe(stylesLampes.neon, typeLampes.encastree) With {.valeur = "E" & i, .Location = New Point(30, 40)})
+        Next
+        Assert.Equal({4, 4, 4}, Imprimer(p.documentImpression, Sub() p.RapportTool.PerformClick(), Sub(d)
+                                                                                                        CType(d, Fenetre_Choix_Imprimer).checkVal.Checked = True
+                                                                                                        CType(d, Fenetre_Choix_Imprimer).checkTemp.Checked = True
+                                                                                                        Valider(d)
+                                                                                                    End Sub))
     End Sub
 
     <Fact>
@@ -327,8 +337,8 @@ Public Class RapportsTests
                                         Valider(d)
                                     End Sub)
 
-        Assert.Equal("copie.ldc", f.Text)
-        Assert.True(File.Exists(Path.Combine(dossier, "copie.ldc")))
+        Assert.Equal("copie.ldt", f.Text)
+        Assert.True(File.Exists(Path.Combine(dossier, "copie.ldt")))
     End Sub
 
     ' Enregistrer from the toolbar, then from the Fichier menu: the first asks where (the records
