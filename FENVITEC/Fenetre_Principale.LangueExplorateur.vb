@@ -374,8 +374,8 @@ Partial Public Class Fenetre_Principale
     ''' <summary>
     ''' Only nodes whose text ends in ldu, ldt, ldc or ldp are opened, and the match is
     ''' case-sensitive. A file name starting with "back" is first copied, with its extension, under
-    ''' a name the user enters, overwriting any existing file. Cancelling that dialog opens nothing. The tree
-    ''' is rebuilt afterwards in every case.
+    ''' a name the user enters, overwriting any existing file. Cancelling that dialog opens
+    ''' nothing. The tree is rebuilt afterwards in every case.
     ''' </summary>
     Private Sub treeFichiers_NodeMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles treeFichiers.NodeMouseDoubleClick
         Dim lister As ListerRepertoire
